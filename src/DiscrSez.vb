@@ -338,7 +338,7 @@ Module DiscrSez
             Sez2.xP(i) = Sez1.xP(i)
             Sez2.yP(i) = Sez1.yP(i)
         Next
-        Sez2.Prop = Rc_nl.DiscrSez.ProprSezGen(Sez2)
+        Sez2.Prop = DiscrSez.ProprSezGen(Sez2)
 
     End Sub
 
@@ -530,12 +530,12 @@ Module DiscrSez
             CambiaRiferimentoArm(Alfa, nEleS, EleS)
         End If
 
-        SezNC.Prop = Rc_nl.DiscrSez.ProprSezGen(SezNC)
+        SezNC.Prop = DiscrSez.ProprSezGen(SezNC)
         SezNC.yMin = CSng(Grafica.Min1(1, SezNC.nP, SezNC.yP))
         SezNC.yMax = CSng(Grafica.Max1(1, SezNC.nP, SezNC.yP))
 
         SezC = SezioneConfinata(Copriferro, SezNC)
-        SezC.Prop = Rc_nl.DiscrSez.ProprSezGen(SezC)
+        SezC.Prop = DiscrSez.ProprSezGen(SezC)
         SezC.yMin = CSng(Grafica.Min1(1, SezC.nP, SezC.yP))
         SezC.yMax = CSng(Grafica.Max1(1, SezC.nP, SezC.yP))
 
@@ -562,7 +562,7 @@ Module DiscrSez
         Else
             DuplicaSezGen(SezClsG, SezNC)
         End If
-        SezNC.Prop = Rc_nl.DiscrSez.ProprSezGen(SezNC)
+        SezNC.Prop = DiscrSez.ProprSezGen(SezNC)
         ' Limits are set only for a real polygon. SezRettToGen gives nP = 0 when B or H is zero,
         ' and yMin and yMax then keep their previous values.
         If SezNC.nP >= 3 Then
@@ -571,7 +571,7 @@ Module DiscrSez
         End If
 
         SezC = SezioneConfinata(Copriferro, SezNC)
-        SezC.Prop = Rc_nl.DiscrSez.ProprSezGen(SezC)
+        SezC.Prop = DiscrSez.ProprSezGen(SezC)
 
         If SezC.nP >= 3 Then
             SezC.yMin = CSng(Grafica.Min1(1, SezC.nP, SezC.yP))

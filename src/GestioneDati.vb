@@ -1335,7 +1335,7 @@ Module GestioneDati
         ' previous file.
         If Leggi Then
             ResetTesto(TxtInp)
-            LeggiDati(FileDati, TxtInp.Testo, TxtInp.NumRighe)
+            LeggiDati(FileDati, TxtInp.a, TxtInp.NumRighe)
         Else
             ResetTesto(TxtOut)
         End If

@@ -200,7 +200,7 @@ Module Utility
             ValInterpol = y1 + ((x - x1) * (y2 - y1)) / (x2 - x1)
         End If
     End Function
-    Function MyFormat(ByVal Riga As String, ByVal V) As String
+    Function MyFormat(ByVal Riga As String, ByVal V As Object) As String
         Dim LS As Integer, LR As Integer
         Dim Tmp As String
         Tmp = Format(V, Riga)
