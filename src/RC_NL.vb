@@ -974,6 +974,10 @@ Public Class RC_NL
     End Sub
     'fine menu help
 
+    Private Sub SelezioneCmb_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles SelezioneCmb.SelectedIndexChanged
+        DiagrammaChr.Invalidate()
+    End Sub
+
     Private Sub DiagrammaChr_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles DiagrammaChr.Paint
         ' The chart is rebuilt from DiagrammaDaMostrare and the combo index on every paint. The
         ' combo items set in the Visualizza handlers must keep the order the drawing methods'
