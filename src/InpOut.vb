@@ -140,7 +140,9 @@ Module InpOut
         Next i
     End Function
 
+    'Il testo vuoto vale "0", perche' anche Int(VirgPunt(...)) legga un numero
     Function VirgPunt(ByVal s As String) As String
+        If s = "" Then Return "0"
         VirgPunt = Replace(s, ",", ".")
     End Function
 
