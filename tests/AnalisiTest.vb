@@ -1,0 +1,101 @@
+Imports System.Linq
+
+Public Class AnalisiTest
+
+    <Fact>
+    Public Sub AnalizzaSezioneDaIlMomentoDiSnervamentoAtteso()
+        Dim Frm = FinestraConDati("Sezione30x50.txt")
+        Frm.MnuEseguiMchi.PerformClick()
+        Assert.True(EsisteDiagrSezione)
+        Assert.True(Frm.MnuDiagrMCsez.Enabled)
+        'Verifica a mano: As fy 0,9 d con 3 Ø16, fy 480 MPa, d = 500 - 40 - 8 mm
+        Dim Stima = 3 * Math.PI * 16 ^ 2 / 4 * 480 * 0.9 * 452 / 1000000.0
+        Assert.InRange(DiagrSez.MomSnerv, 0.85 * Stima, 1.15 * Stima)
+        Assert.True(DiagrSez.MomMax >= DiagrSez.MomSnerv)
+        Dim M0 = DiagrSez.MomMax
+
+        Dim NomeFile = IO.Path.Combine(IO.Path.GetTempPath(), "rcnl_MCurv.out")
+        SalvaRisultati_MCurv(NomeFile, ParImpo, DiagrSez)
+        Dim Righe = IO.File.ReadAllLines(NomeFile)
+        Dim Inizio = Array.FindIndex(Righe, Function(r) r.StartsWith("Output:                 momento-curvatura"))
+        Assert.Equal(DiagrSez.nMC + 1, Righe.Length - Inizio - 3)
+        Assert.Equal(DiagrSez.Mom(DiagrSez.nMC), Val(Righe.Last().Substring(32, 16)), 2)
+
+        ParCalc.SforzoNormale = -500
+        Frm.MnuEseguiMchi.PerformClick()
+        Assert.True(DiagrSez.MomMax > M0)
+    End Sub
+
+    <Fact>
+    Public Sub SforzoNormaleOltreLaResistenzaERifiutato()
+        Dim Frm = FinestraConDati("Sezione30x50.txt")
+        ParCalc.SforzoNormale = -100000
+        Dim Titoli = ChiudendoDialoghi(Sub() Frm.MnuEseguiMchi.PerformClick())
+        Assert.Single(Titoli)
+        Assert.False(EsisteDiagrSezione)
+        Assert.False(Frm.MnuDiagrMCsez.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub BilateraPerNCrescenteDaQuindiciValori()
+        Dim Frm = FinestraConDati("Sezione30x50.txt")
+        Frm.MnuMchiNcresc.PerformClick()
+        Assert.True(EsisteBilSezNcresc)
+        Assert.Equal(15, BilMC_1.Length)
+        Dim N0 = -300 * 500 * 33 / 1000.0
+        For i = 0 To 14
+            Assert.Equal(i * 0.05, BilMC_1(i).ni, 6)
+            Assert.Equal(i * 0.05 * N0, BilMC_1(i).N, 1)
+            Assert.True(BilMC_1(i).Y2 > 0 And BilMC_1(i).X2 > BilMC_1(i).X1)
+        Next
+        'Con la compressione il momento cresce, fino a ni = 0,3 almeno
+        Assert.True(BilMC_1(6).Y2 > BilMC_1(0).Y2)
+    End Sub
+
+    <Fact>
+    Public Sub DominioDa19AngoliPer15ValoriDiNi()
+        Dim Frm = FinestraConDati("Sezione30x50.txt")
+        Frm.MnuEseguiDominio.PerformClick()
+        Assert.True(EsisteDominio)
+        Assert.Equal(19, BilMC_2.GetLength(0))
+        Assert.Equal(15, BilMC_2.GetLength(1))
+        For Each b In BilMC_2
+            Assert.True(b.X2 > 0)
+        Next
+        Frm.MnuVisDominio.PerformClick()
+        Frm.SelezioneCmb.SelectedIndex = 3
+        Frm.DiagrammaChr.Refresh()
+        Assert.Equal(BilMC_2(18, 3).X2 * 1000000 * Math.Sin(Math.PI / 2), Frm.DiagrammaChr.Series("ValU").Points(18).Y, 3)
+    End Sub
+
+    <Fact>
+    Public Sub AnalizzaAstaDaUnaCurvaCheSaleEPoiScende()
+        Dim Frm = FinestraConDati("Sezione30x50.txt")
+        Frm.MnuEseguiAsta.PerformClick()
+        Assert.True(EsisteDiagrAsta)
+        Assert.Equal(0, DiagrAsta.StatoFin)
+        Dim F = DiagrAsta.Forza.Take(DiagrAsta.nCopAsta + 1).ToArray()
+        Dim iMax = Array.IndexOf(F, F.Max())
+        Assert.InRange(iMax, 1, DiagrAsta.nCopAsta - 1)
+        Assert.True(F.Last() < F.Max())
+        'La forza massima e' il momento massimo della sezione diviso la luce di 3 m
+        Assert.InRange(F.Max(), 30.0, 50.0)
+        Assert.True(DiagrAsta.Delta(DiagrAsta.nCopAsta) > DiagrAsta.Delta(iMax))
+
+        Dim NomeFile = IO.Path.Combine(IO.Path.GetTempPath(), "rcnl_FSpo.out")
+        SalvaRisultati_FSpo(NomeFile, ParImpo, DiagrAsta)
+        Assert.Contains(IO.File.ReadAllLines(NomeFile), Function(r) r.Contains(FormatPlus("######.###", DiagrAsta.Forza(iMax), "", "", "", "", "", "", "")))
+    End Sub
+
+    <Fact>
+    Public Sub BilateraAstaPerNCrescenteAggiungeLeColonneDellAsta()
+        Dim Frm = FinestraConDati("Sezione30x50.txt")
+        Frm.MnuAstaNcresc.PerformClick()
+        Assert.True(EsisteBilAstaNcresc)
+        Assert.Equal(15, BilFS_1.Length)
+        Assert.All(BilFS_1, Sub(b) Assert.True(b.Y2 > 0 And b.X2 > 0))
+        Frm.MnuParBilNcresc.PerformClick()
+        Assert.Equal(6, Frm.SelezioneCmb.Items.Count)
+    End Sub
+
+End Class

@@ -1,0 +1,43 @@
+Imports System.Linq
+
+'Il programma tiene i dati in moduli condivisi: i test non corrono in parallelo
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Module Comune
+
+    Function PercorsoDati(NomeFile As String) As String
+        Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, NomeFile)
+    End Function
+
+    'La finestra principale con i dati di un file letto come da File > Apri file dati.
+    'Non va chiusa: la sua chiusura termina il processo (End).
+    Function FinestraConDati(NomeFile As String) As RC_NL.RC_NL
+        Dim Frm As New RC_NL.RC_NL
+        Frm.Show()
+        FileDati = PercorsoDati(NomeFile)
+        LeggiScriviDati(True)
+        Frm.AnnullaEsiste()
+        Frm.AggiornaMenu()
+        Return Frm
+    End Function
+
+    'Esegue Azione chiudendo i dialoghi modali (MsgBox, ShowDialog) che apre; ne restituisce i titoli
+    Function ChiudendoDialoghi(Azione As Action) As Collections.Generic.List(Of String)
+        Dim Titoli As New Collections.Generic.List(Of String)
+        Dim Aperti = Application.OpenForms.Cast(Of Form).ToList()
+        Dim T As New Timer With {.Interval = 300}
+        AddHandler T.Tick, Sub()
+                               For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                                   If Not Aperti.Contains(f) And f.Visible Then
+                                       Titoli.Add(f.Text)
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        T.Start()
+        Azione()
+        T.Stop()
+        Return Titoli
+    End Function
+
+End Module
