@@ -14,9 +14,7 @@ Public Class AnalisiTest
         Assert.True(DiagrSez.MomMax >= DiagrSez.MomSnerv)
         Dim M0 = DiagrSez.MomMax
 
-        Dim NomeFile = IO.Path.Combine(IO.Path.GetTempPath(), "rcnl_MCurv.out")
-        SalvaRisultati_MCurv(NomeFile, ParImpo, DiagrSez)
-        Dim Righe = IO.File.ReadAllLines(NomeFile)
+        Dim Righe = FileScritto(Frm.MnuSalvaRisultMomCurv, "_MCurv.out")
         Dim Inizio = Array.FindIndex(Righe, Function(r) r.StartsWith("Output:                 momento-curvatura"))
         Assert.Equal(DiagrSez.nMC + 1, Righe.Length - Inizio - 3)
         Assert.Equal(DiagrSez.Mom(DiagrSez.nMC), Val(Righe.Last().Substring(32, 16)), 2)
@@ -50,6 +48,9 @@ Public Class AnalisiTest
         Next
         'Con la compressione il momento cresce, fino a ni = 0,3 almeno
         Assert.True(BilMC_1(6).Y2 > BilMC_1(0).Y2)
+        Dim Righe = FileScritto(Frm.MnuSalvaBilNcresc, "_Ncresc.out")
+        Assert.Equal(17, Righe.Length)
+        Assert.Equal(FormatPlus("      ######.###      ######.###", 0.7, 0.7 * N0, "", "", "", "", "", ""), Righe(16).Substring(0, 32))
     End Sub
 
     <Fact>
@@ -66,6 +67,9 @@ Public Class AnalisiTest
         Frm.SelezioneCmb.SelectedIndex = 3
         Frm.DiagrammaChr.Refresh()
         Assert.Equal(BilMC_2(18, 3).X2 * 1000000 * Math.Sin(Math.PI / 2), Frm.DiagrammaChr.Series("ValU").Points(18).Y, 3)
+        Dim Righe = FileScritto(Frm.MnuSalvaDominio, "_dominio.out")
+        Assert.Equal(19 * (3 + 15 + 1), Righe.Length)
+        Assert.Equal("alfa =  90.00°", Righe(18 * 19))
     End Sub
 
     <Fact>
@@ -82,9 +86,7 @@ Public Class AnalisiTest
         Assert.InRange(F.Max(), 30.0, 50.0)
         Assert.True(DiagrAsta.Delta(DiagrAsta.nCopAsta) > DiagrAsta.Delta(iMax))
 
-        Dim NomeFile = IO.Path.Combine(IO.Path.GetTempPath(), "rcnl_FSpo.out")
-        SalvaRisultati_FSpo(NomeFile, ParImpo, DiagrAsta)
-        Assert.Contains(IO.File.ReadAllLines(NomeFile), Function(r) r.Contains(FormatPlus("######.###", DiagrAsta.Forza(iMax), "", "", "", "", "", "", "")))
+        Assert.Contains(FileScritto(Frm.MnuSalvaRisultForzaSpo, "_FSpo.out"), Function(r) r.Contains(FormatPlus("######.###", DiagrAsta.Forza(iMax), "", "", "", "", "", "", "")))
     End Sub
 
     <Fact>
@@ -96,6 +98,9 @@ Public Class AnalisiTest
         Assert.All(BilFS_1, Sub(b) Assert.True(b.Y2 > 0 And b.X2 > 0))
         Frm.MnuParBilNcresc.PerformClick()
         Assert.Equal(6, Frm.SelezioneCmb.Items.Count)
+        Dim Righe = FileScritto(Frm.MnuSalvaBilNcresc, "_Ncresc.out")
+        Assert.Contains("P1 Spo", Righe(0))
+        Assert.Contains(FormatPlus("######.###", BilFS_1(14).Y2, "", "", "", "", "", "", ""), Righe(16))
     End Sub
 
 End Class

@@ -11,17 +11,28 @@ Module Comune
 
     'La finestra principale con i dati di un file letto come da File > Apri file dati.
     'Non va chiusa: la sua chiusura termina il processo (End).
+    'Il file scritto da una voce File > Salva ..., accanto al file dati
+    Function FileScritto(Voce As ToolStripMenuItem, Suffisso As String) As String()
+        Dim NomeFile = PercorsoDati("Sezione30x50" & Suffisso)
+        IO.File.Delete(NomeFile)
+        ChiudendoDialoghi(Sub() Voce.PerformClick())
+        Return IO.File.ReadAllLines(NomeFile)
+    End Function
+
     Function FinestraConDati(NomeFile As String) As RC_NL.RC_NL
         Dim Frm As New RC_NL.RC_NL
         Frm.Show()
         FileDati = PercorsoDati(NomeFile)
+        FileOut_MCurv = ""
+        FileOut_FSpo = ""
         LeggiScriviDati(True)
         Frm.AnnullaEsiste()
         Frm.AggiornaMenu()
         Return Frm
     End Function
 
-    'Esegue Azione chiudendo i dialoghi modali (MsgBox, ShowDialog) che apre; ne restituisce i titoli
+    'Esegue Azione confermando (pulsante di default) i dialoghi modali che apre: MsgBox, ShowDialog,
+    'finestre di salvataggio col nome proposto. Ne restituisce i titoli
     Function ChiudendoDialoghi(Azione As Action) As Collections.Generic.List(Of String)
         Dim Titoli As New Collections.Generic.List(Of String)
         Dim Aperti = Application.OpenForms.Cast(Of Form).ToList()
@@ -30,7 +41,7 @@ Module Comune
                                For Each f In Application.OpenForms.Cast(Of Form).ToList()
                                    If Not Aperti.Contains(f) And f.Visible Then
                                        Titoli.Add(f.Text)
-                                       f.Close()
+                                       If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.Close()
                                    End If
                                Next
                            End Sub
