@@ -1,3 +1,5 @@
+Imports System.Linq
+
 Public Class GraficoTest
 
     <Fact>
@@ -16,6 +18,19 @@ Public Class GraficoTest
         Application.DoEvents()
         Assert.Equal("rigidezza bilatera / teorica", Frm.DiagrammaChr.ChartAreas(0).AxisY.Title)
         Assert.True(Frm.DiagrammaChr.Series("Mchi").Points(100).Y <= 1)
+    End Sub
+
+    <Fact>
+    Public Sub IlLegameDellAcciaioMostraLaCurvaDeiDatiAssegnati()
+        FinestraConDati("Sezione30x50.txt")
+        Dim Forms = Global.RC_NL.My.MyProject.Forms
+        Forms.AcciaioFrm.Show()
+        Dim Titoli = ChiudendoDialoghi(Sub() Forms.AcciaioFrm.VisualizzaBtn.PerformClick())
+        Assert.Equal({"Legame costitutivo dell'acciaio"}, Titoli)
+        Dim Punti = Forms.MostraLegameFrm.DiagrammaChr.Series("SigmaS").Points
+        Assert.Equal(480.0, Punti.Max(Function(p) p.Y), 3)
+        Assert.Equal(0.0, Punti(0).Y)
+        Forms.AcciaioFrm.Close()
     End Sub
 
 End Class
