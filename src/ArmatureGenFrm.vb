@@ -127,7 +127,7 @@ Public Class ArmatureGenFrm
     End Sub
 
     Private Sub EscBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EscBtn.Click
-        EliminaRighe(CoordinateDgv, TmpArm.nBarre)
+        If RigheDaEliminare Then EliminaRighe(CoordinateDgv, TmpArm.nBarre)
         RigheDaEliminare = False
 
         DatiModificati = False

@@ -94,7 +94,7 @@ Partial Class CalcestruzzoConfFrm
         Me.clsTesoCmb.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.clsTesoCmb.Enabled = False
         Me.clsTesoCmb.FormattingEnabled = True
-        Me.clsTesoCmb.Items.AddRange(New Object() {"Non resistente a trazione", "Resistente a trazione (lineare)", "Resistente a trazione (non lineare)"})
+        Me.clsTesoCmb.Items.AddRange(New Object() {"Non resistente a trazione", "Resistente a trazione (lineare)", "Resistente a trazione (non lineare)", "Resistente a trazione (lineare con softening)"})
         Me.clsTesoCmb.Location = New System.Drawing.Point(593, 40)
         Me.clsTesoCmb.Name = "clsTesoCmb"
         Me.clsTesoCmb.Size = New System.Drawing.Size(220, 21)

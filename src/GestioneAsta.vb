@@ -482,7 +482,7 @@ Module GestioneAsta
         ' Only the last pair of the bilinear curve, index nBil, is printed.
         riga1 = FormatPlus("    ########.###      ######.###    ########.###      ######.###",
                             pt.X1(pt.nBil), pt.Y1(pt.nBil), pt.X2(pt.nBil), pt.Y2(pt.nBil), "", "", "", "")
-        Select Case DiagrSez.StatoFin
+        Select Case DiagrFS.StatoFin
             Case 0
                 riga1 += "                       0=integro"
             Case 1

@@ -146,11 +146,11 @@ Module InpOut
         VirgPunt = Replace(s, ",", ".")
     End Function
 
-    Function Val_Null(ByVal V As Object) As String
+    Function Val_Null(ByVal V As Object) As Object
         If Val(VirgPunt(CStr(V))) = 0 Then
-            Val_Null = ""
+            Val_Null = Nothing
         Else
-            Val_Null = CStr(V)
+            Val_Null = Val(VirgPunt(CStr(V)))
         End If
     End Function
 

@@ -1278,8 +1278,8 @@ Module MomCurv
         ReDim Preserve DiagrMC_Beta.z(DiagrMC_Beta.nMC)
         ReDim Preserve DiagrMC_Beta.SigmaSmax(DiagrMC_Beta.nMC)
 
-        ' MomMax and ChiMmax are recomputed on the combined diagram; the other special points
-        ' are not derived here and are set to 0.
+        ' MomMax and ChiMmax are recomputed on the combined diagram, RigidTeo and StatoFin are
+        ' those of the diagram at section angle Beta; the other special points are set to 0.
         DiagrMC_Beta.MomMax = 0
         For iCurv = 0 To DiagrMC_Beta.nMC
             If (ParImpo.PassoChi > 0 And DiagrMC_Beta.Mom(iCurv) > DiagrMC_Beta.MomMax) _
@@ -1295,6 +1295,8 @@ Module MomCurv
         DiagrMC_Beta.ChiRottCls = 0
         DiagrMC_Beta.ChiUlt = 0
         DiagrMC_Beta.AlfaChiMax = 0
+        DiagrMC_Beta.RigidTeo = DiagrMC(nAngMezzo).RigidTeo
+        DiagrMC_Beta.StatoFin = DiagrMC(nAngMezzo).StatoFin
 
     End Sub
 

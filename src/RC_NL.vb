@@ -726,6 +726,7 @@ Public Class RC_NL
         Dim SezG1, SezG0 As SezioneGen
         Dim Bil As Bilatera
         Dim DiagrA As DiagrammaAsta
+        Dim Diagr As DiagrammaSezione
 
         NascondiImmagine()
 
@@ -780,6 +781,18 @@ Public Class RC_NL
         ReDim DiagrA.DeltaZ(0)
         ReDim DiagrA.LbEq(0)
 
+        ReDim Diagr.Curv(0)
+        ReDim Diagr.EpsG(0)
+        ReDim Diagr.Ntrov(0)
+        ReDim Diagr.Mom(0)
+        ReDim Diagr.MomX(0)
+        ReDim Diagr.MomY(0)
+        ReDim Diagr.Alfa(0)
+        ReDim Diagr.Beta(0)
+        ReDim Diagr.nIter(0)
+        ReDim Diagr.z(0)
+        ReDim Diagr.SigmaSmax(0)
+
         For pp = 0 To nPuntiNi
             'disegna l'avanzamento del calcolo: questo procedimento si e' rivelato necessario dopo aver aumentato il numero di termini
             StoCalcLbl.Text = "Sto calcolando ...    ni =" & PuntiNi(pp)
@@ -788,13 +801,13 @@ Public Class RC_NL
 
             NCorrente = PuntiNi(pp) * N
 
-            ' DiagrSez, the structure the section diagram view reads, is the work area here. After
-            ' the loop it holds the data of the last ni, and EsisteDiagrSezione is not changed.
-            MomCurv.MomCurvBilin(ParImpo, ParCalc.AlfaGradi, PuntiNi(pp), NCorrente, Cls, Acc, nQnod, Qnod, nIQnod, Iqnod, nQtrav, Qtrav, SezG0, SezG1, DiagrSez, BilMC_1(pp))
+            ' Diagr is local, a work area that MomCurvBilin refills each pass, so DiagrSez and the
+            ' section view are left untouched.
+            MomCurv.MomCurvBilin(ParImpo, ParCalc.AlfaGradi, PuntiNi(pp), NCorrente, Cls, Acc, nQnod, Qnod, nIQnod, Iqnod, nQtrav, Qtrav, SezG0, SezG1, Diagr, BilMC_1(pp))
 
             GestioneAsta.EseguiAsta(PassoChiAbs, ParImpo.InterrompiPerc, ParImpo.PercRiduzMmax, ParImpo.StopPerCrV, _
                 ParImpo.SegnalaRott, ParImpo.DyMin, ParImpo.Esatta, ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, ArmaturaR, _
-                ArmaturaG, Staffe, Acc, Cls, SezG1, nQtrav, Qtrav, NCorrente, ParCalc.AlfaGradi, DiagrSez, ParImpo.nConci, Asta, DiagrA)
+                ArmaturaG, Staffe, Acc, Cls, SezG1, nQtrav, Qtrav, NCorrente, ParCalc.AlfaGradi, Diagr, ParImpo.nConci, Asta, DiagrA)
 
             ' Fits the bilinear to this member's force-displacement curve. Only element nBil of
             ' the Bil arrays is kept, as the fit for this ni.
@@ -1614,6 +1627,7 @@ Public Class RC_NL
         End If
 
         MnuVisualizzaBil.Checked = ParImpo.Visualizza
+        MnuSegnalaRottAsta.Checked = ParImpo.SegnalaRott
 
         If Assegnato.Sezione Then
             MnuSezione.Text = "Sezione"

@@ -112,7 +112,7 @@ Public Class SezioneGenFrm
     End Sub
     Private Sub EscBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles EscBtn.Click
 
-        Call EliminaRighe(CoordinateDgv, TmpSez.nP)
+        If RigheDaEliminare Then Call EliminaRighe(CoordinateDgv, TmpSez.nP)
         RigheDaEliminare = False
 
         DatiModificati = False

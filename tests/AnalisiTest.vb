@@ -75,6 +75,7 @@ Public Class AnalisiTest
     <Fact>
     Public Sub AnalizzaAstaDaUnaCurvaCheSaleEPoiScende()
         Dim Frm = FinestraConDati("Sezione30x50.txt")
+        Frm.MnuEseguiMchi.PerformClick()
         Frm.MnuEseguiAsta.PerformClick()
         Assert.True(EsisteDiagrAsta)
         Assert.Equal(0, DiagrAsta.StatoFin)
@@ -86,13 +87,22 @@ Public Class AnalisiTest
         Assert.InRange(F.Max(), 30.0, 50.0)
         Assert.True(DiagrAsta.Delta(DiagrAsta.nCopAsta) > DiagrAsta.Delta(iMax))
 
-        Assert.Contains(FileScritto(Frm.MnuSalvaRisultForzaSpo, "_FSpo.out"), Function(r) r.Contains(FormatPlus("######.###", DiagrAsta.Forza(iMax), "", "", "", "", "", "", "")))
+        Dim Righe = FileScritto(Frm.MnuSalvaRisultForzaSpo, "_FSpo.out")
+        Assert.Contains(Righe, Function(r) r.Contains(FormatPlus("######.###", DiagrAsta.Forza(iMax), "", "", "", "", "", "", "")))
+        'Lo stato finale stampato e' quello dell'asta, non quello della sezione analizzata prima
+        Assert.EndsWith("0=integro", Righe(Array.FindIndex(Righe, Function(r) r.EndsWith("finale")) + 1))
     End Sub
 
     <Fact>
     Public Sub BilateraAstaPerNCrescenteAggiungeLeColonneDellAsta()
         Dim Frm = FinestraConDati("Sezione30x50.txt")
+        ParCalc.SforzoNormale = -500
+        Frm.MnuEseguiMchi.PerformClick()
+        Dim Sezione = DiagrSez
         Frm.MnuAstaNcresc.PerformClick()
+        'Il diagramma della sezione resta quello di N = -500
+        Assert.Equal(Sezione.MomMax, DiagrSez.MomMax)
+        Assert.Equal(Sezione.Mom, DiagrSez.Mom)
         Assert.True(EsisteBilAstaNcresc)
         Assert.Equal(15, BilFS_1.Length)
         Assert.All(BilFS_1, Sub(b) Assert.True(b.Y2 > 0 And b.X2 > 0))
@@ -101,6 +111,22 @@ Public Class AnalisiTest
         Dim Righe = FileScritto(Frm.MnuSalvaBilNcresc, "_Ncresc.out")
         Assert.Contains("P1 Spo", Righe(0))
         Assert.Contains(FormatPlus("######.###", BilFS_1(14).Y2, "", "", "", "", "", "", ""), Righe(16))
+    End Sub
+
+    <Fact>
+    Public Sub AnalisiConBetaHaLaRigidezzaTeoricaDellaSezioneInclinata()
+        Dim Frm = FinestraConDati("Sezione30x50.txt")
+        ParCalc.OperaConAlfa = False
+        ParCalc.BetaGradi = 30
+        'Un passo di curvatura piu' lungo: undici diagrammi, uno per angolo, restano brevi
+        ParImpo.PassoChi = 0.000001
+        Frm.MnuEseguiMchi.PerformClick()
+        Assert.True(EsisteDiagrSezione)
+        'Ec I / 10^6, con I = 300 500³ / 12 cos²30° + 500 300³ / 12 sin²30° = 2,625 10^9 mm^4
+        Assert.Equal(1.0, DiagrSez.RigidTeo / (Cls.Ec * 2625.0), 6)
+        Dim Righe = FileScritto(Frm.MnuSalvaRisultMomCurv, "_MCurv.out")
+        Dim Inizio = Array.FindIndex(Righe, Function(r) r.StartsWith("Output:                 momento-curvatura"))
+        Assert.InRange(Val(Righe(Inizio + 4).Substring(128)), 0.01, 1.0)
     End Sub
 
 End Class

@@ -33,7 +33,8 @@ Module Comune
 
     'Esegue Azione confermando (pulsante di default) i dialoghi modali che apre: MsgBox, ShowDialog,
     'finestre di salvataggio col nome proposto. Ne restituisce i titoli
-    Function ChiudendoDialoghi(Azione As Action) As Collections.Generic.List(Of String)
+    'o, con Annulla, annullandoli (pulsante di annullamento)
+    Function ChiudendoDialoghi(Azione As Action, Optional Annulla As Boolean = False) As Collections.Generic.List(Of String)
         Dim Titoli As New Collections.Generic.List(Of String)
         Dim Aperti = Application.OpenForms.Cast(Of Form).ToList()
         Dim T As New Timer With {.Interval = 300}
@@ -41,7 +42,13 @@ Module Comune
                                For Each f In Application.OpenForms.Cast(Of Form).ToList()
                                    If Not Aperti.Contains(f) And f.Visible Then
                                        Titoli.Add(f.Text)
-                                       If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.Close()
+                                       If Annulla And f.CancelButton IsNot Nothing Then
+                                           f.CancelButton.PerformClick()
+                                       ElseIf f.AcceptButton IsNot Nothing Then
+                                           f.AcceptButton.PerformClick()
+                                       Else
+                                           f.Close()
+                                       End If
                                    End If
                                Next
                            End Sub

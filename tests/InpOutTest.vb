@@ -65,9 +65,10 @@ Public Class InpOutTest
         Dim i = Array.IndexOf(Righe, "10 False 30 1E-07 0 True 0.8 True True")
         Righe(i) = "10 False 30 1E-07 0 True 0.8 False False"
         IO.File.WriteAllLines(IO.Path.Combine(IO.Path.GetTempPath(), "rcnl_flag.txt"), Righe)
-        FinestraConDati(IO.Path.Combine(IO.Path.GetTempPath(), "rcnl_flag.txt"))
+        Dim Frm = FinestraConDati(IO.Path.Combine(IO.Path.GetTempPath(), "rcnl_flag.txt"))
         Assert.False(ParImpo.StopPerCrV)
         Assert.False(ParImpo.SegnalaRott)
+        Assert.False(Frm.MnuSegnalaRottAsta.Checked)
         Assert.Equal(0.6F, ParImpo.ParYint)
 
         Righe(i) = "10 False 30 1E-07 0 True 0.8"
