@@ -24,11 +24,7 @@ Public Class AssegnaNFrm
         End If
     End Sub
 
-    Private Sub AlfaOpb_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlfaOpb.CheckedChanged
-        AttivaAngoli()
-    End Sub
-
-    Private Sub BetaOpb_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BetaOpb.CheckedChanged
+    Private Sub AlfaBetaOpb_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlfaOpb.CheckedChanged, BetaOpb.CheckedChanged
         AttivaAngoli()
     End Sub
 

@@ -147,11 +147,9 @@ Module InpOut
     End Function
 
     Function Val_Null(ByVal V As Object) As Object
-        If Val(VirgPunt(CStr(V))) = 0 Then
-            Val_Null = Nothing
-        Else
-            Val_Null = Val(VirgPunt(CStr(V)))
-        End If
+        Dim Valore As Double = Val(VirgPunt(CStr(V)))
+        If Valore = 0 Then Return Nothing
+        Return Valore
     End Function
 
 End Module

@@ -9,8 +9,6 @@ Module Comune
         Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, NomeFile)
     End Function
 
-    'La finestra principale con i dati di un file letto come da File > Apri file dati.
-    'Non va chiusa: la sua chiusura termina il processo (End).
     'Il file scritto da una voce File > Salva ..., accanto al file dati
     Function FileScritto(Voce As ToolStripMenuItem, Suffisso As String) As String()
         Dim NomeFile = PercorsoDati("Sezione30x50" & Suffisso)
@@ -19,6 +17,8 @@ Module Comune
         Return IO.File.ReadAllLines(NomeFile)
     End Function
 
+    'La finestra principale con i dati di un file letto come da File > Apri file dati.
+    'Non va chiusa: la sua chiusura termina il processo (End).
     Function FinestraConDati(NomeFile As String) As RC_NL.RC_NL
         Dim Frm As New RC_NL.RC_NL
         Frm.Show()
