@@ -53,9 +53,9 @@ Public Class ArmatureGenFrm
             For i = 1 To TmpArm.nBarre
                 ' Grid values are read back before the rows are removed, so edits survive a change
                 ' in the bar count; coordinates go from cm to mm, e.g. 12.5 cm becomes 125.
-                TmpArm.xB(i) = Val(CoordinateDgv.Rows(i - 1).Cells(1).Value) * 10
-                TmpArm.yB(i) = Val(CoordinateDgv.Rows(i - 1).Cells(2).Value) * 10
-                TmpArm.fi(i) = Val(CoordinateDgv.Rows(i - 1).Cells(3).Value)
+                TmpArm.xB(i) = Val(VirgPunt(CoordinateDgv.Rows(i - 1).Cells(1).Value)) * 10
+                TmpArm.yB(i) = Val(VirgPunt(CoordinateDgv.Rows(i - 1).Cells(2).Value)) * 10
+                TmpArm.fi(i) = Val(VirgPunt(CoordinateDgv.Rows(i - 1).Cells(3).Value))
                 TmpArm.A(i) = Math.PI * TmpArm.fi(i) ^ 2 / 4
             Next i
 
@@ -90,9 +90,9 @@ Public Class ArmatureGenFrm
         ' Every bar is checked before ArmaturaG is touched, so a negative diameter leaves the
         ' shared data unchanged.
         For i = 1 To TmpArm.nBarre
-            TmpArm.xB(i) = Val(CoordinateDgv.Rows(i - 1).Cells(1).Value) * 10
-            TmpArm.yB(i) = Val(CoordinateDgv.Rows(i - 1).Cells(2).Value) * 10
-            TmpArm.fi(i) = Val(CoordinateDgv.Rows(i - 1).Cells(3).Value)
+            TmpArm.xB(i) = Val(VirgPunt(CoordinateDgv.Rows(i - 1).Cells(1).Value)) * 10
+            TmpArm.yB(i) = Val(VirgPunt(CoordinateDgv.Rows(i - 1).Cells(2).Value)) * 10
+            TmpArm.fi(i) = Val(VirgPunt(CoordinateDgv.Rows(i - 1).Cells(3).Value))
             TmpArm.A(i) = Math.PI * TmpArm.fi(i) ^ 2 / 4
             If TmpArm.fi(i) < 0 Then
                 MsgBox("Attenzione: non è possibile indicare diametri minori di 0")
@@ -100,11 +100,11 @@ Public Class ArmatureGenFrm
             End If
         Next i
 
-        ArmaturaG.nBarre = TmpArm.nBarre
-        ReDim ArmaturaG.xB(ArmaturaG.nBarre)
-        ReDim ArmaturaG.yB(ArmaturaG.nBarre)
-        ReDim ArmaturaG.A(ArmaturaG.nBarre)
-        ReDim ArmaturaG.fi(ArmaturaG.nBarre)
+        Assegna(ArmaturaG.nBarre, TmpArm.nBarre, CambioDati)
+        ReDim Preserve ArmaturaG.xB(ArmaturaG.nBarre)
+        ReDim Preserve ArmaturaG.yB(ArmaturaG.nBarre)
+        ReDim Preserve ArmaturaG.A(ArmaturaG.nBarre)
+        ReDim Preserve ArmaturaG.fi(ArmaturaG.nBarre)
         For i = 1 To ArmaturaG.nBarre
             Assegna(ArmaturaG.xB(i), TmpArm.xB(i), CambioDati)
             Assegna(ArmaturaG.yB(i), TmpArm.yB(i), CambioDati)
@@ -139,9 +139,9 @@ Public Class ArmatureGenFrm
         Dim i As Int32
 
         For i = 1 To TmpArm.nBarre
-            TmpArm.xB(i) = Val(CoordinateDgv.Rows(i - 1).Cells(1).Value) * 10
-            TmpArm.yB(i) = Val(CoordinateDgv.Rows(i - 1).Cells(2).Value) * 10
-            TmpArm.fi(i) = Val(CoordinateDgv.Rows(i - 1).Cells(3).Value)
+            TmpArm.xB(i) = Val(VirgPunt(CoordinateDgv.Rows(i - 1).Cells(1).Value)) * 10
+            TmpArm.yB(i) = Val(VirgPunt(CoordinateDgv.Rows(i - 1).Cells(2).Value)) * 10
+            TmpArm.fi(i) = Val(VirgPunt(CoordinateDgv.Rows(i - 1).Cells(3).Value))
             TmpArm.A(i) = Math.PI * TmpArm.fi(i) ^ 2 / 4
         Next i
 

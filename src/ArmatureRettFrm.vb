@@ -17,12 +17,12 @@ Public Class ArmatureRettFrm
     Private Sub OkBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkBtn.Click
         Dim Ok As Boolean = False
         Dim DbSpiSup As Single = Val(VirgPunt(DbSpiSupTxt.Text))
-        Dim NbSup As Single = Int(VirgPunt(NbSupTxt.Text))
+        Dim NbSup As Single = Int(Val(VirgPunt(NbSupTxt.Text)))
         Dim DbSup As Single = Val(VirgPunt(DbSupTxt.Text))
-        Dim NbPar As Single = Int(VirgPunt(NbParTxt.Text))
+        Dim NbPar As Single = Int(Val(VirgPunt(NbParTxt.Text)))
         Dim DbPar As Single = Val(VirgPunt(DbParTxt.Text))
         Dim DbSpiInf As Single = Val(VirgPunt(DbSpiInfTxt.Text))
-        Dim NbInf As Single = Int(VirgPunt(NbInfTxt.Text))
+        Dim NbInf As Single = Int(Val(VirgPunt(NbInfTxt.Text)))
         Dim DbInf As Single = Val(VirgPunt(DbInfTxt.Text))
         ' Checked before any Assegna call, so a rejected entry leaves ArmaturaR unchanged and the
         ' dialog open.
@@ -60,12 +60,12 @@ Public Class ArmatureRettFrm
     Private Sub ViewBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewBtn.Click
         Dim Armatura As ArmaturaRettangolo
         Armatura.DbSpiSup = Val(VirgPunt(DbSpiSupTxt.Text))
-        Armatura.NbSup = Int(VirgPunt(NbSupTxt.Text))
+        Armatura.NbSup = Int(Val(VirgPunt(NbSupTxt.Text)))
         Armatura.DbSup = Val(VirgPunt(DbSupTxt.Text))
-        Armatura.NbPar = Int(VirgPunt(NbParTxt.Text))
+        Armatura.NbPar = Int(Val(VirgPunt(NbParTxt.Text)))
         Armatura.DbPar = Val(VirgPunt(DbParTxt.Text))
         Armatura.DbSpiInf = Val(VirgPunt(DbSpiInfTxt.Text))
-        Armatura.NbInf = Int(VirgPunt(NbInfTxt.Text))
+        Armatura.NbInf = Int(Val(VirgPunt(NbInfTxt.Text)))
         Armatura.DbInf = Val(VirgPunt(DbInfTxt.Text))
 
         PreparaSezAss("R", SezClsR, SezClsG, Copriferro, SezDaDisNC, SezDaDisC)

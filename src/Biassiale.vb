@@ -101,7 +101,7 @@ Module Biassiale
             ' Passing False clears the elements and counts but keeps DiagrMC(nAlfa), since every
             ' stored diagram is needed later for interpolation. This call must stay after
             ' MomentoCurvatura.
-            Call AzzeraAnalisi(AssAzzeraMC, nEleC, EleNC, nEleC, EleC, nEleS, EleS, SezC, SezNC, DiagrMC(nAlfa))
+            Call AzzeraAnalisi(AssAzzeraMC, nEleNC, EleNC, nEleC, EleC, nEleS, EleS, SezC, SezNC, DiagrMC(nAlfa))
 
         Next i
 
@@ -357,7 +357,7 @@ Module Biassiale
 
                 ' True also clears the diagram, since the next angle starts a fresh one.
                 Dim AssAzzeraMC As Boolean = True
-                Call AzzeraAnalisi(AssAzzeraMC, nEleC, EleNC, nEleC, EleC, nEleS, EleS, SezC, SezNC, DiagrMC)
+                Call AzzeraAnalisi(AssAzzeraMC, nEleNC, EleNC, nEleC, EleC, nEleS, EleS, SezC, SezNC, DiagrMC)
 
             Next AlfaDeg_MCBeta
 

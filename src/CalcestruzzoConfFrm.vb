@@ -159,9 +159,10 @@ Public Class CalcestruzzoConfFrm
         expn = Val(InpOut.VirgPunt(expnTxt.Text))
 
         'Controllo coerenza dati in ingresso
-        If fc = 0 Or eps0 = 0 Or epscu = 0 Or expn = 0 And Not expnTxt.Text = "non utilizzato" Then
+        If fc <= 0 Or eps0 <= 0 Or epscu <= 0 Or expn <= 0 And Not expnTxt.Text = "non utilizzato" Or eps50h <= 0 And eps50hTxt.Enabled Then
             ' And binds tighter than Or, so the "non utilizzato" exemption covers only expn. A
-            ' zero fc, eps0 or epscu is always rejected. eps50h is not checked and is stored as 0
+            ' zero or negative fc, eps0 or epscu is always rejected. eps50h is checked only where
+            ' the user can type it (Kent e Park, parameters not automatic), and is stored as 0
             ' when unused.
             MsgBox("Attenzione: indicare un valore maggiore di 0")
             Exit Sub
@@ -270,7 +271,7 @@ Public Class CalcestruzzoConfFrm
 
         If clsCompressoCmb.SelectedIndex = 1 Then
             eps50hTxt.Text = Utility.Arrotonda(tmpCls.C.Eps50h, 6) * 1000
-            eps50hTxt.Enabled = True
+            eps50hTxt.Enabled = Not AutoClsCkb.Checked
         Else
             ' The text "non utilizzato" is also compared literally in AttivaParametri and
             ' OkBtn_Click, so a change here must be repeated there. Val returns 0 for it, and the
@@ -281,7 +282,7 @@ Public Class CalcestruzzoConfFrm
 
         If clsCompressoCmb.SelectedIndex = 5 Then
             expnTxt.Text = Utility.Arrotonda(tmpCls.C.ExpN, 6)
-            expnTxt.Enabled = True
+            expnTxt.Enabled = Not AutoClsCkb.Checked
         Else
             expnTxt.Text = "non utilizzato"
             expnTxt.Enabled = False

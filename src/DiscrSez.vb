@@ -531,15 +531,21 @@ Module DiscrSez
         End If
 
         SezNC.Prop = DiscrSez.ProprSezGen(SezNC)
-        SezNC.yMin = CSng(Grafica.Min1(1, SezNC.nP, SezNC.yP))
-        SezNC.yMax = CSng(Grafica.Max1(1, SezNC.nP, SezNC.yP))
+        ' As in PreparaSezAss, limits are set only for a real polygon (nP = 0 when B or H is zero).
+        If SezNC.nP >= 3 Then
+            SezNC.yMin = CSng(Grafica.Min1(1, SezNC.nP, SezNC.yP))
+            SezNC.yMax = CSng(Grafica.Max1(1, SezNC.nP, SezNC.yP))
+        End If
 
         SezC = SezioneConfinata(Copriferro, SezNC)
         SezC.Prop = DiscrSez.ProprSezGen(SezC)
-        SezC.yMin = CSng(Grafica.Min1(1, SezC.nP, SezC.yP))
-        SezC.yMax = CSng(Grafica.Max1(1, SezC.nP, SezC.yP))
+        If SezC.nP >= 3 Then
+            SezC.yMin = CSng(Grafica.Min1(1, SezC.nP, SezC.yP))
+            SezC.yMax = CSng(Grafica.Max1(1, SezC.nP, SezC.yP))
+        End If
 
-        PreparaStrisce(DyMin, Esatta, SezNC, SezC, nEleC, EleC, nEleNC, EleNC)
+        ' An empty polygon has no vertex for SezToTria: it gives no strips.
+        If SezNC.nP >= 3 Then PreparaStrisce(DyMin, Esatta, SezNC, SezC, nEleC, EleC, nEleNC, EleNC)
 
     End Sub
 

@@ -211,7 +211,7 @@ Module GestioneAsta
             EleConcio(i).M(iCurv) = EleConcio(i).MCorr ' il momento corrente
             EleConcio(i).Chi(iCurv) = EleConcio(i).ChiCorr 'la Chi corrente
             If EleConcio(i).Chi(iCurv) > EleConcio(i).ChiMax Then
-                EleConcio(i).iChiMax = i
+                EleConcio(i).iChiMax = iCurv
                 EleConcio(i).ChiMax = EleConcio(i).ChiCorr
                 EleConcio(i).Mmax = EleConcio(i).MCorr
             End If

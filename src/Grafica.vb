@@ -46,7 +46,7 @@ Module Grafica
 
         Dim j As Integer
         Dim A1, A2 As Point
-        Dim PennaAss As New Pen(Color.Black)
+        Dim PennaAss As Pen = Pens.Black
 
         ' The axes pass through data point (0,0) and span only from the minimum to the maximum of
         ' the points.

@@ -69,8 +69,8 @@ Public Class ImmaginiFrm
         Dim OP As Point
         Dim A1, A2 As Point
         Dim Pen As Pen
-        Dim PenC As New Pen(Color.Red)
-        Dim PenCC As New Pen(Color.Green)
+        Dim PenC As Pen = Pens.Red
+        Dim PenCC As Pen = Pens.Green
 
 
         'Viene riidefinita la scalaLx e LY in modo che le coordinate estreme
@@ -139,7 +139,7 @@ Public Class ImmaginiFrm
         'disegno gli assi
 
         '-----------------
-        Pen = New Pen(Color.Black)
+        Pen = Pens.Black
         '--------------------
         ' disegna assi
         '--------------------

@@ -104,10 +104,10 @@ Module MomCurv
     ''' For every prefix 0..iSec, fits a bilinear with the same area under it as the curve.
     ''' Exactly two of ParYint, ParK2 and ParY2 must lie in [0,1]. ParYint in range selects the
     ''' anchor search; otherwise ParK2 is the second-branch slope and the first slope comes in
-    ''' closed form.
+    ''' closed form. Input that is not admissible gives nPun = 0 back to the caller.
     ''' </summary>
     Sub Bilineare_valori(ByVal ParYint As Single, ByVal ParK2 As Single, ByVal ParY2 As Single, _
-                        ByVal nPun As Integer, ByVal X() As Double, ByVal Y() As Double, _
+                        ByRef nPun As Integer, ByVal X() As Double, ByVal Y() As Double, _
                         ByRef X1() As Double, ByRef Y1() As Double, ByRef X2() As Double, ByRef Y2() As Double)
 
         Dim MomAreaMin, MomArea, MomAreaPrec As Double
@@ -563,7 +563,7 @@ Module MomCurv
             If EpsG2 < EpsGmin Then EpsG2 = EpsGmin
             If EpsG2 > EpsGmax Then EpsG2 = EpsGmax
             Call CalcolaMN(EpsG2, Chi, Cls, Acc, PropNC, nEleC, EleC, nEleNC, EleNC, nEleS, EleS, MomX, MomY, Ntrov2, SigmaAtt)
-            If (EpsG2 = EpsGmin Or EpsG2 = EpsGmax) And Abs(N - Ntrov) > 0.0001 Then
+            If (EpsG2 = EpsGmin Or EpsG2 = EpsGmax) And (N < Min(Ntrov2, Ntrov1) Or N > Max(Ntrov2, Ntrov1)) Then
                 EpsG = EpsG2
                 Ntrov = Ntrov2
                 SigmaSmax = SigmaAtt
@@ -1548,7 +1548,8 @@ Module MomCurv
             'snervamento dell'acciaio
             If DiagrMC.ChiSnerv = 1.0E+20 Then
                 For i = 0 To nEleS
-                    If Abs(EleS(i).SigCorr) = Acc.fy Then
+                    ' At or past fy: with hardening steel the stress goes beyond fy within one step.
+                    If Abs(EleS(i).SigCorr) >= Acc.fy Then
                         DiagrMC.ChiSnerv = DiagrMC.Curv(iC)
                         DiagrMC.MomSnerv = DiagrMC.Mom(iC)
                         Exit For

@@ -48,11 +48,12 @@ Public Class ParametriBilateraFrm
         End If
 
         ' Only values from 0 to 1 are counted, and the -1 set for a blank field never is, so
-        ' exactly two in-range values are required.
+        ' exactly two in-range values are required, and the third field must be blank.
         Dim Count As Int16 = 0
         If TmpParYint >= 0 And TmpParYint <= 1 Then Count += 1
         If TmpParK2 >= 0 And TmpParK2 <= 1 Then Count += 1
         If TmpParY2 >= 0 And TmpParY2 <= 1 Then Count += 1
+        If TmpParYint <> -1 And TmpParK2 <> -1 And TmpParY2 <> -1 Then Count = 0
 
         If Count <> 2 Then
             MsgBox("Attenzione: occorre assegnare due dei parametri")

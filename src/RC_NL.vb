@@ -56,9 +56,11 @@ Public Class RC_NL
         Loop
 
         If Continua Then
-            ' The new data set keeps this file name. Output dialogs derive their suggested names
-            ' from FileDati.
+            ' The new data set keeps this file name. Output names are cleared, so the dialogs
+            ' derive their suggested names from FileDati.
             FileDati = "Dati.txt"
+            FileOut_MCurv = ""
+            FileOut_FSpo = ""
             AssegnaValoriDefault()
             DatiDaSalvare = False
             AnnullaEsiste()
@@ -1033,7 +1035,7 @@ Public Class RC_NL
 
         ' The force or moment curve uses all nCopAsta points. The stiffness-ratio views use the
         ' nBil points of the fit, with x taken from DiagrAsta at the same index.
-        If SelezioneCmb.SelectedIndex = 0 Then
+        If SelezioneCmb.SelectedIndex = 0 Or SelezioneCmb.SelectedIndex = 2 Then
             nPun = DiagrAsta.nCopAsta
         Else
             nPun = Bil.nBil
@@ -1128,6 +1130,8 @@ Public Class RC_NL
 
         Call MomCurv.Bilineare(ParImpo.ParYint, ParImpo.ParK2, ParImpo.ParY2, DiagrSez.nMC, DiagrSez.Curv, DiagrSez.Mom, _
                DiagrSez.RigidTeo, DiagrSez.StatoFin, Bil.nBil, Bil.X1, Bil.Y1, Bil.X2, Bil.Y2, Bil.RappRig, Bil.StatoFin)
+        ' Stiffness ratios exist only up to nBil (the loading branch), as in the member's views.
+        If SelezioneCmb.SelectedIndex = 1 Then nPun = Bil.nBil
 
         DiagrammaChr.Series.Clear()
         DiagrammaChr.Series.Add("Mchi")
@@ -1530,7 +1534,7 @@ Public Class RC_NL
         LMaxx = Max1D(1, nPun, xPun)
         LMinY = Min1D(1, nPun, yPun)
         LMaxY = Max1D(1, nPun, yPun)
-        MiaMatita = New Pen(Drawing.Color.Black)
+        MiaMatita = Pens.Black
         xG0 = (LMaxx + LMinX) / 2
         yG0 = (LMaxY + LMinY) / 2
 

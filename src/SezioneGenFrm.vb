@@ -37,8 +37,8 @@ Public Class SezioneGenFrm
             For j = 1 To TmpSez.nP
                 ' The grid shows centimetres, but the arrays hold tenths of a centimetre: 25 cm is
                 ' stored as 250. Grid row j-1 holds vertex j.
-                TmpSez.xP(j) = Val(CoordinateDgv.Item(1, j - 1).Value) * 10
-                TmpSez.yP(j) = Val(CoordinateDgv.Item(2, j - 1).Value) * 10
+                TmpSez.xP(j) = Val(VirgPunt(CoordinateDgv.Item(1, j - 1).Value)) * 10
+                TmpSez.yP(j) = Val(VirgPunt(CoordinateDgv.Item(2, j - 1).Value)) * 10
             Next
             Call EliminaRighe(CoordinateDgv, TmpSez.nP)
             RigheDaEliminare = False
@@ -71,13 +71,13 @@ Public Class SezioneGenFrm
         VariazL = False
         VariazH = False
 
-        SezClsG.nP = TmpSez.nP
-        ReDim SezClsG.xP(TmpSez.nP)
-        ReDim SezClsG.yP(TmpSez.nP)
+        Call Assegna(SezClsG.nP, TmpSez.nP, Variaz)
+        ReDim Preserve SezClsG.xP(TmpSez.nP)
+        ReDim Preserve SezClsG.yP(TmpSez.nP)
 
         For j = 1 To TmpSez.nP
-            TmpSez.xP(j) = Val(CoordinateDgv.Item(1, j - 1).Value) * 10
-            TmpSez.yP(j) = Val(CoordinateDgv.Item(2, j - 1).Value) * 10
+            TmpSez.xP(j) = Val(VirgPunt(CoordinateDgv.Item(1, j - 1).Value)) * 10
+            TmpSez.yP(j) = Val(VirgPunt(CoordinateDgv.Item(2, j - 1).Value)) * 10
             Call Assegna(SezClsG.xP(j), TmpSez.xP(j), Variaz)
             Call Assegna(SezClsG.yP(j), TmpSez.yP(j), Variaz)
         Next
@@ -124,8 +124,8 @@ Public Class SezioneGenFrm
         Dim j As Integer
         'memorizza le coordinate nella maglia di appoggio
         For j = 1 To TmpSez.nP
-            TmpSez.xP(j) = Val(CoordinateDgv.Item(1, j - 1).Value) * 10
-            TmpSez.yP(j) = Val(CoordinateDgv.Item(2, j - 1).Value) * 10
+            TmpSez.xP(j) = Val(VirgPunt(CoordinateDgv.Item(1, j - 1).Value)) * 10
+            TmpSez.yP(j) = Val(VirgPunt(CoordinateDgv.Item(2, j - 1).Value)) * 10
         Next
         ' The preview works on the temporary section and the drawing copies, so SezAssC changes
         ' only on Ok.

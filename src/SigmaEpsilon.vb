@@ -57,7 +57,7 @@ Module SigmaEpsilon
                         MsgBox("I rapporti volumetrico e meccanico di staffe sono stati aggiornati in automatico", MsgBoxStyle.OkOnly, "RC_NL - " & ChiChiama)
                     End If
                 ElseIf Modificato Then
-                    MsgBox("I rapporti di staffe ed i parametri relativi al calcestruzzo confinato sono stati aggiornati in automatico", MsgBoxStyle.OkOnly, "RC_NL - " & ChiChiama)
+                    MsgBox("I parametri relativi al calcestruzzo confinato sono stati aggiornati in automatico", MsgBoxStyle.OkOnly, "RC_NL - " & ChiChiama)
                 End If
             Else
                 If Modif Then
@@ -590,8 +590,8 @@ Module SigmaEpsilon
                     SigmaS_Scarico = Acc.Es * (Eps - (EleS.EpsMin + Acc.EpsY))
                 End If
 
-                If Math.Abs(SigmaS_Scarico) > Math.Abs(Acc.fy - (Eps - Acc.EpsY) * Acc.Eincr) Then
-                    SigmaS_Scarico = System.Math.Sign(SigmaS_Scarico) * (Acc.fy - (Eps - Acc.EpsY) * Acc.Eincr)
+                If Math.Abs(SigmaS_Scarico) > Math.Abs(Acc.fy + (Math.Abs(Eps) - Acc.EpsY) * Acc.Eincr) Then
+                    SigmaS_Scarico = System.Math.Sign(SigmaS_Scarico) * (Acc.fy + (Math.Abs(Eps) - Acc.EpsY) * Acc.Eincr)
                 End If
 
             Case 2

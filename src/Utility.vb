@@ -136,6 +136,8 @@ Module Utility
         NumFormat = IntSup & DDec1 & SDec1 & CRIS & DecInf
     End Function
     Private Function CalcEsponente(ByRef V As Double, ByRef NumInt As Integer) As Short
+        ' Zero has no decade (its Log is minus infinity): it keeps exponent 0 and prints as E+00.
+        If V = 0 Then Exit Function
         If Math.Sign(V) <> -1 Then
             ' The small offset keeps exact powers of ten, such as 1000, from landing one decade
             ' low.

@@ -18,10 +18,22 @@ Public Class AnalisiTest
         Dim Inizio = Array.FindIndex(Righe, Function(r) r.StartsWith("Output:                 momento-curvatura"))
         Assert.Equal(DiagrSez.nMC + 1, Righe.Length - Inizio - 3)
         Assert.Equal(DiagrSez.Mom(DiagrSez.nMC), Val(Righe.Last().Substring(32, 16)), 2)
+        'Tre parametri della bilatera entro 0-1: nessuna bilatera, ma nessun NaN nel file
+        ParImpo.ParY2 = 0.5
+        Righe = FileScritto(Frm.MnuSalvaRisultMomCurv, "_MCurv.out")
+        Assert.DoesNotContain(Righe, Function(r) r.Contains("NaN"))
 
         ParCalc.SforzoNormale = -500
         Frm.MnuEseguiMchi.PerformClick()
         Assert.True(DiagrSez.MomMax > M0)
+
+        'Acciaio incrudente: la tensione supera fy, lo snervamento e' registrato lo stesso
+        ParCalc.SforzoNormale = 0
+        Acc.ModAcc = 1
+        Acc.fu = 540
+        Acc.Eincr = 1000
+        Frm.MnuEseguiMchi.PerformClick()
+        Assert.InRange(DiagrSez.MomSnerv, 0.85 * Stima, 1.15 * Stima)
     End Sub
 
     <Fact>
@@ -91,6 +103,14 @@ Public Class AnalisiTest
         Assert.Contains(Righe, Function(r) r.Contains(FormatPlus("######.###", DiagrAsta.Forza(iMax), "", "", "", "", "", "", "")))
         'Lo stato finale stampato e' quello dell'asta, non quello della sezione analizzata prima
         Assert.EndsWith("0=integro", Righe(Array.FindIndex(Righe, Function(r) r.EndsWith("finale")) + 1))
+
+        'Con N = -500 la rotazione si ferma negli ultimi passi: il momento-rotazione ha tutti i punti lo stesso
+        ParCalc.SforzoNormale = -500
+        Frm.MnuEseguiAsta.PerformClick()
+        Frm.MnuDiagrFSasta.PerformClick()
+        Frm.SelezioneCmb.SelectedIndex = 2
+        Frm.DiagrammaChr.Refresh()
+        Assert.Equal(DiagrAsta.nCopAsta + 1, Frm.DiagrammaChr.Series("Spost").Points.Count)
     End Sub
 
     <Fact>

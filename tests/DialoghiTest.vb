@@ -76,7 +76,48 @@ Public Class DialoghiTest
     End Sub
 
     <Fact>
-    Public Sub AnnullaDelleSezioniGenericheTieneIDati()
+    Public Sub ArmatureRettangolariLeggonoZeroDaUnNumeroDiBarreNonNumerico()
+        FinestraConDati("Sezione30x50.txt")
+        Dim Frm = Global.RC_NL.My.MyProject.Forms.ArmatureRettFrm
+        Frm.Show()
+        Frm.NbSupTxt.Text = "due"
+        Frm.OkBtn.PerformClick()
+        Assert.Equal(0, ArmaturaR.NbSup)
+        Assert.True(DatiModificati)
+    End Sub
+
+    <Fact>
+    Public Sub KentEParkConfinatoChiedeEps50h()
+        FinestraConDati("Sezione30x50.txt")
+        Cls.ModClsCom = 1
+        GestClsConf.AutoClsC = False
+        Dim Frm = Global.RC_NL.My.MyProject.Forms.CalcestruzzoConfFrm
+        Frm.Show()
+        Frm.eps50hTxt.Text = ""
+        Assert.Single(ChiudendoDialoghi(Sub() Frm.OkBtn.PerformClick()))
+        Assert.True(Frm.Visible)
+        Frm.eps50hTxt.Text = "1,5"
+        Frm.OkBtn.PerformClick()
+        Assert.Equal(0.0015F, Cls.C.Eps50h)
+    End Sub
+
+    <Fact>
+    Public Sub ParametriBilateraVoglionoDueParametriSoltanto()
+        FinestraConDati("Sezione30x50.txt")
+        Dim Frm As New ParametriBilateraFrm
+        Frm.Show()
+        Frm.ParY2Txt.Text = "5"
+        Assert.Single(ChiudendoDialoghi(Sub() Frm.OkBtn.PerformClick()))
+        Assert.Equal(-1.0F, ParImpo.ParY2)
+        Frm.ParY2Txt.Text = ""
+        Frm.ParK2Txt.Text = "0,1"
+        Frm.OkBtn.PerformClick()
+        Assert.Equal(0.1F, ParImpo.ParK2)
+        Assert.True(DatiDaSalvare)
+    End Sub
+
+    'La sezione 30x50 come sezione generica, con tre barre
+    Private Function FinestraConSezioneGenerica() As RC_NL.RC_NL
         Dim Frm = FinestraConDati("Sezione30x50.txt")
         ParImpo.TipoSez = "G"
         SezClsG.nP = 4
@@ -87,11 +128,36 @@ Public Class DialoghiTest
         ArmaturaG.yB = {0, 40, 40, 40}
         ArmaturaG.fi = {0, 16, 16, 16}
         ArmaturaG.A = {0, 201.06F, 201.06F, 201.06F}
+        Return Frm
+    End Function
+
+    <Fact>
+    Public Sub AnnullaDelleSezioniGenericheTieneIDati()
+        Dim Frm = FinestraConSezioneGenerica()
         Assert.Equal({"Sezione generica"}, ChiudendoDialoghi(Sub() Frm.MnuSezione.PerformClick(), Annulla:=True))
         Assert.Equal({"Armature per sezione generica"}, ChiudendoDialoghi(Sub() Frm.MnuArmaturaLongitudinale.PerformClick(), Annulla:=True))
         Assert.Equal(4, SezClsG.nP)
         Assert.Equal(3, ArmaturaG.nBarre)
         Assert.False(DatiModificati)
+    End Sub
+
+    <Fact>
+    Public Sub OkDelleSezioniGenericheSegnaSoloLeModifiche()
+        FinestraConSezioneGenerica()
+        Dim Forms = Global.RC_NL.My.MyProject.Forms
+        Forms.SezioneGenFrm.Show()
+        Assert.Empty(ChiudendoDialoghi(Sub() Forms.SezioneGenFrm.OkBtn.PerformClick()))
+        Assert.False(DatiModificati)
+        Forms.SezioneGenFrm.Show()
+        Forms.SezioneGenFrm.CoordinateDgv.Item(2, 3).Value = "0"
+        ChiudendoDialoghi(Sub() Forms.SezioneGenFrm.OkBtn.PerformClick())
+        Assert.True(DatiModificati)
+        Assert.Equal(0.0F, SezClsG.yP(4))
+
+        Forms.ArmatureGenFrm.Show()
+        Forms.ArmatureGenFrm.CoordinateDgv.Item(1, 0).Value = "4,5"
+        Forms.ArmatureGenFrm.OkBtn.PerformClick()
+        Assert.Equal(45.0F, ArmaturaG.xB(1))
     End Sub
 
 End Class

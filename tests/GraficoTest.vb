@@ -18,6 +18,16 @@ Public Class GraficoTest
         Application.DoEvents()
         Assert.Equal("rigidezza bilatera / teorica", Frm.DiagrammaChr.ChartAreas(0).AxisY.Title)
         Assert.True(Frm.DiagrammaChr.Series("Mchi").Points(100).Y <= 1)
+
+        'Carico-scarico: le rigidezze sono del solo tratto di carico, 20 passi fino a PassoCiclo
+        ParImpo.ModScarico = 1
+        ParImpo.PassoCiclo = 0.00002
+        ParImpo.PassoChi = 0.000001
+        Frm.MnuEseguiMchi.PerformClick()
+        Frm.MnuDiagrMCsez.PerformClick()
+        Frm.SelezioneCmb.SelectedIndex = 1
+        Frm.DiagrammaChr.Refresh()
+        Assert.Equal(21, Frm.DiagrammaChr.Series("Mchi").Points.Count)
     End Sub
 
     <Fact>

@@ -86,6 +86,7 @@ Public Class InpOutTest
         Assert.Equal("alfa =  45.00°", FormatPlus("alfa = ###.##°", 45, "", "", "", "", "", "", ""))
         Assert.Equal("     12.346  -0.001235", FormatPlus("    ###.###  ##.######", 12.3456, -0.00123456, "", "", "", "", "", ""))
         Assert.Equal("  x 1.50E+03 y", FormatPlus("  x #.##^^^^ y", 1500, "", "", "", "", "", "", ""))
+        Assert.Equal("  x 0.00E+00 y", FormatPlus("  x #.##^^^^ y", 0, "", "", "", "", "", "", ""))
         Assert.Equal("Rigidezza bilatera / teorica =++++++", FormatPlus("Rigidezza bilatera / teorica =##.###", 123.4, "", "", "", "", "", "", ""))
         Assert.Equal("    7    -8", FormatPlus("    #    ##", 7, -8, 9, "", "", "", "", ""))
     End Sub
