@@ -1393,13 +1393,13 @@ Module MomCurv
         nPunMaxDiagr = 100000
         Call MomentoCurvatura_RedimMChi(nPunMaxDiagr, DiagrMC)
 
-        DiagrMC.ChiSnerv = 1.0E+20
-        DiagrMC.ChiRottCls = 1.0E+20
+        DiagrMC.ChiSnerv = Infinito
+        DiagrMC.ChiRottCls = Infinito
 
         If PassoChi > 0 Then
-            DiagrMC.MomMax = -1.0E+20
+            DiagrMC.MomMax = -Infinito
         Else
-            DiagrMC.MomMax = 1.0E+20
+            DiagrMC.MomMax = Infinito
         End If
 
         DiagrMC.ChiMmax = 0
@@ -1546,7 +1546,7 @@ Module MomCurv
             End If
 
             'snervamento dell'acciaio
-            If DiagrMC.ChiSnerv = 1.0E+20 Then
+            If DiagrMC.ChiSnerv = Infinito Then
                 For i = 0 To nEleS
                     ' At or past fy: with hardening steel the stress goes beyond fy within one step.
                     If Abs(EleS(i).SigCorr) >= Acc.fy Then
@@ -1558,7 +1558,7 @@ Module MomCurv
             End If
 
             'inizio dello schiacciamento del calcestruzzo non confinato
-            If DiagrMC.ChiRottCls = 1.0E+20 Then
+            If DiagrMC.ChiRottCls = Infinito Then
                 For i = 0 To nEleNC
                     ' ResC strictly between 0 and 1 marks a strip that has started to crush
                     ' but still reacts.
@@ -1883,7 +1883,7 @@ Module MomCurv
         Call AggiungiRiga(Txt, "            1/mm             kNm            1/mm             kNm            1/mm             kNm          finale")
 
         ' 1e20 is the "not reached" marker set by MomentoCurvatura.
-        If DiagrMC.ChiSnerv = 1.0E+20 Then
+        If DiagrMC.ChiSnerv = Infinito Then
             s = "           -----           -----"
         Else
             s = FormatPlus("    ########.###      ######.###", (DiagrMC.ChiSnerv * 1000000), DiagrMC.MomSnerv, "", "", "", "", "", "")
@@ -1891,7 +1891,7 @@ Module MomCurv
 
         s = s & FormatPlus("    ########.###      ######.###", (DiagrMC.ChiMmax * 1000000), DiagrMC.MomMax, "", "", "", "", "", "")
 
-        If DiagrMC.ChiRottCls = 1.0E+20 Then
+        If DiagrMC.ChiRottCls = Infinito Then
             s = s & "           -----           -----"
         Else
             s = s & FormatPlus("    ########.###      ######.###", (DiagrMC.ChiRottCls * 1000000), DiagrMC.MomRottCls, "", "", "", "", "", "")
