@@ -377,7 +377,7 @@ Module MomCurv
                     EpsInf1 = EpsInfAtt
                     EpsSup1 = EpsSupAtt
                 End If
-            Loop Until Abs(N - NtrovAtt) < 0.001 Or Abs(EpsInf2 - EpsInf1) < 0.00000000001
+            Loop Until Abs(N - NtrovAtt) < 0.001 Or Abs(EpsInf2 - EpsInf1) < ErrEps
             ChiMax = ChiAtt
             MxM = MomX
             MyM = MomY
@@ -406,7 +406,7 @@ Module MomCurv
                     EpsInfC1 = EpsInfCAtt
                     EpsSupC1 = EpsSupCAtt
                 End If
-            Loop Until Abs(N - NtrovAtt) < 0.001 Or Abs(EpsInfC2 - EpsInfC1) < 0.00000000001
+            Loop Until Abs(N - NtrovAtt) < 0.001 Or Abs(EpsInfC2 - EpsInfC1) < ErrEps
             ChiMax = ChiAtt
             MxM = MomX
             MyM = MomY
@@ -498,7 +498,7 @@ Module MomCurv
             Else
                 h1 = EpsGAtt
             End If
-        Loop Until Abs(N - NtrovBis) < 0.0001 Or Abs(h1 - h2) < 0.00000000001 Or nIter = 1000
+        Loop Until Abs(N - NtrovBis) < ErrN Or Abs(h1 - h2) < ErrEps Or nIter = nIterMax
 
         EpsG = EpsGAtt
         Ntrov = NtrovBis
@@ -533,7 +533,7 @@ Module MomCurv
         nIter = nIter + 1
 
         ' The early return keeps EpsG as given and leaves SigmaSmax unchanged.
-        If Abs(N - Ntrov1) < 0.0001 Then
+        If Abs(N - Ntrov1) < ErrN Then
             Ntrov = Ntrov1
             Exit Sub
         End If
@@ -585,7 +585,7 @@ Module MomCurv
                 EpsG1 = EpsGAtt
                 Ntrov1 = Ntrov
             End If
-        Loop Until Abs(N - Ntrov) < 0.0001 Or Abs(EpsG2 - EpsG1) < 0.00000000001 Or nIter = 1000
+        Loop Until Abs(N - Ntrov) < ErrN Or Abs(EpsG2 - EpsG1) < ErrEps Or nIter = nIterMax
 
         EpsG = EpsGAtt
         SigmaSmax = SigmaAtt
@@ -1675,7 +1675,7 @@ Module MomCurv
         End If
         ' Falls back to the marching search when bisection ended 0.0001 kN or more from N, as
         ' after CalcolaM returned at the compression limit.
-        If Not Condizione Or Abs(Ntrov - N) >= 0.0001 Then
+        If Not Condizione Or Abs(Ntrov - N) >= ErrN Then
             EpsG = EpsGSalvato
             ' Clamps the fallback start point into the admissible band; with the order above,
             ' EpsGmax is the lower bound and EpsGmin the upper one.
