@@ -2082,7 +2082,7 @@ Module MomCurv
         Call AggiungiRiga(TxtOut, "'    Tensione di snervamento")
         Call AggiungiRiga(TxtOut, "    " & Str(Acc.fy))
         Call AggiungiRiga(TxtOut, "'    Tensione ultima")
-        If Acc.ModAcc = 0 Then
+        If Acc.ModAcc = ElPlast Then
             Call AggiungiRiga(TxtOut, "    non usato")
         Else
             Call AggiungiRiga(TxtOut, "    " & Str(Acc.fu))
@@ -2090,7 +2090,7 @@ Module MomCurv
         Call AggiungiRiga(TxtOut, "'    Modulo elastico")
         Call AggiungiRiga(TxtOut, "    " & Str(Acc.Es))
         Call AggiungiRiga(TxtOut, "'    Modulo elastico incrudente")
-        If Acc.ModAcc <> 1 Then
+        If Acc.ModAcc <> ElIncrud Then
             Call AggiungiRiga(TxtOut, "    non usato")
         Else
             Call AggiungiRiga(TxtOut, "    " & Str(Acc.Eincr))
@@ -2100,7 +2100,7 @@ Module MomCurv
         Call AggiungiRiga(TxtOut, "'    Deformazione ultima")
         Call AggiungiRiga(TxtOut, "    " & Str(Acc.EpsSU))
         Call AggiungiRiga(TxtOut, "'    Deformazione di incrudimento, ovvero alla fine del tratto plastico")
-        If Acc.ModAcc <> 2 Then
+        If Acc.ModAcc <> Priestley Then
             Call AggiungiRiga(TxtOut, "    non usato")
         Else
             Call AggiungiRiga(TxtOut, "    " & Str(Acc.EpsH))
