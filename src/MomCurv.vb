@@ -62,24 +62,24 @@ Module MomCurv
                         ByRef nPunCons As Integer, ByRef Xp() As Double, ByRef Yp() As Double)
 
         Dim ii, jj As Integer
-        Dim ChiAssolutaP, MomAssolutoP As Double
+        Dim ChiAssolutaP, ChiAssolutaMax As Double
         Dim Segno As Single
 
         If X(1) > X(0) Then Segno = 1 Else Segno = -1
 
-        MomAssolutoP = 0
+        ChiAssolutaMax = 0
         jj = 0
         nPunCons = nPun
         For ii = 1 To nPun
             ChiAssolutaP = X(ii) * Segno
-            ' MomAssolutoP holds the largest signed curvature so far, and jj its index.
-            If ChiAssolutaP > MomAssolutoP Then
-                MomAssolutoP = ChiAssolutaP
+            ' ChiAssolutaMax holds the largest signed curvature so far, and jj its index.
+            If ChiAssolutaP > ChiAssolutaMax Then
+                ChiAssolutaMax = ChiAssolutaP
                 jj = ii
             End If
             ' A drop below 90% of that curvature marks a reversal; e.g. curvatures 0, 1, 2, 3,
             ' 2.5 stop at index 3 because 2.5 < 2.7.
-            If ChiAssolutaP < 0.9 * MomAssolutoP Then
+            If ChiAssolutaP < 0.9 * ChiAssolutaMax Then
                 nPunCons = jj
                 Exit For
             End If
@@ -87,7 +87,7 @@ Module MomCurv
 
         ' A smaller final drop (0, 1, 2, 3, 2.8) leaves nPunCons = nPun; this cuts it back to
         ' the peak index as well.
-        If X(nPunCons) * Segno < MomAssolutoP Then
+        If X(nPunCons) * Segno < ChiAssolutaMax Then
             nPunCons = jj
         End If
 
@@ -110,7 +110,7 @@ Module MomCurv
                         ByRef nPun As Integer, ByVal X() As Double, ByVal Y() As Double, _
                         ByRef X1() As Double, ByRef Y1() As Double, ByRef X2() As Double, ByRef Y2() As Double)
 
-        Dim MomAreaMin, MomArea, MomAreaPrec As Double
+        Dim MomAreaBilPrec, MomArea, MomAreaBil As Double
         Dim iSec, ii As Integer
         Dim r, Kult As Double
         Dim ParOK As Short = 0
@@ -147,7 +147,7 @@ Module MomCurv
 
             If ParYint >= 0 And ParYint <= 1 Then
 
-                MomAreaMin = 0
+                MomAreaBilPrec = 0
                 ' Walks the curve points until the bilinear built through point ii reaches the
                 ' curve's area, then interpolates the anchor (ChiAtt, MomAtt) between ii-1 and
                 ' ii.
@@ -166,13 +166,13 @@ Module MomCurv
                     End If
                     ' Bilinear area: the triangle under the first branch plus the trapezoid
                     ' under the second.
-                    MomAreaPrec = X1(iSec) * Y1(iSec) / 2 + (Y1(iSec) + Y2(iSec)) * (X2(iSec) - X1(iSec)) / 2
-                    If MomAreaPrec >= MomArea And MomAreaMin < MomArea Then
-                        ChiAtt = ValInterpol(MomAreaMin, X(ii - 1), MomAreaPrec, X(ii), MomArea)
-                        MomAtt = ValInterpol(MomAreaMin, Y(ii - 1), MomAreaPrec, Y(ii), MomArea)
+                    MomAreaBil = X1(iSec) * Y1(iSec) / 2 + (Y1(iSec) + Y2(iSec)) * (X2(iSec) - X1(iSec)) / 2
+                    If MomAreaBil >= MomArea And MomAreaBilPrec < MomArea Then
+                        ChiAtt = ValInterpol(MomAreaBilPrec, X(ii - 1), MomAreaBil, X(ii), MomArea)
+                        MomAtt = ValInterpol(MomAreaBilPrec, Y(ii - 1), MomAreaBil, Y(ii), MomArea)
                         Exit For
                     End If
-                    MomAreaMin = MomAreaPrec
+                    MomAreaBilPrec = MomAreaBil
                 Next
 
                 ' If no ii crossed the area, ChiAtt and MomAtt keep their values from the
