@@ -1133,12 +1133,12 @@ Module MomCurv
                              ByVal ArmaturaR As Definizioni.ArmaturaRettangolo, ByVal ArmaturaG As Definizioni.ArmaturaGenerica, _
                              ByVal Acc As Definizioni.Acciaio, ByVal Cls As Definizioni.Calcestruzzo, ByRef DiagrMC_Beta As Definizioni.DiagrammaSezione)
 
-        Dim iAngChi As Integer, iCurv As Integer, iCurvMin As Integer, nAngMezzo As Integer
+        Dim iAngChi As Integer, iCurv As Integer, iCurvMax As Integer, nAngMezzo As Integer
         Dim BetaRad As Double
         Dim DiagrMC() As Definizioni.DiagrammaSezione
         Dim TmpCurv(), TmpEpsG(), TmpNtrov(), TmpMom(), TmpMomX(), TmpMomY(), TmpAlfa(), TmpBeta(), TmpnIter(), Tmpz(), TmpSigmaSmax() As Object
-        Dim Curv() As Single
-        Dim nIter1 As Integer, nIter2 As Integer
+        Dim AlfaGradi() As Single
+        Dim iTmp As Integer, nTmp As Integer
         Dim BetaPasso As Single
         Dim Esatta As Boolean
         Dim SezCls As Definizioni.SezioneGen, Sez As Definizioni.SezioneGen
@@ -1150,13 +1150,13 @@ Module MomCurv
 
         ReDim EleC(0), EleNC(0), EleS(0)
 
-        ReDim DiagrMC(0), Curv(0)
+        ReDim DiagrMC(0), AlfaGradi(0)
 
         BetaPasso = ParImpo.BiassPassoAng
         ' Example: BiAssDeltaAng = 10 and BiassPassoAng = 2 give nAngMezzo = 5, so 11 angles
         ' from Beta - 10 to Beta + 10.
         nAngMezzo = Int((ParImpo.BiAssDeltaAng / BetaPasso) + 0.5)
-        ReDim DiagrMC(2 * nAngMezzo), Curv(2 * nAngMezzo)
+        ReDim DiagrMC(2 * nAngMezzo), AlfaGradi(2 * nAngMezzo)
         ReDim DiagrMC(iAngChi).Curv(iAngChi)
         ReDim DiagrMC(iAngChi).EpsG(iAngChi)
         ReDim DiagrMC(iAngChi).Ntrov(iAngChi)
@@ -1171,7 +1171,7 @@ Module MomCurv
 
         BetaRad = Beta * PI / 180
 
-        iCurvMin = 0
+        iCurvMax = 0
 
         For iAngChi = 0 To 2 * nAngMezzo
             DiagrMC(iAngChi).nMC = 0
@@ -1188,22 +1188,22 @@ Module MomCurv
             ReDim DiagrMC(iAngChi).z(0)
             ReDim DiagrMC(iAngChi).SigmaSmax(0)
 
-            ' Curv here holds section angles in degrees, not curvatures.
-            Curv(iAngChi) = Beta + (iAngChi - nAngMezzo) * BetaPasso
-            Call DiscrSez.PreparaGeometria(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, ArmaturaR, ArmaturaG, Curv(iAngChi), _
+            ' AlfaGradi holds the section angle of each diagram, in degrees.
+            AlfaGradi(iAngChi) = Beta + (iAngChi - nAngMezzo) * BetaPasso
+            Call DiscrSez.PreparaGeometria(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, ArmaturaR, ArmaturaG, AlfaGradi(iAngChi), _
                                            ParImpo.DyMin, ParImpo.Esatta, SezCls, Sez, nEleNC, EleNC, nEleC, EleC, nEleS, EleS)
 
-            Call MomentoCurvatura(ParImpo.PassoChi, ParImpo.ModScarico, ParImpo.PassoCiclo, ParImpo.InterrompiPerc, ParImpo.PercRiduzMmax, SforzoNormale, Curv(iAngChi), Cls, Acc, Sez, SezCls, nEleC, EleC, nEleNC, EleNC, nEleS, EleS, DiagrMC(iAngChi))
-            ' iCurvMin takes the largest nMC over all angles; the gather below skips diagrams
+            Call MomentoCurvatura(ParImpo.PassoChi, ParImpo.ModScarico, ParImpo.PassoCiclo, ParImpo.InterrompiPerc, ParImpo.PercRiduzMmax, SforzoNormale, AlfaGradi(iAngChi), Cls, Acc, Sez, SezCls, nEleC, EleC, nEleNC, EleNC, nEleS, EleS, DiagrMC(iAngChi))
+            ' iCurvMax takes the largest nMC over all angles; the gather below skips diagrams
             ' that end earlier.
-            iCurvMin = Max(iCurvMin, DiagrMC(iAngChi).nMC)
+            iCurvMax = Max(iCurvMax, DiagrMC(iAngChi).nMC)
         Next
 
         ReDim TmpCurv(2 * nAngMezzo), TmpEpsG(2 * nAngMezzo), TmpNtrov(2 * nAngMezzo), TmpMom(2 * nAngMezzo)
         ReDim TmpMomX(2 * nAngMezzo), TmpMomY(2 * nAngMezzo), TmpAlfa(2 * nAngMezzo), TmpBeta(2 * nAngMezzo)
         ReDim TmpnIter(2 * nAngMezzo), Tmpz(2 * nAngMezzo), TmpSigmaSmax(2 * nAngMezzo)
 
-        DiagrMC_Beta.nMC = iCurvMin
+        DiagrMC_Beta.nMC = iCurvMax
         DiagrMC_Beta.Nass = SforzoNormale
         ReDim DiagrMC_Beta.Curv(DiagrMC_Beta.nMC)
         ReDim DiagrMC_Beta.EpsG(DiagrMC_Beta.nMC)
@@ -1217,48 +1217,48 @@ Module MomCurv
         ReDim DiagrMC_Beta.z(DiagrMC_Beta.nMC)
         ReDim DiagrMC_Beta.SigmaSmax(DiagrMC_Beta.nMC)
 
-        For iCurv = 0 To iCurvMin
-            nIter1 = -1
-            ' Collects, in angle order, index iCurv of every diagram long enough; nIter1 ends
+        For iCurv = 0 To iCurvMax
+            iTmp = -1
+            ' Collects, in angle order, index iCurv of every diagram long enough; iTmp ends
             ' at the last filled slot.
             For iAngChi = 0 To 2 * nAngMezzo
                 If DiagrMC(iAngChi).nMC >= iCurv Then
-                    nIter1 = nIter1 + 1
-                    TmpCurv(nIter1) = DiagrMC(iAngChi).Curv(iCurv)
-                    TmpEpsG(nIter1) = DiagrMC(iAngChi).EpsG(iCurv)
-                    TmpNtrov(nIter1) = DiagrMC(iAngChi).Ntrov(iCurv)
-                    TmpMom(nIter1) = DiagrMC(iAngChi).Mom(iCurv)
-                    TmpMomX(nIter1) = DiagrMC(iAngChi).MomX(iCurv)
-                    TmpMomY(nIter1) = DiagrMC(iAngChi).MomY(iCurv)
-                    TmpAlfa(nIter1) = DiagrMC(iAngChi).Alfa(iCurv)
-                    TmpBeta(nIter1) = DiagrMC(iAngChi).Beta(iCurv)
-                    TmpnIter(nIter1) = DiagrMC(iAngChi).nIter(iCurv)
-                    Tmpz(nIter1) = DiagrMC(iAngChi).z(iCurv)
-                    TmpSigmaSmax(nIter1) = DiagrMC(iAngChi).SigmaSmax(iCurv)
+                    iTmp = iTmp + 1
+                    TmpCurv(iTmp) = DiagrMC(iAngChi).Curv(iCurv)
+                    TmpEpsG(iTmp) = DiagrMC(iAngChi).EpsG(iCurv)
+                    TmpNtrov(iTmp) = DiagrMC(iAngChi).Ntrov(iCurv)
+                    TmpMom(iTmp) = DiagrMC(iAngChi).Mom(iCurv)
+                    TmpMomX(iTmp) = DiagrMC(iAngChi).MomX(iCurv)
+                    TmpMomY(iTmp) = DiagrMC(iAngChi).MomY(iCurv)
+                    TmpAlfa(iTmp) = DiagrMC(iAngChi).Alfa(iCurv)
+                    TmpBeta(iTmp) = DiagrMC(iAngChi).Beta(iCurv)
+                    TmpnIter(iTmp) = DiagrMC(iAngChi).nIter(iCurv)
+                    Tmpz(iTmp) = DiagrMC(iAngChi).z(iCurv)
+                    TmpSigmaSmax(iTmp) = DiagrMC(iAngChi).SigmaSmax(iCurv)
                 End If
             Next
 
-            nIter2 = nIter1
-            If nIter2 = -1 Then Stop
+            nTmp = iTmp
+            If nTmp = -1 Then Stop
             Esatta = False
-            For nIter1 = 1 To nIter2
+            For iTmp = 1 To nTmp
                 ' The Beta field holds the moment direction in radians. A sign change of its
                 ' offset from BetaRad between neighbouring angles brackets the wanted
                 ' direction, and equality counts.
-                If (TmpBeta(nIter1 - 1) - BetaRad) * (TmpBeta(nIter1) - BetaRad) <= 0 Then
+                If (TmpBeta(iTmp - 1) - BetaRad) * (TmpBeta(iTmp) - BetaRad) <= 0 Then
                     Esatta = True
                     DiagrMC_Beta.nMC = iCurv
-                    DiagrMC_Beta.Curv(iCurv) = ValInterpol(TmpBeta(nIter1 - 1), TmpCurv(nIter1 - 1), TmpBeta(nIter1), TmpCurv(nIter1), BetaRad)
-                    DiagrMC_Beta.EpsG(iCurv) = ValInterpol(TmpBeta(nIter1 - 1), TmpEpsG(nIter1 - 1), TmpBeta(nIter1), TmpEpsG(nIter1), BetaRad)
-                    DiagrMC_Beta.Ntrov(iCurv) = ValInterpol(TmpBeta(nIter1 - 1), TmpNtrov(nIter1 - 1), TmpBeta(nIter1), TmpNtrov(nIter1), BetaRad)
-                    DiagrMC_Beta.Mom(iCurv) = ValInterpol(TmpBeta(nIter1 - 1), TmpMom(nIter1 - 1), TmpBeta(nIter1), TmpMom(nIter1), BetaRad)
-                    DiagrMC_Beta.MomX(iCurv) = ValInterpol(TmpBeta(nIter1 - 1), TmpMomX(nIter1 - 1), TmpBeta(nIter1), TmpMomX(nIter1), BetaRad)
-                    DiagrMC_Beta.MomY(iCurv) = ValInterpol(TmpBeta(nIter1 - 1), TmpMomY(nIter1 - 1), TmpBeta(nIter1), TmpMomY(nIter1), BetaRad)
-                    DiagrMC_Beta.Alfa(iCurv) = ValInterpol(TmpBeta(nIter1 - 1), TmpAlfa(nIter1 - 1), TmpBeta(nIter1), TmpAlfa(nIter1), BetaRad)
-                    DiagrMC_Beta.Beta(iCurv) = ValInterpol(TmpBeta(nIter1 - 1), TmpBeta(nIter1 - 1), TmpBeta(nIter1), TmpBeta(nIter1), BetaRad)
-                    DiagrMC_Beta.nIter(iCurv) = ValInterpol(TmpBeta(nIter1 - 1), TmpnIter(nIter1 - 1), TmpBeta(nIter1), TmpnIter(nIter1), BetaRad)
-                    DiagrMC_Beta.z(iCurv) = ValInterpol(TmpBeta(nIter1 - 1), Tmpz(nIter1 - 1), TmpBeta(nIter1), Tmpz(nIter1), BetaRad)
-                    DiagrMC_Beta.SigmaSmax(iCurv) = ValInterpol(TmpBeta(nIter1 - 1), TmpSigmaSmax(nIter1 - 1), TmpBeta(nIter1), TmpSigmaSmax(nIter1), BetaRad)
+                    DiagrMC_Beta.Curv(iCurv) = ValInterpol(TmpBeta(iTmp - 1), TmpCurv(iTmp - 1), TmpBeta(iTmp), TmpCurv(iTmp), BetaRad)
+                    DiagrMC_Beta.EpsG(iCurv) = ValInterpol(TmpBeta(iTmp - 1), TmpEpsG(iTmp - 1), TmpBeta(iTmp), TmpEpsG(iTmp), BetaRad)
+                    DiagrMC_Beta.Ntrov(iCurv) = ValInterpol(TmpBeta(iTmp - 1), TmpNtrov(iTmp - 1), TmpBeta(iTmp), TmpNtrov(iTmp), BetaRad)
+                    DiagrMC_Beta.Mom(iCurv) = ValInterpol(TmpBeta(iTmp - 1), TmpMom(iTmp - 1), TmpBeta(iTmp), TmpMom(iTmp), BetaRad)
+                    DiagrMC_Beta.MomX(iCurv) = ValInterpol(TmpBeta(iTmp - 1), TmpMomX(iTmp - 1), TmpBeta(iTmp), TmpMomX(iTmp), BetaRad)
+                    DiagrMC_Beta.MomY(iCurv) = ValInterpol(TmpBeta(iTmp - 1), TmpMomY(iTmp - 1), TmpBeta(iTmp), TmpMomY(iTmp), BetaRad)
+                    DiagrMC_Beta.Alfa(iCurv) = ValInterpol(TmpBeta(iTmp - 1), TmpAlfa(iTmp - 1), TmpBeta(iTmp), TmpAlfa(iTmp), BetaRad)
+                    DiagrMC_Beta.Beta(iCurv) = ValInterpol(TmpBeta(iTmp - 1), TmpBeta(iTmp - 1), TmpBeta(iTmp), TmpBeta(iTmp), BetaRad)
+                    DiagrMC_Beta.nIter(iCurv) = ValInterpol(TmpBeta(iTmp - 1), TmpnIter(iTmp - 1), TmpBeta(iTmp), TmpnIter(iTmp), BetaRad)
+                    DiagrMC_Beta.z(iCurv) = ValInterpol(TmpBeta(iTmp - 1), Tmpz(iTmp - 1), TmpBeta(iTmp), Tmpz(iTmp), BetaRad)
+                    DiagrMC_Beta.SigmaSmax(iCurv) = ValInterpol(TmpBeta(iTmp - 1), TmpSigmaSmax(iTmp - 1), TmpBeta(iTmp), TmpSigmaSmax(iTmp), BetaRad)
                     Exit For
                 End If
             Next
