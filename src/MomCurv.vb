@@ -1382,7 +1382,7 @@ Module MomCurv
         Dim N1 As Double
         Dim Vol, SezRotta As Boolean
         Dim PassoVariabile As Boolean
-        Dim sLimite, NomeFilePasso As String
+        Dim sCartella, NomeFilePasso As String
         Dim ChiRott, MomRottCls As Double
 
         Beta = AlfaGradi * PI / 180
@@ -1472,18 +1472,18 @@ Module MomCurv
                 EpsG += PassoChi * (SezNC.Prop.yG - ySupNC)
             End If
 
-            sLimite = "E:\____prove\"
+            sCartella = "E:\____prove\"
 
             Vol = False
             If Vol Then
-                NomeFilePasso = sLimite & "MN-Passo" & Trim(Str(iC)) & ".txt"
+                NomeFilePasso = sCartella & "MN-Passo" & Trim(Str(iC)) & ".txt"
                 Call LimitiEpsG(SezNC, SezC, ySupS, yInfS, Chi, Cls, Acc, EpsGmax, EpsGmin, EpsG0NC, EpsGUNC)
                 Call SalvaMN_diChi(NomeFilePasso, Chi, EpsGmin, EpsGmax, 5000, Cls, Acc, SezNC.Prop, nEleC, EleC, nEleNC, EleNC, nEleS, EleS)
             End If
 
             Vol = False
             If Vol Then
-                NomeFilePasso = sLimite & "Passo" & Trim(Str(iC)) & ".txt"
+                NomeFilePasso = sCartella & "Passo" & Trim(Str(iC)) & ".txt"
             Else
                 NomeFilePasso = ""
             End If
