@@ -1653,19 +1653,19 @@ Module MomCurv
                 ByRef EpsG As Single, ByRef MomX As Single, ByRef MomY As Single, _
                 ByRef Ntrov As Double, ByRef SigmaSmax As Single, ByRef nIter As Short, ByRef StatoFinPasso As Short)
 
-        Dim EpsGmax, EpsGmin, EpsGUNC, EpsG0NC, EpsGSalvato As Double
+        Dim EpsGmin, EpsGmax, EpsGUNC, EpsG0NC, EpsGSalvato As Double
         Dim Condizione, AccRotto As Boolean
 
         StatoFinPasso = 0
-        ' LimitiEpsG returns the tension-side bound first, so here EpsGmin receives the upper
-        ' (tension) limit and EpsGmax the lower (compression) limit. The positional calls to
+        ' LimitiEpsG returns the tension-side bound first, so here EpsGmax receives the upper
+        ' (tension) limit and EpsGmin the lower (compression) limit. The positional calls to
         ' CalcolaM and CalcolaMdaEpsG, and the clamps below, rely on this order.
-        Call LimitiEpsG(SezNC, SezC, ySupS, yInfS, Curv, Cls, Acc, EpsGmin, EpsGmax, EpsG0NC, EpsGUNC)
+        Call LimitiEpsG(SezNC, SezC, ySupS, yInfS, Curv, Cls, Acc, EpsGmax, EpsGmin, EpsG0NC, EpsGUNC)
         EpsGSalvato = EpsG
 
         Condizione = True
         If Condizione Then
-            Call CalcolaM(N, Curv, EpsGmin, EpsGmax, EpsG0NC, EpsGUNC, Cls, Acc, SezNC.Prop, nEleC, EleC, nEleNC, EleNC, nEleS, EleS, EpsG, MomX, MomY, Ntrov, SigmaSmax, nIter, AccRotto)
+            Call CalcolaM(N, Curv, EpsGmax, EpsGmin, EpsG0NC, EpsGUNC, Cls, Acc, SezNC.Prop, nEleC, EleC, nEleNC, EleNC, nEleS, EleS, EpsG, MomX, MomY, Ntrov, SigmaSmax, nIter, AccRotto)
             ' A force beyond the tension limit counts as steel failure, and the step returns
             ' before MemoSigEps, so nothing is committed.
             If AccRotto Then
@@ -1678,10 +1678,10 @@ Module MomCurv
         If Not Condizione Or Abs(Ntrov - N) >= ErrN Then
             EpsG = EpsGSalvato
             ' Clamps the fallback start point into the admissible band; with the order above,
-            ' EpsGmax is the lower bound and EpsGmin the upper one.
-            If EpsG < EpsGmax Then EpsG = EpsGmax
-            If EpsG > EpsGmin Then EpsG = EpsGmin
-            Call CalcolaMdaEpsG(N, Curv, EpsGmin, EpsGmax, Cls, Acc, SezNC.Prop, nEleC, EleC, nEleNC, EleNC, nEleS, EleS, EpsG, MomX, MomY, Ntrov, SigmaSmax, nIter)
+            ' EpsGmin is the lower bound and EpsGmax the upper one.
+            If EpsG < EpsGmin Then EpsG = EpsGmin
+            If EpsG > EpsGmax Then EpsG = EpsGmax
+            Call CalcolaMdaEpsG(N, Curv, EpsGmax, EpsGmin, Cls, Acc, SezNC.Prop, nEleC, EleC, nEleNC, EleNC, nEleS, EleS, EpsG, MomX, MomY, Ntrov, SigmaSmax, nIter)
         End If
 
         ' With SegnalaErrore True the dialog is never shown, and the collapse check runs even
