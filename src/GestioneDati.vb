@@ -72,16 +72,16 @@ Module GestioneDati
             Assegnato.Cls = False
         End If
         ' Any tension law other than 0 needs fct.
-        If Cls.ModClsTra <> 0 And Cls.fct <= 0 Then
+        If Cls.ModClsTra <> NoResTraz And Cls.fct <= 0 Then
             Assegnato.Cls = False
         End If
         ' Compression laws 1 and 5 are the only ones that do without Ec.
-        If Cls.ModClsCom <> 1 And Cls.ModClsCom <> 5 And Cls.Ec <= 0 Then
+        If Cls.ModClsCom <> KentPark And Cls.ModClsCom <> ParRet And Cls.Ec <= 0 Then
             Assegnato.Cls = False
         End If
         ' Law 5 also needs the exponent, here for unconfined concrete and below for confined
         ' concrete.
-        If Cls.ModClsCom = 5 And Cls.NC.ExpN <= 0 Then
+        If Cls.ModClsCom = ParRet And Cls.NC.ExpN <= 0 Then
             Assegnato.Cls = False
         End If
 
@@ -95,13 +95,13 @@ Module GestioneDati
         End If
         ' Steel law 0 is the only one that does without fu. Law 1 also needs Eincr and law 2 needs
         ' EpsH.
-        If Acc.ModAcc <> 0 And Acc.fu <= 0 Then
+        If Acc.ModAcc <> ElPlast And Acc.fu <= 0 Then
             Assegnato.Acc = False
         End If
-        If Acc.ModAcc = 1 And Acc.Eincr <= 0 Then
+        If Acc.ModAcc = ElIncrud And Acc.Eincr <= 0 Then
             Assegnato.Acc = False
         End If
-        If Acc.ModAcc = 2 And Acc.EpsH <= 0 Then
+        If Acc.ModAcc = Priestley And Acc.EpsH <= 0 Then
             Assegnato.Acc = False
         End If
 
@@ -111,7 +111,7 @@ Module GestioneDati
         If Cls.C.fc = 0 Or Cls.C.EpsC0 = 0 Or Cls.C.EpsCU = 0 Then
             Assegnato.ClsConf = False
         End If
-        If Cls.ModClsCom = 5 And Cls.C.ExpN <= 0 Then
+        If Cls.ModClsCom = ParRet And Cls.C.ExpN <= 0 Then
             Assegnato.ClsConf = False
         End If
 
@@ -150,7 +150,7 @@ Module GestioneDati
             ' Both output file names are cleared whenever a new data file name is chosen here.
             FileOut_MCurv = ""
             FileOut_FSpo = ""
-            LeggiScriviDati(False)
+            LeggiScriviDati(Scrivi)
         End If
 
         ' Reached also when the dialog returns an empty name, in which case nothing was written.
@@ -493,17 +493,17 @@ Module GestioneDati
             ' Any other value is kept as read.
             Select Case Cls.ModClsCom
                 Case 0
-                    Cls.ModClsCom = 3
+                    Cls.ModClsCom = Sargin
                 Case 1
-                    Cls.ModClsCom = 5
+                    Cls.ModClsCom = ParRet
                 Case 2
-                    Cls.ModClsCom = 1
+                    Cls.ModClsCom = KentPark
                 Case 3
-                    Cls.ModClsCom = 0
+                    Cls.ModClsCom = Mander
                 Case 4
-                    Cls.ModClsCom = 4
+                    Cls.ModClsCom = EC2
                 Case 5
-                    Cls.ModClsCom = 2
+                    Cls.ModClsCom = SarginTeo
             End Select
         End If
 
@@ -513,7 +513,7 @@ Module GestioneDati
 
         LeggiScriviBoolean(Leggi, UsoBilatera, False, Primo)
         ' The old file stores a flag rather than a tension law, and it becomes law 1 or 0.
-        If UsoBilatera Then Cls.ModClsTra = 1 Else Cls.ModClsTra = 0
+        If UsoBilatera Then Cls.ModClsTra = ResTrazLin Else Cls.ModClsTra = NoResTraz
 
         ' The stored value is flipped after reading, so 0 and 1 swap. A 2 would become -1.
         LeggiScriviInteger(Leggi, ParImpo.ModScarico, False, Primo)
