@@ -1367,7 +1367,7 @@ Module GestioneDati
             AggiungiRiga(TxtOut, "' nome e versione programma")
             ' Right drops the first five characters, leaving " 3.0.f". Val stops at the second
             ' point, so the trailing ".f" does not change the number and VersDati becomes 3.
-            LetturaDalFile = "RC_NL 3.0.f"
+            LetturaDalFile = "RC_NL " & VersioneProgramma
             LeggiScriviString(Leggi, LetturaDalFile, False, Primo)
             VersDati = Val(VirgPunt(Right(LetturaDalFile, Len(LetturaDalFile) - 5)))
         End If
