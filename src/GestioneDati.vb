@@ -166,7 +166,7 @@ Module GestioneDati
     ''' </summary>
     Public Sub LeggiScrivi(ByVal Leggi As Boolean)
 
-        Dim Primo As Boolean
+        Dim FineDati As Boolean
         Dim i As Short
         Dim ElencoPar As String
 
@@ -178,7 +178,7 @@ Module GestioneDati
         ' Throughout, the first value after a header row passes False and each further value of
         ' the same group passes True. Keep that pattern when adding a value so the rows stay in
         ' line with their headers.
-        LeggiScriviString(Leggi, ParImpo.TipoSez, False, Primo)
+        LeggiScriviString(Leggi, ParImpo.TipoSez, False, FineDati)
         If Not Leggi Then
             ' The header text follows ModScarico and InterrompiPerc so that it lists exactly the
             ' values written just after it.
@@ -194,60 +194,60 @@ Module GestioneDati
             ElencoPar = ElencoPar & ", trascura rot.taglio, segnala rott."
             AggiungiRiga(TxtOut, ElencoPar)
         End If
-        LeggiScriviSingle(Leggi, ParImpo.DyMin, False, Primo)
-        LeggiScriviBoolean(Leggi, ParImpo.Esatta, True, Primo)
-        LeggiScriviInteger(Leggi, ParImpo.nConci, True, Primo)
-        LeggiScriviSingle(Leggi, ParImpo.PassoChi, True, Primo)
-        LeggiScriviSingle(Leggi, ParImpo.ModScarico, True, Primo)
+        LeggiScriviSingle(Leggi, ParImpo.DyMin, False, FineDati)
+        LeggiScriviBoolean(Leggi, ParImpo.Esatta, True, FineDati)
+        LeggiScriviInteger(Leggi, ParImpo.nConci, True, FineDati)
+        LeggiScriviSingle(Leggi, ParImpo.PassoChi, True, FineDati)
+        LeggiScriviSingle(Leggi, ParImpo.ModScarico, True, FineDati)
         ' PassoCiclo exists only when ModScarico is nonzero. On reading, that depends on the
         ' ModScarico just read, so the two must stay in this order; the same holds for
         ' InterrompiPerc and PercRiduzMmax.
         If ParImpo.ModScarico <> 0 Then
-            LeggiScriviSingle(Leggi, ParImpo.PassoCiclo, True, Primo)
+            LeggiScriviSingle(Leggi, ParImpo.PassoCiclo, True, FineDati)
         End If
-        LeggiScriviBoolean(Leggi, ParImpo.InterrompiPerc, True, Primo)
-        If ParImpo.InterrompiPerc = True Then LeggiScriviSingle(Leggi, ParImpo.PercRiduzMmax, True, Primo)
+        LeggiScriviBoolean(Leggi, ParImpo.InterrompiPerc, True, FineDati)
+        If ParImpo.InterrompiPerc = True Then LeggiScriviSingle(Leggi, ParImpo.PercRiduzMmax, True, FineDati)
         If Leggi Then
             'Se trova un valore booleano tratta il dato successivo come dato nuovo, altrimenti 
             'tratta i due dati come valori forniti da una versione più vecchia 
-            ElencoPar = PrelevaStringa(TxtInp, Primo)
+            ElencoPar = PrelevaStringa(TxtInp, FineDati)
             ' Steps back over the token just peeked, so the flag reads below, or the next group,
             ' see it again.
-            DecrementaRiga(TxtInp, 1, Primo)
+            DecrementaRiga(TxtInp, 1, FineDati)
             ' Older 3.0 files lack these two flags, and the next token there is the first number
             ' of the following group. Only the exact texts "True" and "False" count as flags;
             ' anything else makes both flags default to True without consuming a value.
             If ElencoPar = "True" Or ElencoPar = "False" Then
-                LeggiScriviBoolean(Leggi, ParImpo.StopPerCrV, True, Primo)
-                LeggiScriviBoolean(Leggi, ParImpo.SegnalaRott, True, Primo)
+                LeggiScriviBoolean(Leggi, ParImpo.StopPerCrV, True, FineDati)
+                LeggiScriviBoolean(Leggi, ParImpo.SegnalaRott, True, FineDati)
             Else
                 ParImpo.StopPerCrV = True
                 ParImpo.SegnalaRott = True
             End If
         Else
-            LeggiScriviBoolean(Leggi, ParImpo.StopPerCrV, True, Primo)
-            LeggiScriviBoolean(Leggi, ParImpo.SegnalaRott, True, Primo)
+            LeggiScriviBoolean(Leggi, ParImpo.StopPerCrV, True, FineDati)
+            LeggiScriviBoolean(Leggi, ParImpo.SegnalaRott, True, FineDati)
         End If
 
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' parametri bilatera: ParYint, ParK2, ParY2, Visualizza")
         End If
-        LeggiScriviSingle(Leggi, ParImpo.ParYint, False, Primo)
-        LeggiScriviSingle(Leggi, ParImpo.ParK2, True, Primo)
-        LeggiScriviSingle(Leggi, ParImpo.ParY2, True, Primo)
-        LeggiScriviBoolean(Leggi, ParImpo.Visualizza, True, Primo)
+        LeggiScriviSingle(Leggi, ParImpo.ParYint, False, FineDati)
+        LeggiScriviSingle(Leggi, ParImpo.ParK2, True, FineDati)
+        LeggiScriviSingle(Leggi, ParImpo.ParY2, True, FineDati)
+        LeggiScriviBoolean(Leggi, ParImpo.Visualizza, True, FineDati)
 
         If ParImpo.TipoSez = "R" Then
             If Not Leggi Then
                 AggiungiRiga(TxtOut, "' sezione di calcestruzzo rettangolare: b, h")
             End If
-            LeggiScriviSingle(Leggi, SezClsR.B, False, Primo)
-            LeggiScriviSingle(Leggi, SezClsR.H, True, Primo)
+            LeggiScriviSingle(Leggi, SezClsR.B, False, FineDati)
+            LeggiScriviSingle(Leggi, SezClsR.H, True, FineDati)
         Else
             If Not Leggi Then
                 AggiungiRiga(TxtOut, "' sezione di calcestruzzo generica: numero punti, x, y")
             End If
-            LeggiScriviInteger(Leggi, SezClsG.nP, False, Primo)
+            LeggiScriviInteger(Leggi, SezClsG.nP, False, FineDati)
             ' Arrays are resized only on reading, to nP + 1 entries, because the loop uses indices
             ' 1 to nP and leaves 0 unused. On writing they must already have that size. An nP of 0
             ' writes or reads no points.
@@ -257,15 +257,15 @@ Module GestioneDati
                 ReDim SezClsG.yP(SezClsG.nP)
             End If
             For i = 1 To SezClsG.nP
-                LeggiScriviSingle(Leggi, SezClsG.xP(i), False, Primo)
-                LeggiScriviSingle(Leggi, SezClsG.yP(i), True, Primo)
+                LeggiScriviSingle(Leggi, SezClsG.xP(i), False, FineDati)
+                LeggiScriviSingle(Leggi, SezClsG.yP(i), True, FineDati)
             Next i
         End If
 
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' sezione confinata: copriferro di calcolo")
         End If
-        LeggiScriviSingle(Leggi, Copriferro, False, Primo)
+        LeggiScriviSingle(Leggi, Copriferro, False, FineDati)
         ' PreparaSezAss is given TipoSez, the geometry and Copriferro. All of them are read above,
         ' so moving this call before the Copriferro read would pass the value held from earlier
         ' data.
@@ -278,20 +278,20 @@ Module GestioneDati
             If Not Leggi Then
                 AggiungiRiga(TxtOut, "' armatura per sezione rettangolare - superiori: diametro barre spigolo, numero e diametro barre aggiuntive")
             End If
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiSup, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.NbSup, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSup, True, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiSup, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbSup, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSup, True, FineDati)
             If Not Leggi Then
                 AggiungiRiga(TxtOut, "' armatura per sezione rettangolare - parete (per lato): numero e diametro barre parete")
             End If
-            LeggiScriviInteger(Leggi, ArmaturaR.NbPar, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbPar, True, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbPar, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbPar, True, FineDati)
             If Not Leggi Then
                 AggiungiRiga(TxtOut, "' armatura per sezione rettangolare - inferiori: diametro barre spigolo, numero e diametro barre aggiuntive")
             End If
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiInf, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.NbInf, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbInf, True, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiInf, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbInf, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbInf, True, FineDati)
             ' ArmRettToGen receives SezClsR and Copriferro as well as the bars, so it has to
             ' follow all three reads.
             If Leggi Then
@@ -302,7 +302,7 @@ Module GestioneDati
             If Not Leggi Then
                 AggiungiRiga(TxtOut, "' armatura per sezione generica: numero barre, x, y, diametro, Area")
             End If
-            LeggiScriviInteger(Leggi, ArmaturaG.nBarre, False, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaG.nBarre, False, FineDati)
             If Leggi Then
                 'Dimensiona gli array che conterranno i dati dele barre 
                 ReDim ArmaturaG.xB(ArmaturaG.nBarre)
@@ -311,12 +311,12 @@ Module GestioneDati
                 ReDim ArmaturaG.fi(ArmaturaG.nBarre)
             End If
             For i = 1 To ArmaturaG.nBarre
-                LeggiScriviSingle(Leggi, ArmaturaG.xB(i), False, Primo)
-                LeggiScriviSingle(Leggi, ArmaturaG.yB(i), True, Primo)
+                LeggiScriviSingle(Leggi, ArmaturaG.xB(i), False, FineDati)
+                LeggiScriviSingle(Leggi, ArmaturaG.yB(i), True, FineDati)
                 ' The 3.0 layout stores fi before A for each bar. The older readers store only A
                 ' and derive fi from it.
-                LeggiScriviSingle(Leggi, ArmaturaG.fi(i), True, Primo)
-                LeggiScriviSingle(Leggi, ArmaturaG.A(i), True, Primo)
+                LeggiScriviSingle(Leggi, ArmaturaG.fi(i), True, FineDati)
+                LeggiScriviSingle(Leggi, ArmaturaG.A(i), True, FineDati)
             Next i
             ' Runs once after the loop, when every bar of ArmaturaG has been read.
             If Leggi Then
@@ -328,38 +328,38 @@ Module GestioneDati
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' staffe: fi staffe, lungh staffe, passo staffe, alfa")
         End If
-        LeggiScriviSingle(Leggi, Staffe.FiStaffe, False, Primo)
-        LeggiScriviSingle(Leggi, Staffe.LungStaffe, True, Primo)
-        LeggiScriviSingle(Leggi, Staffe.s, True, Primo)
-        LeggiScriviSingle(Leggi, Staffe.Alfa, True, Primo)
+        LeggiScriviSingle(Leggi, Staffe.FiStaffe, False, FineDati)
+        LeggiScriviSingle(Leggi, Staffe.LungStaffe, True, FineDati)
+        LeggiScriviSingle(Leggi, Staffe.s, True, FineDati)
+        LeggiScriviSingle(Leggi, Staffe.Alfa, True, FineDati)
 
         'Legame costitutivo acciaio 
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' legame costitutivo acciaio")
         End If
-        LeggiScriviInteger(Leggi, Acc.ModAcc, False, Primo)
+        LeggiScriviInteger(Leggi, Acc.ModAcc, False, FineDati)
 
         'Calcestruzzo non confinato e acciaio automatico 
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' acciaio, per preparazione: calcolo automatico parametri")
         End If
-        LeggiScriviBoolean(Leggi, GestAcc.AutoAcc, False, Primo)
+        LeggiScriviBoolean(Leggi, GestAcc.AutoAcc, False, FineDati)
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' dati acciaio, per preparazione: resistenza da val sper, tipo acc, fym sper, fatt conf")
         End If
-        LeggiScriviBoolean(Leggi, GestAcc.AccDaValSper, False, Primo)
-        LeggiScriviInteger(Leggi, GestAcc.ClasseAccIndex, True, Primo)
-        LeggiScriviSingle(Leggi, GestAcc.fymSper, True, Primo)
-        LeggiScriviSingle(Leggi, GestAcc.FattConfAcc, True, Primo)
+        LeggiScriviBoolean(Leggi, GestAcc.AccDaValSper, False, FineDati)
+        LeggiScriviInteger(Leggi, GestAcc.ClasseAccIndex, True, FineDati)
+        LeggiScriviSingle(Leggi, GestAcc.fymSper, True, FineDati)
+        LeggiScriviSingle(Leggi, GestAcc.FattConfAcc, True, FineDati)
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' dati acciaio, parametri: fy, fu, Es, Eincr, epsSu, epsSh")
         End If
-        LeggiScriviSingle(Leggi, Acc.fy, False, Primo)
-        LeggiScriviSingle(Leggi, Acc.fu, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.Es, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.Eincr, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.EpsSU, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.EpsH, True, Primo)
+        LeggiScriviSingle(Leggi, Acc.fy, False, FineDati)
+        LeggiScriviSingle(Leggi, Acc.fu, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.Es, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.Eincr, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.EpsSU, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.EpsH, True, FineDati)
         ' EpsY is not stored in the file and is recomputed on each read, for example fy 450 and Es
         ' 200000 give 0.00225. An Es of zero gives no usable EpsY, and ControllaDati then marks
         ' the steel as not assigned.
@@ -371,24 +371,24 @@ Module GestioneDati
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' legame costitutivo calcestruzzo compresso, calcestruzzo teso")
         End If
-        LeggiScriviInteger(Leggi, Cls.ModClsCom, False, Primo)
-        LeggiScriviInteger(Leggi, Cls.ModClsTra, True, Primo)
+        LeggiScriviInteger(Leggi, Cls.ModClsCom, False, FineDati)
+        LeggiScriviInteger(Leggi, Cls.ModClsTra, True, FineDati)
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' calcestruzzo non confinato, per preparazione: calcolo automatico parametri")
         End If
-        LeggiScriviBoolean(Leggi, GestCls.AutoClsNC, False, Primo)
+        LeggiScriviBoolean(Leggi, GestCls.AutoClsNC, False, FineDati)
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' dati calcestruzzo non confinato, per preparazione: resistenza da val sper, classe cls, fcm sper, fatt conf")
         End If
-        LeggiScriviBoolean(Leggi, GestCls.ClsDaValSper, False, Primo)
-        LeggiScriviInteger(Leggi, GestCls.ClasseClsIndex, True, Primo)
-        LeggiScriviSingle(Leggi, GestCls.fcmSper, True, Primo)
-        LeggiScriviSingle(Leggi, GestCls.FattConfCls, True, Primo)
+        LeggiScriviBoolean(Leggi, GestCls.ClsDaValSper, False, FineDati)
+        LeggiScriviInteger(Leggi, GestCls.ClasseClsIndex, True, FineDati)
+        LeggiScriviSingle(Leggi, GestCls.fcmSper, True, FineDati)
+        LeggiScriviSingle(Leggi, GestCls.FattConfCls, True, FineDati)
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' dati calcestruzzo non dipendenti da confinamento, parametri: Ec, fct")
         End If
-        LeggiScriviSingle(Leggi, Cls.Ec, False, Primo)
-        LeggiScriviSingle(Leggi, Cls.fct, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.Ec, False, FineDati)
+        LeggiScriviSingle(Leggi, Cls.fct, True, FineDati)
         ' At this point only Ec and fct of the concrete data are freshly read. The unconfined
         ' values come next.
         If Leggi Then
@@ -398,15 +398,15 @@ Module GestioneDati
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' dati calcestruzzo non confinato, parametri: fc, epsC0, epsCu, exp n")
         End If
-        LeggiScriviSingle(Leggi, Cls.NC.fc, False, Primo)
-        LeggiScriviSingle(Leggi, Cls.NC.EpsC0, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.NC.EpsCU, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.NC.fc, False, FineDati)
+        LeggiScriviSingle(Leggi, Cls.NC.EpsC0, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.NC.EpsCU, True, FineDati)
         ' The file has no Eps50h for unconfined concrete, so it is zeroed on reading rather than
         ' kept from the previous data.
         If Leggi Then
             Cls.NC.Eps50h = 0
         End If
-        LeggiScriviSingle(Leggi, Cls.NC.ExpN, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.NC.ExpN, True, FineDati)
         If Leggi Then
             'Ricavo i dati non inseriti 
             DatiLegameRicavatiNC(Cls)
@@ -416,21 +416,21 @@ Module GestioneDati
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' dati calcestruzzo confinato, per preparazione: calcolo automatico rapporti, parametri")
         End If
-        LeggiScriviBoolean(Leggi, GestClsConf.AutoRappStaffe, False, Primo)
-        LeggiScriviBoolean(Leggi, GestClsConf.AutoClsC, True, Primo)
+        LeggiScriviBoolean(Leggi, GestClsConf.AutoRappStaffe, False, FineDati)
+        LeggiScriviBoolean(Leggi, GestClsConf.AutoClsC, True, FineDati)
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' confinamento, parametri: rho, alfa x omega")
         End If
-        LeggiScriviSingle(Leggi, GestClsConf.Rho, False, Primo)
-        LeggiScriviSingle(Leggi, GestClsConf.AlfaOmega, True, Primo)
+        LeggiScriviSingle(Leggi, GestClsConf.Rho, False, FineDati)
+        LeggiScriviSingle(Leggi, GestClsConf.AlfaOmega, True, FineDati)
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' dati calcestruzzo confinato, parametri: fc, epsC0, epsCu, eps50h, exp n")
         End If
-        LeggiScriviSingle(Leggi, Cls.C.fc, False, Primo)
-        LeggiScriviSingle(Leggi, Cls.C.EpsC0, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.C.EpsCU, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.C.Eps50h, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.C.ExpN, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.C.fc, False, FineDati)
+        LeggiScriviSingle(Leggi, Cls.C.EpsC0, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.C.EpsCU, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.C.Eps50h, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.C.ExpN, True, FineDati)
         If Leggi Then
             'Ricavo i dati non inseriti 
             DatiLegameRicavatiC(Cls)
@@ -450,19 +450,19 @@ Module GestioneDati
         End If
         ' fb belongs to Cls but is stored with the member data, and ControllaDati checks it
         ' together with Asta.
-        LeggiScriviSingle(Leggi, Asta.Lnetta, False, Primo)
-        LeggiScriviSingle(Leggi, Cls.fb, True, Primo)
-        LeggiScriviInteger(Leggi, Asta.CompInNodo, True, Primo)
-        LeggiScriviSingle(Leggi, Asta.Lnodo, True, Primo)
+        LeggiScriviSingle(Leggi, Asta.Lnetta, False, FineDati)
+        LeggiScriviSingle(Leggi, Cls.fb, True, FineDati)
+        LeggiScriviInteger(Leggi, Asta.CompInNodo, True, FineDati)
+        LeggiScriviSingle(Leggi, Asta.Lnodo, True, FineDati)
 
         'Sforzo e possibilita' di clacolare per varie alfa 
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' sforzo normale, opera con alfa, alfa (gradi), beta (gradi)")
         End If
-        LeggiScriviSingle(Leggi, ParCalc.SforzoNormale, False, Primo)
-        LeggiScriviBoolean(Leggi, ParCalc.OperaConAlfa, True, Primo)
-        LeggiScriviSingle(Leggi, ParCalc.AlfaGradi, True, Primo)
-        LeggiScriviSingle(Leggi, ParCalc.BetaGradi, True, Primo)
+        LeggiScriviSingle(Leggi, ParCalc.SforzoNormale, False, FineDati)
+        LeggiScriviBoolean(Leggi, ParCalc.OperaConAlfa, True, FineDati)
+        LeggiScriviSingle(Leggi, ParCalc.AlfaGradi, True, FineDati)
+        LeggiScriviSingle(Leggi, ParCalc.BetaGradi, True, FineDati)
 
     End Sub
 
@@ -472,7 +472,7 @@ Module GestioneDati
     ''' </summary>
     Public Sub LeggiScrivi_2_1(ByVal Leggi As Boolean)
 
-        Dim Primo As Boolean
+        Dim FineDati As Boolean
         Dim UsoBilatera As Boolean
         Dim i As Short
         Dim Eps50h As Single
@@ -482,10 +482,10 @@ Module GestioneDati
         'In ingresso non accetta correzioni
         If Not Leggi Then Stop
 
-        LeggiScriviString(Leggi, ParImpo.TipoSez, False, Primo)
+        LeggiScriviString(Leggi, ParImpo.TipoSez, False, FineDati)
 
         'Calcestruzzo non confinato e acciaio automatico 
-        LeggiScriviInteger(Leggi, Cls.ModClsCom, False, Primo)
+        LeggiScriviInteger(Leggi, Cls.ModClsCom, False, FineDati)
 
         'Rienumera i legami per compatibilita' con il nuovo 
         If Leggi Then
@@ -507,33 +507,33 @@ Module GestioneDati
             End Select
         End If
 
-        LeggiScriviInteger(Leggi, Acc.ModAcc, False, Primo)
-        LeggiScriviSingle(Leggi, ParImpo.DyMin, False, Primo)
-        LeggiScriviBoolean(Leggi, ParImpo.Esatta, True, Primo)
+        LeggiScriviInteger(Leggi, Acc.ModAcc, False, FineDati)
+        LeggiScriviSingle(Leggi, ParImpo.DyMin, False, FineDati)
+        LeggiScriviBoolean(Leggi, ParImpo.Esatta, True, FineDati)
 
-        LeggiScriviBoolean(Leggi, UsoBilatera, False, Primo)
+        LeggiScriviBoolean(Leggi, UsoBilatera, False, FineDati)
         ' The old file stores a flag rather than a tension law, and it becomes law 1 or 0.
         If UsoBilatera Then Cls.ModClsTra = ResTrazLin Else Cls.ModClsTra = NoResTraz
 
         ' The stored value is flipped after reading, so 0 and 1 swap. A 2 would become -1.
-        LeggiScriviInteger(Leggi, ParImpo.ModScarico, False, Primo)
+        LeggiScriviInteger(Leggi, ParImpo.ModScarico, False, FineDati)
         'Inverto la lettura perchè nelle versioni nuove è invertita 
         ParImpo.ModScarico = 1 - ParImpo.ModScarico
 
         If ParImpo.TipoSez = "R" Then
-            LeggiScriviSingle(Leggi, SezClsR.B, False, Primo)
-            LeggiScriviSingle(Leggi, SezClsR.H, True, Primo)
+            LeggiScriviSingle(Leggi, SezClsR.B, False, FineDati)
+            LeggiScriviSingle(Leggi, SezClsR.H, True, FineDati)
         Else
-            LeggiScriviInteger(Leggi, SezClsG.nP, False, Primo)
+            LeggiScriviInteger(Leggi, SezClsG.nP, False, FineDati)
             ReDim SezClsG.xP(SezClsG.nP)
             ReDim SezClsG.yP(SezClsG.nP)
             For i = 1 To SezClsG.nP
-                LeggiScriviSingle(Leggi, SezClsG.xP(i), False, Primo)
-                LeggiScriviSingle(Leggi, SezClsG.yP(i), True, Primo)
+                LeggiScriviSingle(Leggi, SezClsG.xP(i), False, FineDati)
+                LeggiScriviSingle(Leggi, SezClsG.yP(i), True, FineDati)
             Next i
         End If
 
-        LeggiScriviSingle(Leggi, Copriferro, False, Primo)
+        LeggiScriviSingle(Leggi, Copriferro, False, FineDati)
         'Ho letto e quindi so il copriferro: posso calcolare subito SezAssC
         If Leggi Then PreparaSezAss(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, SezAssNC, SezAssC)
 
@@ -541,18 +541,18 @@ Module GestioneDati
         If Leggi Then PreparaSezAss(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, SezAssNC, SezAssC)
 
         If ParImpo.TipoSez = "R" Then
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiSup, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.NbSup, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSup, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.NbPar, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbPar, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiInf, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.NbInf, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbInf, True, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiSup, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbSup, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSup, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbPar, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbPar, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiInf, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbInf, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbInf, True, FineDati)
             'Ricava l'armatura piu' generale e l'assegna all'oggetto globale 
             ArmRettToGen(ArmaturaR, SezClsR, Copriferro, ArmAss)
         Else
-            LeggiScriviInteger(Leggi, ArmaturaG.nBarre, False, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaG.nBarre, False, FineDati)
             ReDim ArmaturaG.xB(ArmaturaG.nBarre)
             ReDim ArmaturaG.yB(ArmaturaG.nBarre)
             ReDim ArmaturaG.A(ArmaturaG.nBarre)
@@ -560,9 +560,9 @@ Module GestioneDati
             ' Only the area is stored, so fi is derived as √(4A/π) and then passed to Arrotonda.
             ' For example, A = 3.14 gives about 2.0.
             For i = 1 To ArmaturaG.nBarre
-                LeggiScriviSingle(Leggi, ArmaturaG.xB(i), False, Primo)
-                LeggiScriviSingle(Leggi, ArmaturaG.yB(i), True, Primo)
-                LeggiScriviSingle(Leggi, ArmaturaG.A(i), True, Primo)
+                LeggiScriviSingle(Leggi, ArmaturaG.xB(i), False, FineDati)
+                LeggiScriviSingle(Leggi, ArmaturaG.yB(i), True, FineDati)
+                LeggiScriviSingle(Leggi, ArmaturaG.A(i), True, FineDati)
                 'Setta "fi" in modo coerente 
                 ArmaturaG.fi(i) = Arrotonda(Math.Pow(ArmaturaG.A(i) * 4 / Math.PI, 0.5), 2)
             Next i
@@ -570,33 +570,33 @@ Module GestioneDati
             DuplicaArmGen(ArmaturaG, ArmAss)
         End If
 
-        LeggiScriviSingle(Leggi, Staffe.Alfa, False, Primo)
-        LeggiScriviSingle(Leggi, GestClsConf.Rho, True, Primo)
+        LeggiScriviSingle(Leggi, Staffe.Alfa, False, FineDati)
+        LeggiScriviSingle(Leggi, GestClsConf.Rho, True, FineDati)
         ' Read into a local only. It serves as the fallback for Acc.EpsSU when that is zero.
-        LeggiScriviSingle(Leggi, Eps50h, True, Primo)
-        LeggiScriviSingle(Leggi, Staffe.s, True, Primo)
+        LeggiScriviSingle(Leggi, Eps50h, True, FineDati)
+        LeggiScriviSingle(Leggi, Staffe.s, True, FineDati)
 
         'Dati del calcestruzzo non confinato 
-        LeggiScriviSingle(Leggi, Cls.NC.fc, False, Primo)
-        LeggiScriviSingle(Leggi, Cls.fct, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.Ec, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.NC.EpsC0, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.NC.EpsCU, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.NC.ExpN, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.NC.fc, False, FineDati)
+        LeggiScriviSingle(Leggi, Cls.fct, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.Ec, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.NC.EpsC0, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.NC.EpsCU, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.NC.ExpN, True, FineDati)
 
         'Dati dell'acciaio 
-        LeggiScriviSingle(Leggi, Acc.Es, False, Primo)
-        LeggiScriviSingle(Leggi, Acc.fy, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.EpsSU, True, Primo)
+        LeggiScriviSingle(Leggi, Acc.Es, False, FineDati)
+        LeggiScriviSingle(Leggi, Acc.fy, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.EpsSU, True, FineDati)
         If Acc.EpsSU = 0 Then Acc.EpsSU = Eps50h
-        LeggiScriviSingle(Leggi, Acc.Eincr, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.fu, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.EpsH, True, Primo)
+        LeggiScriviSingle(Leggi, Acc.Eincr, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.fu, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.EpsH, True, FineDati)
         ' In this layout EpsY is taken from the file rather than recomputed from fy and Es.
-        LeggiScriviSingle(Leggi, Acc.EpsY, True, Primo)
+        LeggiScriviSingle(Leggi, Acc.EpsY, True, FineDati)
 
         'Sforzo normale presente 
-        LeggiScriviSingle(Leggi, ParCalc.SforzoNormale, False, Primo)
+        LeggiScriviSingle(Leggi, ParCalc.SforzoNormale, False, FineDati)
 
     End Sub
 
@@ -616,35 +616,35 @@ Module GestioneDati
         If Not Leggi Then Stop
 
         '"' tipo sezione"
-        Dim Primo As Boolean
-        LeggiScriviString(Leggi, ParImpo.TipoSez, False, Primo)
-        LeggiScriviInteger(Leggi, Cls.ModClsCom, False, Primo)
-        LeggiScriviInteger(Leggi, Cls.ModClsTra, True, Primo)
-        LeggiScriviInteger(Leggi, Acc.ModAcc, True, Primo)
+        Dim FineDati As Boolean
+        LeggiScriviString(Leggi, ParImpo.TipoSez, False, FineDati)
+        LeggiScriviInteger(Leggi, Cls.ModClsCom, False, FineDati)
+        LeggiScriviInteger(Leggi, Cls.ModClsTra, True, FineDati)
+        LeggiScriviInteger(Leggi, Acc.ModAcc, True, FineDati)
 
-        LeggiScriviSingle(Leggi, ParImpo.DyMin, False, Primo)
-        LeggiScriviBoolean(Leggi, ParImpo.Esatta, True, Primo)
+        LeggiScriviSingle(Leggi, ParImpo.DyMin, False, FineDati)
+        LeggiScriviBoolean(Leggi, ParImpo.Esatta, True, FineDati)
         ' Same 0↔1 flip as in the 2.1 layout.
-        LeggiScriviInteger(Leggi, ParImpo.ModScarico, False, Primo)
+        LeggiScriviInteger(Leggi, ParImpo.ModScarico, False, FineDati)
         'Inverto la lettura perchè nelle versioni nuove è invertita 
         ParImpo.ModScarico = 1 - ParImpo.ModScarico
 
         If ParImpo.TipoSez = "R" Then
-            LeggiScriviSingle(Leggi, SezClsR.B, False, Primo)
-            LeggiScriviSingle(Leggi, SezClsR.H, True, Primo)
+            LeggiScriviSingle(Leggi, SezClsR.B, False, FineDati)
+            LeggiScriviSingle(Leggi, SezClsR.H, True, FineDati)
         Else
-            LeggiScriviInteger(Leggi, SezClsG.nP, False, Primo)
+            LeggiScriviInteger(Leggi, SezClsG.nP, False, FineDati)
             ReDim SezClsG.xP(SezClsG.nP)
             ReDim SezClsG.yP(SezClsG.nP)
             Dim i As Short
             For i = 1 To SezClsG.nP
-                LeggiScriviSingle(Leggi, SezClsG.xP(i), False, Primo)
-                LeggiScriviSingle(Leggi, SezClsG.yP(i), True, Primo)
+                LeggiScriviSingle(Leggi, SezClsG.xP(i), False, FineDati)
+                LeggiScriviSingle(Leggi, SezClsG.yP(i), True, FineDati)
             Next i
         End If
 
         ' "' sezione confinata: copriferro di calcolo"
-        LeggiScriviSingle(Leggi, Copriferro, False, Primo)
+        LeggiScriviSingle(Leggi, Copriferro, False, FineDati)
 
         'Ho leto e quindi so il copriferro: posso calcolare subito SezAssC 
         If Leggi Then PreparaSezAss(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, SezAssNC, SezAssC)
@@ -654,30 +654,30 @@ Module GestioneDati
 
         If ParImpo.TipoSez = "R" Then
             '"' armatura per sezione rettangolare - superiori: diametro barre spigolo, numero e diametro barre aggiuntive"
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiSup, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.NbSup, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSup, True, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiSup, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbSup, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSup, True, FineDati)
             '"' armatura per sezione rettangolare - parete (per lato): numero e diametro barre parete"
-            LeggiScriviInteger(Leggi, ArmaturaR.NbPar, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbPar, True, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbPar, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbPar, True, FineDati)
             '"' armatura per sezione rettangolare - inferiori: diametro barre spigolo, numero e diametro barre aggiuntive"
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiInf, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.NbInf, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbInf, True, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiInf, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbInf, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbInf, True, FineDati)
             'Ricava l'armatura piu' generale e l'assegna all'oggetto globale
             ArmRettToGen(ArmaturaR, SezClsR, Copriferro, ArmAss)
         Else
             '"' armatura per sezione generica: numero barre, x, y, diametro, Area"
-            LeggiScriviInteger(Leggi, ArmaturaG.nBarre, False, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaG.nBarre, False, FineDati)
             ReDim ArmaturaG.xB(ArmaturaG.nBarre)
             ReDim ArmaturaG.yB(ArmaturaG.nBarre)
             ReDim ArmaturaG.A(ArmaturaG.nBarre)
             ReDim ArmaturaG.fi(ArmaturaG.nBarre)
             Dim i As Short
             For i = 1 To ArmaturaG.nBarre
-                LeggiScriviSingle(Leggi, ArmaturaG.xB(i), False, Primo)
-                LeggiScriviSingle(Leggi, ArmaturaG.yB(i), True, Primo)
-                LeggiScriviSingle(Leggi, ArmaturaG.A(i), True, Primo)
+                LeggiScriviSingle(Leggi, ArmaturaG.xB(i), False, FineDati)
+                LeggiScriviSingle(Leggi, ArmaturaG.yB(i), True, FineDati)
+                LeggiScriviSingle(Leggi, ArmaturaG.A(i), True, FineDati)
                 'Setta "fi" in modo coerente 
                 ArmaturaG.fi(i) = Arrotonda(Math.Pow(ArmaturaG.A(i) * 4 / Math.PI, 0.5), 2)
             Next i
@@ -687,19 +687,19 @@ Module GestioneDati
 
         'Calcestruzzo non confinato e acciaio automatico 
         '"' calcestruzzo non confinato, per preparazione: calcolo automatico parametri"
-        LeggiScriviBoolean(Leggi, GestCls.ClsDaValSper, False, Primo)
+        LeggiScriviBoolean(Leggi, GestCls.ClsDaValSper, False, FineDati)
         '"' dati calcestruzzo non confinato, per preparazione: resistenza da val sper, classe cls, fcm sper, fatt conf"
-        LeggiScriviInteger(Leggi, GestCls.ClasseClsIndex, True, Primo)
-        LeggiScriviSingle(Leggi, GestCls.fcmSper, True, Primo)
-        LeggiScriviSingle(Leggi, GestCls.FattConfCls, True, Primo)
+        LeggiScriviInteger(Leggi, GestCls.ClasseClsIndex, True, FineDati)
+        LeggiScriviSingle(Leggi, GestCls.fcmSper, True, FineDati)
+        LeggiScriviSingle(Leggi, GestCls.FattConfCls, True, FineDati)
         '"' dati calcestruzzo non confinato, per preparazione: scelta utente o automatico"
-        LeggiScriviBoolean(Leggi, GestCls.AutoClsNC, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.NC.fc, False, Primo)
-        LeggiScriviSingle(Leggi, Cls.fct, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.Ec, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.NC.EpsC0, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.NC.EpsCU, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.NC.ExpN, True, Primo)
+        LeggiScriviBoolean(Leggi, GestCls.AutoClsNC, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.NC.fc, False, FineDati)
+        LeggiScriviSingle(Leggi, Cls.fct, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.Ec, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.NC.EpsC0, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.NC.EpsCU, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.NC.ExpN, True, FineDati)
 
         'Poiche' le linkature tra vari oggetti sono diverse: calcola  i dati collegati al calcestruzzo non confinato 
         'Essendo in lettura i dati saranno gia' pervenuti
@@ -708,36 +708,36 @@ Module GestioneDati
 
         'Calcestruzzo non confinato e acciaio automatico 
         '"' acciaio, per preparazione: calcolo automatico parametri"
-        LeggiScriviBoolean(Leggi, GestAcc.AccDaValSper, False, Primo)
+        LeggiScriviBoolean(Leggi, GestAcc.AccDaValSper, False, FineDati)
         '"' dati acciaio, per preparazione: resistenza da val sper, tipo acc, fym sper, fatt conf"
-        LeggiScriviInteger(Leggi, GestAcc.ClasseAccIndex, True, Primo)
-        LeggiScriviSingle(Leggi, GestAcc.fymSper, True, Primo)
-        LeggiScriviSingle(Leggi, GestAcc.FattConfAcc, True, Primo)
+        LeggiScriviInteger(Leggi, GestAcc.ClasseAccIndex, True, FineDati)
+        LeggiScriviSingle(Leggi, GestAcc.fymSper, True, FineDati)
+        LeggiScriviSingle(Leggi, GestAcc.FattConfAcc, True, FineDati)
         '"' dati acciaio, per preparazione: scelta utente o automatico"
-        LeggiScriviBoolean(Leggi, GestAcc.AutoAcc, True, Primo)
+        LeggiScriviBoolean(Leggi, GestAcc.AutoAcc, True, FineDati)
         '"' dati acciaio, parametri: fy, fu, Es, Eincr, epsSu, epsSh"
-        LeggiScriviSingle(Leggi, Acc.fy, False, Primo)
-        LeggiScriviSingle(Leggi, Acc.fu, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.Es, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.Eincr, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.EpsSU, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.EpsH, True, Primo)
+        LeggiScriviSingle(Leggi, Acc.fy, False, FineDati)
+        LeggiScriviSingle(Leggi, Acc.fu, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.Es, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.Eincr, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.EpsSU, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.EpsH, True, FineDati)
         ' Recomputed from fy and Es even though the file has steel data.
         Acc.EpsY = Acc.fy / Acc.Es
 
         '"' dati calcestruzzo confinato, per preparazione: scelta utente o automatico"
-        LeggiScriviBoolean(Leggi, GestClsConf.AutoRappStaffe, False, Primo)
+        LeggiScriviBoolean(Leggi, GestClsConf.AutoRappStaffe, False, FineDati)
         ' "' staffe: fi staffe, lungh staffe, passo staffe, alfa"
-        LeggiScriviSingle(Leggi, Staffe.FiStaffe, False, Primo)
-        LeggiScriviSingle(Leggi, Staffe.LungStaffe, True, Primo)
-        LeggiScriviSingle(Leggi, Staffe.s, True, Primo)
-        LeggiScriviSingle(Leggi, Staffe.Alfa, True, Primo)
-        LeggiScriviSingle(Leggi, Eps50h, True, Primo)
+        LeggiScriviSingle(Leggi, Staffe.FiStaffe, False, FineDati)
+        LeggiScriviSingle(Leggi, Staffe.LungStaffe, True, FineDati)
+        LeggiScriviSingle(Leggi, Staffe.s, True, FineDati)
+        LeggiScriviSingle(Leggi, Staffe.Alfa, True, FineDati)
+        LeggiScriviSingle(Leggi, Eps50h, True, FineDati)
         ' Eps50h comes after EpsSU in this layout, so the fallback has to follow both reads.
         If Acc.EpsSU = 0 Then Acc.EpsSU = Eps50h
         '"' confinamento, parametri: rho, alfa x omega"
-        LeggiScriviSingle(Leggi, GestClsConf.Rho, True, Primo)
-        LeggiScriviSingle(Leggi, GestClsConf.AlfaOmega, True, Primo)
+        LeggiScriviSingle(Leggi, GestClsConf.Rho, True, FineDati)
+        LeggiScriviSingle(Leggi, GestClsConf.AlfaOmega, True, FineDati)
 
         'Ricava tutti i dati del legame 
         'Se non c'e' alcun conglomerato assegna una sezione rettangolare nulla 
@@ -760,14 +760,14 @@ Module GestioneDati
     ''' </summary>
     Public Sub LeggiScrivi_2_4(ByVal Leggi As Boolean)
 
-        Dim Primo As Boolean
+        Dim FineDati As Boolean
         Dim Eps50h As Single
 
         'Legge i dati della versione 2.4
 
         If Not Leggi Then Stop
 
-        LeggiScriviString(Leggi, ParImpo.TipoSez, False, Primo)
+        LeggiScriviString(Leggi, ParImpo.TipoSez, False, FineDati)
         ' Keeps the section-type menu in step with the file just read.
         If ParImpo.TipoSez = "R" Then
             My.Forms.RC_NL.MnuRettangolare.CheckState = CheckState.Checked
@@ -776,31 +776,31 @@ Module GestioneDati
             My.Forms.RC_NL.MnuRettangolare.CheckState = CheckState.Unchecked
             My.Forms.RC_NL.MnuGenerica.CheckState = CheckState.Checked
         End If
-        LeggiScriviInteger(Leggi, Cls.ModClsCom, False, Primo)
-        LeggiScriviInteger(Leggi, Cls.ModClsTra, True, Primo)
-        LeggiScriviInteger(Leggi, Acc.ModAcc, True, Primo)
-        LeggiScriviSingle(Leggi, ParImpo.DyMin, False, Primo)
-        LeggiScriviBoolean(Leggi, ParImpo.Esatta, True, Primo)
-        LeggiScriviSingle(Leggi, ParImpo.ModScarico, True, Primo)
+        LeggiScriviInteger(Leggi, Cls.ModClsCom, False, FineDati)
+        LeggiScriviInteger(Leggi, Cls.ModClsTra, True, FineDati)
+        LeggiScriviInteger(Leggi, Acc.ModAcc, True, FineDati)
+        LeggiScriviSingle(Leggi, ParImpo.DyMin, False, FineDati)
+        LeggiScriviBoolean(Leggi, ParImpo.Esatta, True, FineDati)
+        LeggiScriviSingle(Leggi, ParImpo.ModScarico, True, FineDati)
         If ParImpo.ModScarico <> 0 Then
-            LeggiScriviSingle(Leggi, ParImpo.PassoCiclo, True, Primo)
+            LeggiScriviSingle(Leggi, ParImpo.PassoCiclo, True, FineDati)
         End If
 
         If ParImpo.TipoSez = "R" Then
-            LeggiScriviSingle(Leggi, SezClsR.B, False, Primo)
-            LeggiScriviSingle(Leggi, SezClsR.H, True, Primo)
+            LeggiScriviSingle(Leggi, SezClsR.B, False, FineDati)
+            LeggiScriviSingle(Leggi, SezClsR.H, True, FineDati)
         Else
-            LeggiScriviInteger(Leggi, SezClsG.nP, False, Primo)
+            LeggiScriviInteger(Leggi, SezClsG.nP, False, FineDati)
             ReDim SezClsG.xP(SezClsG.nP)
             ReDim SezClsG.yP(SezClsG.nP)
             Dim i As Short
             For i = 1 To SezClsG.nP
-                LeggiScriviSingle(Leggi, SezClsG.xP(i), False, Primo)
-                LeggiScriviSingle(Leggi, SezClsG.yP(i), True, Primo)
+                LeggiScriviSingle(Leggi, SezClsG.xP(i), False, FineDati)
+                LeggiScriviSingle(Leggi, SezClsG.yP(i), True, FineDati)
             Next i
         End If
 
-        LeggiScriviSingle(Leggi, Copriferro, False, Primo)
+        LeggiScriviSingle(Leggi, Copriferro, False, FineDati)
 
         'Ho leto e quindi so il copriferro: posso calcolare subito SezAssC 
         If Leggi Then PreparaSezAss(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, SezAssNC, SezAssC)
@@ -808,102 +808,102 @@ Module GestioneDati
         If Leggi Then PreparaSezAss(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, SezAssNC, SezAssC)
 
         If ParImpo.TipoSez = "R" Then
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiSup, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.NbSup, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSup, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.NbPar, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbPar, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiInf, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.NbInf, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbInf, True, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiSup, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbSup, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSup, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbPar, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbPar, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiInf, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbInf, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbInf, True, FineDati)
             ArmRettToGen(ArmaturaR, SezClsR, Copriferro, ArmAss)
         Else
-            LeggiScriviInteger(Leggi, ArmaturaG.nBarre, False, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaG.nBarre, False, FineDati)
             ReDim ArmaturaG.xB(ArmaturaG.nBarre)
             ReDim ArmaturaG.yB(ArmaturaG.nBarre)
             ReDim ArmaturaG.A(ArmaturaG.nBarre)
             ReDim ArmaturaG.fi(ArmaturaG.nBarre)
             Dim i As Short
             For i = 1 To ArmaturaG.nBarre
-                LeggiScriviSingle(Leggi, ArmaturaG.xB(i), False, Primo)
-                LeggiScriviSingle(Leggi, ArmaturaG.yB(i), True, Primo)
-                LeggiScriviSingle(Leggi, ArmaturaG.A(i), True, Primo)
+                LeggiScriviSingle(Leggi, ArmaturaG.xB(i), False, FineDati)
+                LeggiScriviSingle(Leggi, ArmaturaG.yB(i), True, FineDati)
+                LeggiScriviSingle(Leggi, ArmaturaG.A(i), True, FineDati)
                 ArmaturaG.fi(i) = Arrotonda(Math.Pow(ArmaturaG.A(i) * 4 / Math.PI, 0.5), 2)
             Next i
             'Ricavo l'armatura discretizzata a partire dalla generalizzata 
             DuplicaArmGen(ArmaturaG, ArmAss)
         End If
 
-        LeggiScriviBoolean(Leggi, GestCls.AutoClsNC, False, Primo)
+        LeggiScriviBoolean(Leggi, GestCls.AutoClsNC, False, FineDati)
 
         'c'e' gia' il ClsC gia' assegnato: lo salva 
-        LeggiScriviBoolean(Leggi, GestCls.ClsDaValSper, False, Primo)
-        LeggiScriviInteger(Leggi, GestCls.ClasseClsIndex, True, Primo)
-        LeggiScriviSingle(Leggi, GestCls.fcmSper, True, Primo)
-        LeggiScriviSingle(Leggi, GestCls.FattConfCls, True, Primo)
+        LeggiScriviBoolean(Leggi, GestCls.ClsDaValSper, False, FineDati)
+        LeggiScriviInteger(Leggi, GestCls.ClasseClsIndex, True, FineDati)
+        LeggiScriviSingle(Leggi, GestCls.fcmSper, True, FineDati)
+        LeggiScriviSingle(Leggi, GestCls.FattConfCls, True, FineDati)
 
-        LeggiScriviSingle(Leggi, Cls.Ec, False, Primo)
-        LeggiScriviSingle(Leggi, Cls.fct, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.Ec, False, FineDati)
+        LeggiScriviSingle(Leggi, Cls.fct, True, FineDati)
 
         'Poiche' le linkature tra vari oggetti sono diverse: calcola  i dati collegati al calcestruzzo non confinato 
         DatiRicavatiCls(Cls)
 
-        LeggiScriviSingle(Leggi, Cls.NC.fc, False, Primo)
-        LeggiScriviSingle(Leggi, Cls.NC.EpsC0, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.NC.EpsCU, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.NC.fc, False, FineDati)
+        LeggiScriviSingle(Leggi, Cls.NC.EpsC0, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.NC.EpsCU, True, FineDati)
         ' Unconfined concrete has no Eps50h in the file, so it is zeroed before the derived data
         ' are computed.
         Cls.NC.Eps50h = 0
-        LeggiScriviSingle(Leggi, Cls.NC.ExpN, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.NC.ExpN, True, FineDati)
 
         'Essendo in lettura i dati saranno gia' pervenuti 
         DatiLegameRicavatiNC(Cls)
 
-        LeggiScriviBoolean(Leggi, GestAcc.AutoAcc, False, Primo)
+        LeggiScriviBoolean(Leggi, GestAcc.AutoAcc, False, FineDati)
 
         'c'e' gia' l'Acc gia' assegnato: lo salva 
-        LeggiScriviBoolean(Leggi, GestAcc.AccDaValSper, False, Primo)
-        LeggiScriviInteger(Leggi, GestAcc.ClasseAccIndex, True, Primo)
-        LeggiScriviSingle(Leggi, GestAcc.fymSper, True, Primo)
-        LeggiScriviSingle(Leggi, GestAcc.FattConfAcc, True, Primo)
+        LeggiScriviBoolean(Leggi, GestAcc.AccDaValSper, False, FineDati)
+        LeggiScriviInteger(Leggi, GestAcc.ClasseAccIndex, True, FineDati)
+        LeggiScriviSingle(Leggi, GestAcc.fymSper, True, FineDati)
+        LeggiScriviSingle(Leggi, GestAcc.FattConfAcc, True, FineDati)
 
-        LeggiScriviSingle(Leggi, Acc.fy, False, Primo)
-        LeggiScriviSingle(Leggi, Acc.fu, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.Es, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.Eincr, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.EpsSU, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.EpsH, True, Primo)
+        LeggiScriviSingle(Leggi, Acc.fy, False, FineDati)
+        LeggiScriviSingle(Leggi, Acc.fu, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.Es, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.Eincr, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.EpsSU, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.EpsH, True, FineDati)
         'Poiche' le linkature tra vari oggetti sono diverse: calcola  i dati collegati all'Acc
         Acc.EpsY = Acc.fy / Acc.Es
 
-        LeggiScriviBoolean(Leggi, GestClsConf.AutoRappStaffe, False, Primo)
-        LeggiScriviBoolean(Leggi, GestClsConf.AutoClsC, True, Primo)
+        LeggiScriviBoolean(Leggi, GestClsConf.AutoRappStaffe, False, FineDati)
+        LeggiScriviBoolean(Leggi, GestClsConf.AutoClsC, True, FineDati)
 
         'c'e' gia' lo ClsC gia' assegnato: lo salva 
-        LeggiScriviSingle(Leggi, Staffe.FiStaffe, False, Primo)
-        LeggiScriviSingle(Leggi, Staffe.LungStaffe, True, Primo)
-        LeggiScriviSingle(Leggi, Staffe.s, True, Primo)
+        LeggiScriviSingle(Leggi, Staffe.FiStaffe, False, FineDati)
+        LeggiScriviSingle(Leggi, Staffe.LungStaffe, True, FineDati)
+        LeggiScriviSingle(Leggi, Staffe.s, True, FineDati)
 
-        LeggiScriviSingle(Leggi, Eps50h, True, Primo)
+        LeggiScriviSingle(Leggi, Eps50h, True, FineDati)
         ' Same fallback as in 2.2: a zero EpsSU takes the Eps50h slot read just above.
         If Acc.EpsSU = 0 Then Acc.EpsSU = Eps50h
-        LeggiScriviSingle(Leggi, Staffe.Alfa, True, Primo)
+        LeggiScriviSingle(Leggi, Staffe.Alfa, True, FineDati)
 
         'Poiche' le linkature tra vari oggetti sono diverse: calcolo i dati collegati allo ClsC 
-        LeggiScriviSingle(Leggi, GestClsConf.Rho, True, Primo)
-        LeggiScriviSingle(Leggi, GestClsConf.AlfaOmega, True, Primo)
+        LeggiScriviSingle(Leggi, GestClsConf.Rho, True, FineDati)
+        LeggiScriviSingle(Leggi, GestClsConf.AlfaOmega, True, FineDati)
 
-        LeggiScriviSingle(Leggi, Cls.C.fc, False, Primo)
-        LeggiScriviSingle(Leggi, Cls.C.EpsC0, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.C.EpsCU, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.C.Eps50h, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.C.ExpN, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.C.fc, False, FineDati)
+        LeggiScriviSingle(Leggi, Cls.C.EpsC0, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.C.EpsCU, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.C.Eps50h, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.C.ExpN, True, FineDati)
 
         'Essendo in lettura i dati saranno gia' pervenuti
         DatiLegameRicavatiC(Cls)
 
         'Sforzo normale presente 
-        LeggiScriviSingle(Leggi, ParCalc.SforzoNormale, False, Primo)
+        LeggiScriviSingle(Leggi, ParCalc.SforzoNormale, False, FineDati)
 
     End Sub
 
@@ -912,12 +912,12 @@ Module GestioneDati
     ''' </summary>
     Public Sub LeggiScrivi_2_6(ByVal Leggi As Boolean)
 
-        Dim Primo As Boolean
+        Dim FineDati As Boolean
         Dim Eps50h As Single
 
         If Not Leggi Then Stop
 
-        LeggiScriviString(Leggi, ParImpo.TipoSez, False, Primo)
+        LeggiScriviString(Leggi, ParImpo.TipoSez, False, FineDati)
         If ParImpo.TipoSez = "R" Then
             My.Forms.RC_NL.MnuRettangolare.CheckState = CheckState.Checked
             My.Forms.RC_NL.MnuGenerica.CheckState = CheckState.Unchecked
@@ -925,32 +925,32 @@ Module GestioneDati
             My.Forms.RC_NL.MnuRettangolare.CheckState = CheckState.Unchecked
             My.Forms.RC_NL.MnuGenerica.CheckState = CheckState.Checked
         End If
-        LeggiScriviInteger(Leggi, Cls.ModClsCom, False, Primo)
-        LeggiScriviInteger(Leggi, Cls.ModClsTra, True, Primo)
-        LeggiScriviInteger(Leggi, Acc.ModAcc, True, Primo)
-        LeggiScriviSingle(Leggi, ParImpo.DyMin, False, Primo)
-        LeggiScriviBoolean(Leggi, ParImpo.Esatta, True, Primo)
-        LeggiScriviSingle(Leggi, ParImpo.PassoChi, True, Primo)
-        LeggiScriviSingle(Leggi, ParImpo.ModScarico, True, Primo)
+        LeggiScriviInteger(Leggi, Cls.ModClsCom, False, FineDati)
+        LeggiScriviInteger(Leggi, Cls.ModClsTra, True, FineDati)
+        LeggiScriviInteger(Leggi, Acc.ModAcc, True, FineDati)
+        LeggiScriviSingle(Leggi, ParImpo.DyMin, False, FineDati)
+        LeggiScriviBoolean(Leggi, ParImpo.Esatta, True, FineDati)
+        LeggiScriviSingle(Leggi, ParImpo.PassoChi, True, FineDati)
+        LeggiScriviSingle(Leggi, ParImpo.ModScarico, True, FineDati)
         If ParImpo.ModScarico <> 0 Then
-            LeggiScriviSingle(Leggi, ParImpo.PassoCiclo, True, Primo)
+            LeggiScriviSingle(Leggi, ParImpo.PassoCiclo, True, FineDati)
         End If
 
         If ParImpo.TipoSez = "R" Then
-            LeggiScriviSingle(Leggi, SezClsR.B, False, Primo)
-            LeggiScriviSingle(Leggi, SezClsR.H, True, Primo)
+            LeggiScriviSingle(Leggi, SezClsR.B, False, FineDati)
+            LeggiScriviSingle(Leggi, SezClsR.H, True, FineDati)
         Else
-            LeggiScriviInteger(Leggi, SezClsG.nP, False, Primo)
+            LeggiScriviInteger(Leggi, SezClsG.nP, False, FineDati)
             ReDim SezClsG.xP(SezClsG.nP)
             ReDim SezClsG.yP(SezClsG.nP)
             Dim i As Short
             For i = 1 To SezClsG.nP
-                LeggiScriviSingle(Leggi, SezClsG.xP(i), False, Primo)
-                LeggiScriviSingle(Leggi, SezClsG.yP(i), True, Primo)
+                LeggiScriviSingle(Leggi, SezClsG.xP(i), False, FineDati)
+                LeggiScriviSingle(Leggi, SezClsG.yP(i), True, FineDati)
             Next i
         End If
 
-        LeggiScriviSingle(Leggi, Copriferro, False, Primo)
+        LeggiScriviSingle(Leggi, Copriferro, False, FineDati)
 
         'Ho leto e quindi so il copriferro: posso calcolare subito SezAssC 
         If Leggi Then PreparaSezAss(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, SezAssNC, SezAssC)
@@ -959,106 +959,106 @@ Module GestioneDati
         If Leggi Then PreparaSezAss(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, SezAssNC, SezAssC)
 
         If ParImpo.TipoSez = "R" Then
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiSup, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.NbSup, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSup, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.NbPar, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbPar, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiInf, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.NbInf, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbInf, True, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiSup, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbSup, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSup, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbPar, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbPar, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiInf, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbInf, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbInf, True, FineDati)
             ArmRettToGen(ArmaturaR, SezClsR, Copriferro, ArmAss)
         Else
-            LeggiScriviInteger(Leggi, ArmaturaG.nBarre, False, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaG.nBarre, False, FineDati)
             ReDim ArmaturaG.xB(ArmaturaG.nBarre)
             ReDim ArmaturaG.yB(ArmaturaG.nBarre)
             ReDim ArmaturaG.A(ArmaturaG.nBarre)
             ReDim ArmaturaG.fi(ArmaturaG.nBarre)
             Dim i As Short
             For i = 1 To ArmaturaG.nBarre
-                LeggiScriviSingle(Leggi, ArmaturaG.xB(i), False, Primo)
-                LeggiScriviSingle(Leggi, ArmaturaG.yB(i), True, Primo)
-                LeggiScriviSingle(Leggi, ArmaturaG.A(i), True, Primo)
+                LeggiScriviSingle(Leggi, ArmaturaG.xB(i), False, FineDati)
+                LeggiScriviSingle(Leggi, ArmaturaG.yB(i), True, FineDati)
+                LeggiScriviSingle(Leggi, ArmaturaG.A(i), True, FineDati)
                 ArmaturaG.fi(i) = Arrotonda(Math.Pow(ArmaturaG.A(i) * 4 / Math.PI, 0.5), 2)
             Next i
             'Ricavo l'armatura discretizzata a partire dalla generalizzata 
             DuplicaArmGen(ArmaturaG, ArmAss)
         End If
 
-        LeggiScriviBoolean(Leggi, GestCls.AutoClsNC, False, Primo)
+        LeggiScriviBoolean(Leggi, GestCls.AutoClsNC, False, FineDati)
 
         'c'e' gia' il ClsC gia' assegnato: lo salva 
-        LeggiScriviBoolean(Leggi, GestCls.ClsDaValSper, False, Primo)
-        LeggiScriviInteger(Leggi, GestCls.ClasseClsIndex, True, Primo)
-        LeggiScriviSingle(Leggi, GestCls.fcmSper, True, Primo)
-        LeggiScriviSingle(Leggi, GestCls.FattConfCls, True, Primo)
+        LeggiScriviBoolean(Leggi, GestCls.ClsDaValSper, False, FineDati)
+        LeggiScriviInteger(Leggi, GestCls.ClasseClsIndex, True, FineDati)
+        LeggiScriviSingle(Leggi, GestCls.fcmSper, True, FineDati)
+        LeggiScriviSingle(Leggi, GestCls.FattConfCls, True, FineDati)
 
-        LeggiScriviSingle(Leggi, Cls.Ec, False, Primo)
-        LeggiScriviSingle(Leggi, Cls.fct, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.Ec, False, FineDati)
+        LeggiScriviSingle(Leggi, Cls.fct, True, FineDati)
 
         'Poiche' le linkature tra vari oggetti sono diverse: calcola  i dati collegati al calcestruzzo non confinato 
         DatiRicavatiCls(Cls)
 
-        LeggiScriviSingle(Leggi, Cls.NC.fc, False, Primo)
-        LeggiScriviSingle(Leggi, Cls.NC.EpsC0, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.NC.EpsCU, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.NC.fc, False, FineDati)
+        LeggiScriviSingle(Leggi, Cls.NC.EpsC0, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.NC.EpsCU, True, FineDati)
         Cls.NC.Eps50h = 0
-        LeggiScriviSingle(Leggi, Cls.NC.ExpN, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.NC.ExpN, True, FineDati)
 
         'Essendo in lettura i dati saranno gia' pervenuti
         DatiLegameRicavatiNC(Cls)
 
-        LeggiScriviBoolean(Leggi, GestAcc.AutoAcc, False, Primo)
+        LeggiScriviBoolean(Leggi, GestAcc.AutoAcc, False, FineDati)
 
         'c'e' gia' l'Acc gia' assegnato: lo salva 
-        LeggiScriviBoolean(Leggi, GestAcc.AccDaValSper, False, Primo)
-        LeggiScriviInteger(Leggi, GestAcc.ClasseAccIndex, True, Primo)
-        LeggiScriviSingle(Leggi, GestAcc.fymSper, True, Primo)
-        LeggiScriviSingle(Leggi, GestAcc.FattConfAcc, True, Primo)
+        LeggiScriviBoolean(Leggi, GestAcc.AccDaValSper, False, FineDati)
+        LeggiScriviInteger(Leggi, GestAcc.ClasseAccIndex, True, FineDati)
+        LeggiScriviSingle(Leggi, GestAcc.fymSper, True, FineDati)
+        LeggiScriviSingle(Leggi, GestAcc.FattConfAcc, True, FineDati)
 
-        LeggiScriviSingle(Leggi, Acc.fy, False, Primo)
-        LeggiScriviSingle(Leggi, Acc.fu, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.Es, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.Eincr, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.EpsSU, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.EpsH, True, Primo)
+        LeggiScriviSingle(Leggi, Acc.fy, False, FineDati)
+        LeggiScriviSingle(Leggi, Acc.fu, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.Es, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.Eincr, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.EpsSU, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.EpsH, True, FineDati)
         'Poiche' le linkature tra vari oggetti sono diverse: calcola  i dati collegati all'Acc 
         Acc.EpsY = Acc.fy / Acc.Es
 
 
-        LeggiScriviBoolean(Leggi, GestClsConf.AutoRappStaffe, False, Primo)
-        LeggiScriviBoolean(Leggi, GestClsConf.AutoClsC, True, Primo)
+        LeggiScriviBoolean(Leggi, GestClsConf.AutoRappStaffe, False, FineDati)
+        LeggiScriviBoolean(Leggi, GestClsConf.AutoClsC, True, FineDati)
 
         'c'e' gia' lo ClsC gia' assegnato: lo salva 
-        LeggiScriviSingle(Leggi, Staffe.FiStaffe, False, Primo)
-        LeggiScriviSingle(Leggi, Staffe.LungStaffe, True, Primo)
-        LeggiScriviSingle(Leggi, Staffe.s, True, Primo)
-        LeggiScriviSingle(Leggi, Eps50h, True, Primo)
+        LeggiScriviSingle(Leggi, Staffe.FiStaffe, False, FineDati)
+        LeggiScriviSingle(Leggi, Staffe.LungStaffe, True, FineDati)
+        LeggiScriviSingle(Leggi, Staffe.s, True, FineDati)
+        LeggiScriviSingle(Leggi, Eps50h, True, FineDati)
         If Acc.EpsSU = 0 Then Acc.EpsSU = Eps50h
-        LeggiScriviSingle(Leggi, Staffe.Alfa, True, Primo)
+        LeggiScriviSingle(Leggi, Staffe.Alfa, True, FineDati)
 
         'Poiche' le linkature tra vari oggetti sono diverse: calcolo i dati collegati allo ClsC 
-        LeggiScriviSingle(Leggi, GestClsConf.Rho, True, Primo)
-        LeggiScriviSingle(Leggi, GestClsConf.AlfaOmega, True, Primo)
+        LeggiScriviSingle(Leggi, GestClsConf.Rho, True, FineDati)
+        LeggiScriviSingle(Leggi, GestClsConf.AlfaOmega, True, FineDati)
 
-        LeggiScriviSingle(Leggi, Cls.C.fc, False, Primo)
-        LeggiScriviSingle(Leggi, Cls.C.EpsC0, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.C.EpsCU, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.C.Eps50h, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.C.ExpN, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.C.fc, False, FineDati)
+        LeggiScriviSingle(Leggi, Cls.C.EpsC0, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.C.EpsCU, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.C.Eps50h, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.C.ExpN, True, FineDati)
 
         'Essendo in lettura i dati saranno gia' pervenuti
         DatiLegameRicavatiC(Cls)
 
         'Sforzo normale presente 
-        LeggiScriviSingle(Leggi, ParCalc.SforzoNormale, False, Primo)
+        LeggiScriviSingle(Leggi, ParCalc.SforzoNormale, False, FineDati)
 
         'Dati asta 
-        LeggiScriviSingle(Leggi, Asta.Lnetta, False, Primo)
-        ' The Primo state left by the Lnetta read chooses between two cases. When it is set, the
+        LeggiScriviSingle(Leggi, Asta.Lnetta, False, FineDati)
+        ' The FineDati state left by the Lnetta read chooses between two cases. When it is set, the
         ' member data are zeroed and fb is taken from fc; otherwise Lnodo, nConci and fb are read.
         ' CompInNodo is not set here in either case.
-        If Primo Then
+        If FineDati Then
             'Lettura
             Asta.Lnetta = 0
             Asta.Lnodo = 0
@@ -1067,9 +1067,9 @@ Module GestioneDati
             ' three digits.
             Cls.fb = Arrotonda(0.6749999999999999 * Math.Pow(Cls.NC.fc, 0.5), 3)
         Else
-            LeggiScriviSingle(Leggi, Asta.Lnodo, True, Primo)
-            LeggiScriviInteger(Leggi, ParImpo.nConci, True, Primo)
-            LeggiScriviSingle(Leggi, Cls.fb, True, Primo)
+            LeggiScriviSingle(Leggi, Asta.Lnodo, True, FineDati)
+            LeggiScriviInteger(Leggi, ParImpo.nConci, True, FineDati)
+            LeggiScriviSingle(Leggi, Cls.fb, True, FineDati)
         End If
 
     End Sub
@@ -1080,7 +1080,7 @@ Module GestioneDati
     ''' </summary>
     Public Sub LeggiScrivi_2_7(ByVal Leggi As Boolean)
 
-        Dim Primo As Boolean
+        Dim FineDati As Boolean
         Dim i As Short
         Dim Eps50h As Single
 
@@ -1089,7 +1089,7 @@ Module GestioneDati
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' tipo sezione")
         End If
-        LeggiScriviString(Leggi, ParImpo.TipoSez, False, Primo)
+        LeggiScriviString(Leggi, ParImpo.TipoSez, False, FineDati)
         'Aggiorna il tipo di sezione solo se si sta rileggendo (altrimenti si verificano delle "collisioni" se vengono aperti altri programmi
         If Leggi Then
             If ParImpo.TipoSez = "R" Then
@@ -1104,9 +1104,9 @@ Module GestioneDati
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' legami costitutivi: calcestruzzo compresso, calcestruzzo teso, acciaio")
         End If
-        LeggiScriviInteger(Leggi, Cls.ModClsCom, False, Primo)
-        LeggiScriviInteger(Leggi, Cls.ModClsTra, True, Primo)
-        LeggiScriviInteger(Leggi, Acc.ModAcc, True, Primo)
+        LeggiScriviInteger(Leggi, Cls.ModClsCom, False, FineDati)
+        LeggiScriviInteger(Leggi, Cls.ModClsTra, True, FineDati)
+        LeggiScriviInteger(Leggi, Acc.ModAcc, True, FineDati)
 
         If Not Leggi Then
             If ParImpo.ModScarico = 0 Then
@@ -1118,48 +1118,48 @@ Module GestioneDati
             End If
         End If
 
-        LeggiScriviSingle(Leggi, ParImpo.DyMin, False, Primo)
-        LeggiScriviBoolean(Leggi, ParImpo.Esatta, True, Primo)
-        LeggiScriviSingle(Leggi, ParImpo.PassoChi, True, Primo)
-        LeggiScriviSingle(Leggi, ParImpo.ModScarico, True, Primo)
+        LeggiScriviSingle(Leggi, ParImpo.DyMin, False, FineDati)
+        LeggiScriviBoolean(Leggi, ParImpo.Esatta, True, FineDati)
+        LeggiScriviSingle(Leggi, ParImpo.PassoChi, True, FineDati)
+        LeggiScriviSingle(Leggi, ParImpo.ModScarico, True, FineDati)
         If ParImpo.ModScarico <> 0 Then
-            LeggiScriviSingle(Leggi, ParImpo.PassoCiclo, True, Primo)
+            LeggiScriviSingle(Leggi, ParImpo.PassoCiclo, True, FineDati)
         End If
 
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' parametri bilatera: ParYint, ParK2, ParY2, Visualizza")
         End If
-        LeggiScriviSingle(Leggi, ParImpo.ParYint, False, Primo)
-        LeggiScriviSingle(Leggi, ParImpo.ParK2, True, Primo)
-        LeggiScriviSingle(Leggi, ParImpo.ParY2, True, Primo)
-        LeggiScriviBoolean(Leggi, ParImpo.Visualizza, True, Primo)
+        LeggiScriviSingle(Leggi, ParImpo.ParYint, False, FineDati)
+        LeggiScriviSingle(Leggi, ParImpo.ParK2, True, FineDati)
+        LeggiScriviSingle(Leggi, ParImpo.ParY2, True, FineDati)
+        LeggiScriviBoolean(Leggi, ParImpo.Visualizza, True, FineDati)
 
         If ParImpo.TipoSez = "R" Then
             If Not Leggi Then
                 AggiungiRiga(TxtOut, "' sezione di calcestruzzo rettangolare: b, h")
             End If
-            LeggiScriviSingle(Leggi, SezClsR.B, False, Primo)
-            LeggiScriviSingle(Leggi, SezClsR.H, True, Primo)
+            LeggiScriviSingle(Leggi, SezClsR.B, False, FineDati)
+            LeggiScriviSingle(Leggi, SezClsR.H, True, FineDati)
         Else
             If Not Leggi Then
                 AggiungiRiga(TxtOut, "' sezione di calcestruzzo generica: numero punti, x, y")
             End If
-            LeggiScriviInteger(Leggi, SezClsG.nP, False, Primo)
+            LeggiScriviInteger(Leggi, SezClsG.nP, False, FineDati)
             If Leggi Then
                 'Dimensiona gli array che conterranno le coord dei punti della sezione 
                 ReDim SezClsG.xP(SezClsG.nP)
                 ReDim SezClsG.yP(SezClsG.nP)
             End If
             For i = 1 To SezClsG.nP
-                LeggiScriviSingle(Leggi, SezClsG.xP(i), False, Primo)
-                LeggiScriviSingle(Leggi, SezClsG.yP(i), True, Primo)
+                LeggiScriviSingle(Leggi, SezClsG.xP(i), False, FineDati)
+                LeggiScriviSingle(Leggi, SezClsG.yP(i), True, FineDati)
             Next i
         End If
 
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' sezione confinata: copriferro di calcolo")
         End If
-        LeggiScriviSingle(Leggi, Copriferro, False, Primo)
+        LeggiScriviSingle(Leggi, Copriferro, False, FineDati)
         If Leggi Then
             'Ricavo la sezione discretizzata da rettangolare e generica 
             PreparaSezAss(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, SezAssNC, SezAssC)
@@ -1169,27 +1169,27 @@ Module GestioneDati
             If Not Leggi Then
                 AggiungiRiga(TxtOut, "' armatura per sezione rettangolare - superiori: diametro barre spigolo, numero e diametro barre aggiuntive")
             End If
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiSup, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.NbSup, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSup, True, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiSup, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbSup, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSup, True, FineDati)
             If Not Leggi Then
                 AggiungiRiga(TxtOut, "' armatura per sezione rettangolare - parete (per lato): numero e diametro barre parete")
             End If
-            LeggiScriviInteger(Leggi, ArmaturaR.NbPar, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbPar, True, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbPar, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbPar, True, FineDati)
             If Not Leggi Then
                 AggiungiRiga(TxtOut, "' armatura per sezione rettangolare - inferiori: diametro barre spigolo, numero e diametro barre aggiuntive")
             End If
-            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiInf, False, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.NbInf, True, Primo)
-            LeggiScriviInteger(Leggi, ArmaturaR.DbInf, True, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbSpiInf, False, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.NbInf, True, FineDati)
+            LeggiScriviInteger(Leggi, ArmaturaR.DbInf, True, FineDati)
             'Ricava l'armatura piu' generale e l'assegna all'oggetto globale
             ArmRettToGen(ArmaturaR, SezClsR, Copriferro, ArmAss)
         Else
             If Not Leggi Then
                 AggiungiRiga(TxtOut, "' armatura per sezione generica: numero barre, x, y, Area")
             End If
-            LeggiScriviInteger(Leggi, ArmaturaG.nBarre, False, Primo)
+            LeggiScriviInteger(Leggi, ArmaturaG.nBarre, False, FineDati)
             If Leggi Then
                 'Dimensiona gli array che conterranno i dati dele barre 
                 ReDim ArmaturaG.xB(ArmaturaG.nBarre)
@@ -1199,9 +1199,9 @@ Module GestioneDati
             End If
             ' As in the older layouts, only the area is stored and fi is derived from it.
             For i = 1 To ArmaturaG.nBarre
-                LeggiScriviSingle(Leggi, ArmaturaG.xB(i), False, Primo)
-                LeggiScriviSingle(Leggi, ArmaturaG.yB(i), True, Primo)
-                LeggiScriviSingle(Leggi, ArmaturaG.A(i), True, Primo)
+                LeggiScriviSingle(Leggi, ArmaturaG.xB(i), False, FineDati)
+                LeggiScriviSingle(Leggi, ArmaturaG.yB(i), True, FineDati)
+                LeggiScriviSingle(Leggi, ArmaturaG.A(i), True, FineDati)
                 'Setta "fi" in modo coerente 
                 ArmaturaG.fi(i) = Arrotonda(Math.Pow(ArmaturaG.A(i) * 4 / Math.PI, 0.5), 2)
             Next i
@@ -1212,19 +1212,19 @@ Module GestioneDati
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' calcestruzzo non confinato, per preparazione: calcolo automatico parametri")
         End If
-        LeggiScriviBoolean(Leggi, GestCls.AutoClsNC, False, Primo)
+        LeggiScriviBoolean(Leggi, GestCls.AutoClsNC, False, FineDati)
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' dati calcestruzzo non confinato, per preparazione: resistenza da val sper, classe cls, fcm sper, fatt conf")
         End If
-        LeggiScriviBoolean(Leggi, GestCls.ClsDaValSper, False, Primo)
-        LeggiScriviInteger(Leggi, GestCls.ClasseClsIndex, True, Primo)
-        LeggiScriviSingle(Leggi, GestCls.fcmSper, True, Primo)
-        LeggiScriviSingle(Leggi, GestCls.FattConfCls, True, Primo)
+        LeggiScriviBoolean(Leggi, GestCls.ClsDaValSper, False, FineDati)
+        LeggiScriviInteger(Leggi, GestCls.ClasseClsIndex, True, FineDati)
+        LeggiScriviSingle(Leggi, GestCls.fcmSper, True, FineDati)
+        LeggiScriviSingle(Leggi, GestCls.FattConfCls, True, FineDati)
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' dati calcestruzzo non dipendenti da confinamento, parametri: Ec, fct")
         End If
-        LeggiScriviSingle(Leggi, Cls.Ec, False, Primo)
-        LeggiScriviSingle(Leggi, Cls.fct, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.Ec, False, FineDati)
+        LeggiScriviSingle(Leggi, Cls.fct, True, FineDati)
         If Leggi Then
             'Ricavo i dati non inseriti 
             DatiRicavatiCls(Cls)
@@ -1232,13 +1232,13 @@ Module GestioneDati
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' dati calcestruzzo non confinato, parametri: fc, epsC0, epsCu, exp n")
         End If
-        LeggiScriviSingle(Leggi, Cls.NC.fc, False, Primo)
-        LeggiScriviSingle(Leggi, Cls.NC.EpsC0, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.NC.EpsCU, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.NC.fc, False, FineDati)
+        LeggiScriviSingle(Leggi, Cls.NC.EpsC0, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.NC.EpsCU, True, FineDati)
         If Leggi Then
             Cls.NC.Eps50h = 0
         End If
-        LeggiScriviSingle(Leggi, Cls.NC.ExpN, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.NC.ExpN, True, FineDati)
         If Leggi Then
             'Ricavo i dati non inseriti 
             DatiLegameRicavatiNC(Cls)
@@ -1247,23 +1247,23 @@ Module GestioneDati
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' acciaio, per preparazione: calcolo automatico parametri")
         End If
-        LeggiScriviBoolean(Leggi, GestAcc.AutoAcc, False, Primo)
+        LeggiScriviBoolean(Leggi, GestAcc.AutoAcc, False, FineDati)
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' dati acciaio, per preparazione: resistenza da val sper, tipo acc, fym sper, fatt conf")
         End If
-        LeggiScriviBoolean(Leggi, GestAcc.AccDaValSper, False, Primo)
-        LeggiScriviInteger(Leggi, GestAcc.ClasseAccIndex, True, Primo)
-        LeggiScriviSingle(Leggi, GestAcc.fymSper, True, Primo)
-        LeggiScriviSingle(Leggi, GestAcc.FattConfAcc, True, Primo)
+        LeggiScriviBoolean(Leggi, GestAcc.AccDaValSper, False, FineDati)
+        LeggiScriviInteger(Leggi, GestAcc.ClasseAccIndex, True, FineDati)
+        LeggiScriviSingle(Leggi, GestAcc.fymSper, True, FineDati)
+        LeggiScriviSingle(Leggi, GestAcc.FattConfAcc, True, FineDati)
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' dati acciaio, parametri: fy, fu, Es, Eincr, epsSu, epsSh")
         End If
-        LeggiScriviSingle(Leggi, Acc.fy, False, Primo)
-        LeggiScriviSingle(Leggi, Acc.fu, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.Es, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.Eincr, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.EpsSU, True, Primo)
-        LeggiScriviSingle(Leggi, Acc.EpsH, True, Primo)
+        LeggiScriviSingle(Leggi, Acc.fy, False, FineDati)
+        LeggiScriviSingle(Leggi, Acc.fu, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.Es, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.Eincr, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.EpsSU, True, FineDati)
+        LeggiScriviSingle(Leggi, Acc.EpsH, True, FineDati)
         If Leggi Then
             Acc.EpsY = Acc.fy / Acc.Es
         End If
@@ -1271,28 +1271,28 @@ Module GestioneDati
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' dati calcestruzzo confinato, per preparazione: calcolo automatico rapporti, parametri")
         End If
-        LeggiScriviBoolean(Leggi, GestClsConf.AutoRappStaffe, False, Primo)
-        LeggiScriviBoolean(Leggi, GestClsConf.AutoClsC, True, Primo)
+        LeggiScriviBoolean(Leggi, GestClsConf.AutoRappStaffe, False, FineDati)
+        LeggiScriviBoolean(Leggi, GestClsConf.AutoClsC, True, FineDati)
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' confinamento, parametri: fi staffe, lungh staffe, passo staffe, epsSu, alfa, rho, alfa x omega")
         End If
-        LeggiScriviSingle(Leggi, Staffe.FiStaffe, False, Primo)
-        LeggiScriviSingle(Leggi, Staffe.LungStaffe, True, Primo)
-        LeggiScriviSingle(Leggi, Staffe.s, True, Primo)
+        LeggiScriviSingle(Leggi, Staffe.FiStaffe, False, FineDati)
+        LeggiScriviSingle(Leggi, Staffe.LungStaffe, True, FineDati)
+        LeggiScriviSingle(Leggi, Staffe.s, True, FineDati)
         ' The header calls this slot epsSu, but it is read into the local Eps50h only to keep the
         ' position; no field is taken from it.
-        LeggiScriviSingle(Leggi, Eps50h, True, Primo)
-        LeggiScriviSingle(Leggi, Staffe.Alfa, True, Primo)
-        LeggiScriviSingle(Leggi, GestClsConf.Rho, True, Primo)
-        LeggiScriviSingle(Leggi, GestClsConf.AlfaOmega, True, Primo)
+        LeggiScriviSingle(Leggi, Eps50h, True, FineDati)
+        LeggiScriviSingle(Leggi, Staffe.Alfa, True, FineDati)
+        LeggiScriviSingle(Leggi, GestClsConf.Rho, True, FineDati)
+        LeggiScriviSingle(Leggi, GestClsConf.AlfaOmega, True, FineDati)
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' dati calcestruzzo confinato, parametri: fc, epsC0, epsCu, eps50h, exp n")
         End If
-        LeggiScriviSingle(Leggi, Cls.C.fc, False, Primo)
-        LeggiScriviSingle(Leggi, Cls.C.EpsC0, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.C.EpsCU, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.C.Eps50h, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.C.ExpN, True, Primo)
+        LeggiScriviSingle(Leggi, Cls.C.fc, False, FineDati)
+        LeggiScriviSingle(Leggi, Cls.C.EpsC0, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.C.EpsCU, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.C.Eps50h, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.C.ExpN, True, FineDati)
         If Leggi Then
             'Ricavo i dati non inseriti 
             DatiLegameRicavatiC(Cls)
@@ -1302,7 +1302,7 @@ Module GestioneDati
         If Not Leggi Then
             AggiungiRiga(TxtOut, "' sforzo normale")
         End If
-        LeggiScriviSingle(Leggi, ParCalc.SforzoNormale, False, Primo)
+        LeggiScriviSingle(Leggi, ParCalc.SforzoNormale, False, FineDati)
 
         'Gestisce l'Asta 
         If Not Leggi Then
@@ -1316,17 +1316,17 @@ Module GestioneDati
         End If
         ' nConci sits between Lnetta and fb here, whereas in 3.0 it belongs to the analysis
         ' parameters.
-        LeggiScriviSingle(Leggi, Asta.Lnetta, False, Primo)
-        LeggiScriviInteger(Leggi, ParImpo.nConci, True, Primo)
-        LeggiScriviSingle(Leggi, Cls.fb, True, Primo)
-        LeggiScriviInteger(Leggi, Asta.CompInNodo, True, Primo)
-        LeggiScriviSingle(Leggi, Asta.Lnodo, True, Primo)
+        LeggiScriviSingle(Leggi, Asta.Lnetta, False, FineDati)
+        LeggiScriviInteger(Leggi, ParImpo.nConci, True, FineDati)
+        LeggiScriviSingle(Leggi, Cls.fb, True, FineDati)
+        LeggiScriviInteger(Leggi, Asta.CompInNodo, True, FineDati)
+        LeggiScriviSingle(Leggi, Asta.Lnodo, True, FineDati)
 
     End Sub
 
     Public Sub LeggiScriviDati(ByVal Leggi As Boolean)
 
-        Dim Primo As Boolean
+        Dim FineDati As Boolean
         Dim LetturaDalFile As String = ""
         Dim FR As Short
         Dim VersDati As Single
@@ -1345,7 +1345,7 @@ Module GestioneDati
         If Leggi Then
             'Se la stringa letta e' "RC_NL" identifica la versione dei dati 
             'altrimenti considera 2.0 
-            LeggiScriviString(Leggi, LetturaDalFile, False, Primo)
+            LeggiScriviString(Leggi, LetturaDalFile, False, FineDati)
             LetturaDalFile = UCase(LetturaDalFile)
             ' UCase makes the match case-insensitive, and InStr accepts the marker anywhere in the
             ' line. The version is still cut from a fixed position, so the marker must open the
@@ -1357,7 +1357,7 @@ Module GestioneDati
                 'Non c'e' una stringa letta: e' la 2.0 
                 VersDati = 0
                 'Rimanda la stringa letta al posto dovuto (riga inziale) 
-                DecrementaRiga(TxtInp, 1, Primo)
+                DecrementaRiga(TxtInp, 1, FineDati)
             Else
                 'Estraggo la parte "versione" nella stringa letta (elimino "RC_NL ") 
                 VersDati = Val(VirgPunt(Right(LetturaDalFile, Len(LetturaDalFile) - 5)))
@@ -1368,7 +1368,7 @@ Module GestioneDati
             ' Right drops the first five characters, leaving " 3.0.f". Val stops at the second
             ' point, so the trailing ".f" does not change the number and VersDati becomes 3.
             LetturaDalFile = "RC_NL " & VersioneProgramma
-            LeggiScriviString(Leggi, LetturaDalFile, False, Primo)
+            LeggiScriviString(Leggi, LetturaDalFile, False, FineDati)
             VersDati = Val(VirgPunt(Right(LetturaDalFile, Len(LetturaDalFile) - 5)))
         End If
 

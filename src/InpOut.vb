@@ -45,9 +45,9 @@ Module InpOut
         Return Valori
     End Function
 
-    Function PrelevaStringa(ByRef T As Testo, ByRef Primo As Boolean) As String
+    Function PrelevaStringa(ByRef T As Testo, ByRef FineDati As Boolean) As String
         PrelevaStringa = ""
-        Primo = False
+        FineDati = False
         Do While T.RigaCorr <= T.NumRighe
             Dim Valori As Collections.Generic.List(Of String) = ValoriRiga(T.a(T.RigaCorr))
             If ValoreCorr < Valori.Count Then
@@ -58,10 +58,10 @@ Module InpOut
             ValoreCorr = 0
         Loop
         'Dati finiti
-        Primo = True
+        FineDati = True
     End Function
 
-    Sub DecrementaRiga(ByRef T As Testo, ByVal n As Integer, ByRef Primo As Boolean)
+    Sub DecrementaRiga(ByRef T As Testo, ByVal n As Integer, ByRef FineDati As Boolean)
         Dim i As Integer
         For i = 1 To n
             ValoreCorr = ValoreCorr - 1
@@ -71,7 +71,7 @@ Module InpOut
             Loop
             If ValoreCorr < 0 Then ValoreCorr = 0
         Next i
-        Primo = False
+        FineDati = False
     End Sub
 
     'Scrittura: Continua = False inizia una nuova riga, True prosegue l'ultima
@@ -83,37 +83,37 @@ Module InpOut
         End If
     End Sub
 
-    Sub LeggiScriviSingle(ByVal Leggi As Boolean, ByRef V As Single, ByVal Continua As Boolean, ByRef Primo As Boolean)
+    Sub LeggiScriviSingle(ByVal Leggi As Boolean, ByRef V As Single, ByVal Continua As Boolean, ByRef FineDati As Boolean)
         If Leggi Then
-            Dim s As String = PrelevaStringa(TxtInp, Primo)
-            If Not Primo Then V = Val(VirgPunt(s))
+            Dim s As String = PrelevaStringa(TxtInp, FineDati)
+            If Not FineDati Then V = Val(VirgPunt(s))
         Else
             ScriviValore(V.ToString("R", Globalization.CultureInfo.InvariantCulture), Continua)
         End If
     End Sub
 
-    Sub LeggiScriviInteger(ByVal Leggi As Boolean, ByRef V As Integer, ByVal Continua As Boolean, ByRef Primo As Boolean)
+    Sub LeggiScriviInteger(ByVal Leggi As Boolean, ByRef V As Integer, ByVal Continua As Boolean, ByRef FineDati As Boolean)
         If Leggi Then
-            Dim s As String = PrelevaStringa(TxtInp, Primo)
-            If Not Primo Then V = Val(VirgPunt(s))
+            Dim s As String = PrelevaStringa(TxtInp, FineDati)
+            If Not FineDati Then V = Val(VirgPunt(s))
         Else
             ScriviValore(V.ToString(Globalization.CultureInfo.InvariantCulture), Continua)
         End If
     End Sub
 
-    Sub LeggiScriviBoolean(ByVal Leggi As Boolean, ByRef V As Boolean, ByVal Continua As Boolean, ByRef Primo As Boolean)
+    Sub LeggiScriviBoolean(ByVal Leggi As Boolean, ByRef V As Boolean, ByVal Continua As Boolean, ByRef FineDati As Boolean)
         If Leggi Then
-            Dim s As String = PrelevaStringa(TxtInp, Primo)
-            If Not Primo Then V = CBool(s)
+            Dim s As String = PrelevaStringa(TxtInp, FineDati)
+            If Not FineDati Then V = CBool(s)
         Else
             ScriviValore(IIf(V, "True", "False"), Continua)
         End If
     End Sub
 
-    Sub LeggiScriviString(ByVal Leggi As Boolean, ByRef V As String, ByVal Continua As Boolean, ByRef Primo As Boolean)
+    Sub LeggiScriviString(ByVal Leggi As Boolean, ByRef V As String, ByVal Continua As Boolean, ByRef FineDati As Boolean)
         If Leggi Then
-            Dim s As String = PrelevaStringa(TxtInp, Primo)
-            If Not Primo Then V = s
+            Dim s As String = PrelevaStringa(TxtInp, FineDati)
+            If Not FineDati Then V = s
         Else
             ScriviValore("""" & V & """", Continua)
         End If
