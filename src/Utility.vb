@@ -202,15 +202,15 @@ Module Utility
             ValInterpol = y1 + ((x - x1) * (y2 - y1)) / (x2 - x1)
         End If
     End Function
-    Function MyFormat(ByVal Riga As String, ByVal V As Object) As String
-        Dim LS As Integer, LR As Integer
+    Function MyFormat(ByVal Formato As String, ByVal V As Object) As String
+        Dim LS As Integer, LF As Integer
         Dim Tmp As String
-        Tmp = Format(V, Riga)
+        Tmp = Format(V, Formato)
         LS = Len(Tmp)
-        LR = Len(Riga)
+        LF = Len(Formato)
         ' The result is padded on the left to the format's length. A longer result is not cut.
-        If LS < LR Then
-            Tmp = Space(LR - LS) & Tmp
+        If LS < LF Then
+            Tmp = Space(LF - LS) & Tmp
         End If
         MyFormat = Tmp
     End Function
