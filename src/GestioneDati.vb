@@ -1328,7 +1328,7 @@ Module GestioneDati
 
         Dim FineDati As Boolean
         Dim LetturaDalFile As String = ""
-        Dim FR As Short
+        Dim PosNome As Short
         Dim VersDati As Single
 
         ' The text buffer is cleared before each read or write, so nothing is left over from a
@@ -1350,10 +1350,10 @@ Module GestioneDati
             ' UCase makes the match case-insensitive, and InStr accepts the marker anywhere in the
             ' line. The version is still cut from a fixed position, so the marker must open the
             ' line for the number to come out right.
-            FR = InStr(LetturaDalFile, "RC_NL")
+            PosNome = InStr(LetturaDalFile, "RC_NL")
             ' A first line without the marker is taken as version 0 and read by the 2.1 reader.
             ' Stepping back one row lets that reader find the section type on the first line.
-            If FR = 0 Then
+            If PosNome = 0 Then
                 'Non c'e' una stringa letta: e' la 2.0 
                 VersDati = 0
                 'Rimanda la stringa letta al posto dovuto (riga inziale) 
