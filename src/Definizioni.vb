@@ -47,8 +47,8 @@ Module Definizioni
     Public Const ResTrazLinSoft As Integer = 3
 
     ''' <summary>
-    ''' These are the codes for ParametriImpostazione.ModScarico, as its comment lists. An unset
-    ''' ModScarico is 0 and therefore reads as ElPlast.
+    ''' These are the codes for Acciaio.ModAcc, in the order the steel law list of the form shows
+    ''' them. An unset ModAcc is 0 and therefore reads as ElPlast.
     ''' </summary>
     Public Const ElPlast As Integer = 0
     Public Const ElIncrud As Integer = 1
