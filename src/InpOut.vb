@@ -104,7 +104,7 @@ Module InpOut
     Sub LeggiScriviBoolean(ByVal Leggi As Boolean, ByRef V As Boolean, ByVal Continua As Boolean, ByRef FineDati As Boolean)
         If Leggi Then
             Dim s As String = PrelevaStringa(TxtInp, FineDati)
-            If Not FineDati Then V = CBool(s)
+            If Not FineDati Then V = s
         Else
             ScriviValore(IIf(V, "True", "False"), Continua)
         End If
@@ -147,7 +147,7 @@ Module InpOut
     End Function
 
     Function Val_Null(ByVal V As Object) As Object
-        Dim Valore As Double = Val(VirgPunt(CStr(V)))
+        Dim Valore As Double = Val(VirgPunt(V))
         If Valore = 0 Then Return Nothing
         Return Valore
     End Function
