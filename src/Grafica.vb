@@ -113,9 +113,9 @@ Module Grafica
         '-----------------------------------------------------------
         ' INVERSIONE ASSE Y E VERSO OPPOSTO !!!!! 
         '-----------------------------------------------------------
-        Punto.X = CInt(Op.X + (X / ScalaLx) / ScalaPx)
+        Punto.X = Op.X + (X / ScalaLx) / ScalaPx
         ' Subtracting moves positive Y upward, since screen Y grows downward.
-        Punto.Y = CInt(Op.Y - (Y / ScalaLy) / ScalaPy)
+        Punto.Y = Op.Y - (Y / ScalaLy) / ScalaPy
 
     End Function
 
