@@ -414,7 +414,7 @@ Module DiscrSez
             ArmG.yB(j) = Copriferro
             ArmG.fi(j) = ArmR.DbSpiSup
             ' Bar area from the diameter: fi = 16 gives about 201.06.
-            ArmG.A(j) = CSng(3.141592654 * ArmG.fi(j) ^ 2 / 4)
+            ArmG.A(j) = PI * ArmG.fi(j) ^ 2 / 4
         Next i
 
         '   BARRE SPIGOLO INF (2)
@@ -424,7 +424,7 @@ Module DiscrSez
             ArmG.xB(j) = Copriferro + (i - 1) * dxBar
             ArmG.yB(j) = SezR.H - Copriferro
             ArmG.fi(j) = ArmR.DbSpiInf
-            ArmG.A(j) = CSng(3.141592654 * ArmG.fi(j) ^ 2 / 4)
+            ArmG.A(j) = PI * ArmG.fi(j) ^ 2 / 4
         Next i
 
         '   BARRE PARETE SUP (NbSup)
@@ -438,7 +438,7 @@ Module DiscrSez
                 ArmG.xB(j) = Copriferro + i * dxBar
                 ArmG.yB(j) = Copriferro
                 ArmG.fi(j) = ArmR.DbSup
-                ArmG.A(j) = CSng(3.141592654 * ArmG.fi(j) ^ 2 / 4)
+                ArmG.A(j) = PI * ArmG.fi(j) ^ 2 / 4
             Next i
         End If
 
@@ -450,7 +450,7 @@ Module DiscrSez
                 ArmG.xB(j) = Copriferro + i * dxBar
                 ArmG.yB(j) = SezR.H - Copriferro
                 ArmG.fi(j) = ArmR.DbInf
-                ArmG.A(j) = CSng(3.141592654 * ArmG.fi(j) ^ 2 / 4)
+                ArmG.A(j) = PI * ArmG.fi(j) ^ 2 / 4
             Next i
         End If
 
@@ -462,14 +462,14 @@ Module DiscrSez
                 ArmG.xB(j) = Copriferro
                 ArmG.yB(j) = Copriferro + i * dxBar
                 ArmG.fi(j) = ArmR.DbPar
-                ArmG.A(j) = CSng(3.141592654 * ArmG.fi(j) ^ 2 / 4)
+                ArmG.A(j) = PI * ArmG.fi(j) ^ 2 / 4
                 'Barre simmetriche sul lato opposto
                 ArmG.xB(j + ArmR.NbPar) = SezR.B - Copriferro
                 ' Indices j + NbPar run up to 4 + NbSup + NbInf + 2*NbPar, the last slot of the
                 ' array.
                 ArmG.yB(j + ArmR.NbPar) = ArmG.yB(j)
                 ArmG.fi(j + ArmR.NbPar) = ArmR.DbPar
-                ArmG.A(j + ArmR.NbPar) = CSng(3.141592654 * ArmG.fi(j) ^ 2 / 4)
+                ArmG.A(j + ArmR.NbPar) = PI * ArmG.fi(j) ^ 2 / 4
             Next i
         End If
 
@@ -636,7 +636,7 @@ Module DiscrSez
 
         '   2. BARRE SPIGOLO SUP (2)
         dxBar = Sez.B - 2 * Copriferro
-        Areab = CSng(3.141592654 * Arm.DbSpiSup ^ 2 / 4)
+        Areab = PI * Arm.DbSpiSup ^ 2 / 4
         For i = 1 To 2
             j = i
             EleS(j).xG = Copriferro + (i - 1) * dxBar
@@ -647,7 +647,7 @@ Module DiscrSez
 
         '   3. BARRE SPIGOLO INF (2)
         dxBar = Sez.B - 2 * Copriferro
-        Areab = CSng(3.141592654 * Arm.DbSpiInf ^ 2 / 4)
+        Areab = PI * Arm.DbSpiInf ^ 2 / 4
         For i = 1 To 2
             j = i + 2
             EleS(j).xG = Copriferro + (i - 1) * dxBar
@@ -659,7 +659,7 @@ Module DiscrSez
         '   4. BARRE PARETE SUP (NbSup)
         If Arm.NbSup > 0 Then
             dxBar = (Sez.B - 2 * Copriferro) / (Arm.NbSup + 1)
-            Areab = CSng(3.141592654 * Arm.DbSup ^ 2 / 4)
+            Areab = PI * Arm.DbSup ^ 2 / 4
             For i = 1 To Arm.NbSup
                 j = i + 4
                 EleS(j).xG = Copriferro + i * dxBar
@@ -672,7 +672,7 @@ Module DiscrSez
         '   5. BARRE PARETE INF (NbInf)
         If Arm.NbInf > 0 Then
             dxBar = (Sez.B - 2 * Copriferro) / (Arm.NbInf + 1)
-            Areab = CSng(3.141592654 * Arm.DbInf ^ 2 / 4)
+            Areab = PI * Arm.DbInf ^ 2 / 4
             For i = 1 To Arm.NbInf
                 j = i + 4 + Arm.NbSup
                 EleS(j).xG = Copriferro + i * dxBar
@@ -685,7 +685,7 @@ Module DiscrSez
         '   6. BARRE PARETE LATERALI (NbPar per lato)
         If Arm.NbPar > 0 Then
             dxBar = (Sez.H - 2 * Copriferro) / (Arm.NbPar + 1)
-            Areab = CSng(3.141592654 * Arm.DbPar ^ 2 / 4)
+            Areab = PI * Arm.DbPar ^ 2 / 4
             For i = 1 To Arm.NbPar
                 j = i + 4 + Arm.NbSup + Arm.NbInf
                 EleS(j).xG = Copriferro
