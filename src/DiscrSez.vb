@@ -234,12 +234,12 @@ Module DiscrSez
         End If
 
         '   Rette dei tre lati: (x0,y0) lato i1-i2, (x1,y1) lato j-i2, (x2,y2) lato j-i1
-        RettaPer2punti(CSng(Triang.xP(i1)), CSng(Triang.yP(i1)), CSng(Triang.xP(i2)), CSng(Triang.yP(i2)), x0, y0)
-        RettaPer2punti(CSng(Triang.xP(j)), CSng(Triang.yP(j)), CSng(Triang.xP(i2)), CSng(Triang.yP(i2)), x1, y1)
-        RettaPer2punti(CSng(Triang.xP(j)), CSng(Triang.yP(j)), CSng(Triang.xP(i1)), CSng(Triang.yP(i1)), x2, y2)
+        RettaPer2punti(Triang.xP(i1), Triang.yP(i1), Triang.xP(i2), Triang.yP(i2), x0, y0)
+        RettaPer2punti(Triang.xP(j), Triang.yP(j), Triang.xP(i2), Triang.yP(i2), x1, y1)
+        RettaPer2punti(Triang.xP(j), Triang.yP(j), Triang.xP(i1), Triang.yP(i1), x2, y2)
 
         '   Ascissa iniziale sul lato i1-i2 (vertice inferiore)
-        q = CSng(Triang.xP(i2))
+        q = Triang.xP(i2)
 
         ' If vertex j is level with the bottom vertex, the first strip starts from a flat base
         ' between i2 and j. Otherwise both sides start from the single bottom vertex.
@@ -247,7 +247,7 @@ Module DiscrSez
             '   Ascissa iniziale sull'altro lato
             q2 = q
         Else
-            q2 = CSng(Triang.xP(j))
+            q2 = Triang.xP(j)
         End If
         '	Ciclo per la discretizzazione del triangolo
         For i = 1 To Triang.nStrisce
@@ -266,7 +266,7 @@ Module DiscrSez
                     Triang.t(i) = Hmax - Triang.yG(i - 1) - Triang.t(i - 1) / 2
                 End If
                 Triang.yG(i) = Hmax - Triang.t(i) / 2
-                Y0str = CSng(Hmax)
+                Y0str = Hmax
             End If
             ' RettaPer2punti marks a vertical side with slope 1E+20 and gives its x as the
             ' intercept, so a slope above 5E+19 means a constant x. Here x0/y0, x1/y1 and x2/y2
@@ -275,7 +275,7 @@ Module DiscrSez
             If x0 > 5.0E+19 Then
                 penU = y0
             Else
-                penU = CSng((Triang.yG(i) - y0) / x0)
+                penU = (Triang.yG(i) - y0) / x0
             End If
             If x0 > 5.0E+19 Then
                 penU1 = y0
@@ -288,20 +288,20 @@ Module DiscrSez
                 If x2 > 5.0E+19 Then
                     penL = y2
                 Else
-                    penL = CSng((Triang.yG(i) - y2) / x2)
+                    penL = (Triang.yG(i) - y2) / x2
                 End If
             ElseIf x1 > 5.0E+19 Then
                 penL = y1
             Else
-                penL = CSng((Triang.yG(i) - y1) / x1)
+                penL = (Triang.yG(i) - y1) / x1
             End If
             ' q1 is the x of the other side at the strip top. On the last strip it is the apex, or
             ' vertex j when j is level with the top vertex.
             If i = Triang.nStrisce Then
                 If Not Utility.QuasiUgualeConTolleranza(Triang.yP(i1), Triang.yP(j), 0.01F) Then
-                    q1 = CSng(Triang.xP(i1))
+                    q1 = Triang.xP(i1)
                 Else
-                    q1 = CSng(Triang.xP(j))
+                    q1 = Triang.xP(j)
                 End If
             ElseIf Y0str > Triang.yP(j) Then
                 If x2 > 5.0E+19 Then
