@@ -533,15 +533,15 @@ Module DiscrSez
         SezNC.Prop = DiscrSez.ProprSezGen(SezNC)
         ' As in PreparaSezAss, limits are set only for a real polygon (nP = 0 when B or H is zero).
         If SezNC.nP >= 3 Then
-            SezNC.yMin = CSng(Grafica.Min1(1, SezNC.nP, SezNC.yP))
-            SezNC.yMax = CSng(Grafica.Max1(1, SezNC.nP, SezNC.yP))
+            SezNC.yMin = Grafica.Min1(1, SezNC.nP, SezNC.yP)
+            SezNC.yMax = Grafica.Max1(1, SezNC.nP, SezNC.yP)
         End If
 
         SezC = SezioneConfinata(Copriferro, SezNC)
         SezC.Prop = DiscrSez.ProprSezGen(SezC)
         If SezC.nP >= 3 Then
-            SezC.yMin = CSng(Grafica.Min1(1, SezC.nP, SezC.yP))
-            SezC.yMax = CSng(Grafica.Max1(1, SezC.nP, SezC.yP))
+            SezC.yMin = Grafica.Min1(1, SezC.nP, SezC.yP)
+            SezC.yMax = Grafica.Max1(1, SezC.nP, SezC.yP)
         End If
 
         ' An empty polygon has no vertex for SezToTria: it gives no strips.
@@ -572,16 +572,16 @@ Module DiscrSez
         ' Limits are set only for a real polygon. SezRettToGen gives nP = 0 when B or H is zero,
         ' and yMin and yMax then keep their previous values.
         If SezNC.nP >= 3 Then
-            SezNC.yMin = CSng(Grafica.Min1(1, SezNC.nP, SezNC.yP))
-            SezNC.yMax = CSng(Grafica.Max1(1, SezNC.nP, SezNC.yP))
+            SezNC.yMin = Grafica.Min1(1, SezNC.nP, SezNC.yP)
+            SezNC.yMax = Grafica.Max1(1, SezNC.nP, SezNC.yP)
         End If
 
         SezC = SezioneConfinata(Copriferro, SezNC)
         SezC.Prop = DiscrSez.ProprSezGen(SezC)
 
         If SezC.nP >= 3 Then
-            SezC.yMin = CSng(Grafica.Min1(1, SezC.nP, SezC.yP))
-            SezC.yMax = CSng(Grafica.Max1(1, SezC.nP, SezC.yP))
+            SezC.yMin = Grafica.Min1(1, SezC.nP, SezC.yP)
+            SezC.yMax = Grafica.Max1(1, SezC.nP, SezC.yP)
         End If
     End Sub
 
@@ -612,7 +612,7 @@ Module DiscrSez
         SezToTria(SezC, DyMin, Esatta, nTriaC, TriaC, nEleC, EleC)
 
         'Strisce della confinata con area cambiata di segno
-        nEleCTempN = CShort(nEleC)
+        nEleCTempN = nEleC
         ReDim EleCTempN(nEleCTempN)
         For ii = 1 To nEleCTempN
             EleCTempN(ii).xG = EleC(ii).xG
@@ -735,27 +735,27 @@ Module DiscrSez
         Do
             If i1 > nEle1 Then
                 Do
-                    nEle = CShort(nEle + 1)
+                    nEle = nEle + 1
                     ReDim Preserve Ele(nEle)
                     Ele(nEle).xG = Ele2(i2).xG
                     Ele(nEle).yG = Ele2(i2).yG
                     Ele(nEle).A = Ele2(i2).A
                     Ele(nEle).t = Ele2(i2).t
-                    i2 = CShort(i2 + 1)
+                    i2 = i2 + 1
                 Loop While i2 <= nEle2
             ElseIf i2 > nEle2 Then
                 Do
-                    nEle = CShort(nEle + 1)
+                    nEle = nEle + 1
                     ReDim Preserve Ele(nEle)
                     Ele(nEle).xG = Ele1(i1).xG
                     Ele(nEle).yG = Ele1(i1).yG
                     Ele(nEle).A = Ele1(i1).A
                     Ele(nEle).t = Ele1(i1).t
-                    i1 = CShort(i1 + 1)
+                    i1 = i1 + 1
                 Loop While i1 <= nEle1
             ElseIf Utility.QuasiUgualeConTolleranza(Ele1(i1).yG, Ele2(i2).yG, 0.01F) And Utility.QuasiUgualeConTolleranza(Ele1(i1).t, Ele2(i2).t, 0.01F) Then
                 'Elementi fondibili in uno solo
-                nEle = CShort(nEle + 1)
+                nEle = nEle + 1
                 ReDim Preserve Ele(nEle)
                 Ele(nEle).yG = Ele1(i1).yG
                 Ele(nEle).t = Ele1(i1).t
@@ -763,24 +763,24 @@ Module DiscrSez
                 ' The centroid of the fused strip is weighted by signed areas. Example: A = 10 at
                 ' x = 5 and A = -4 at x = 8 give A = 6 and xG = (50 - 32) / 6 = 3.
                 Ele(nEle).xG = (Ele1(i1).A * Ele1(i1).xG + Ele2(i2).A * Ele2(i2).xG) / Ele(nEle).A
-                i1 = CShort(i1 + 1)
-                i2 = CShort(i2 + 1)
+                i1 = i1 + 1
+                i2 = i2 + 1
             ElseIf Ele1(i1).yG < Ele2(i2).yG Then
-                nEle = CShort(nEle + 1)
+                nEle = nEle + 1
                 ReDim Preserve Ele(nEle)
                 Ele(nEle).xG = Ele1(i1).xG
                 Ele(nEle).yG = Ele1(i1).yG
                 Ele(nEle).A = Ele1(i1).A
                 Ele(nEle).t = Ele1(i1).t
-                i1 = CShort(i1 + 1)
+                i1 = i1 + 1
             Else
-                nEle = CShort(nEle + 1)
+                nEle = nEle + 1
                 ReDim Preserve Ele(nEle)
                 Ele(nEle).xG = Ele2(i2).xG
                 Ele(nEle).yG = Ele2(i2).yG
                 Ele(nEle).A = Ele2(i2).A
                 Ele(nEle).t = Ele2(i2).t
-                i2 = CShort(i2 + 1)
+                i2 = i2 + 1
             End If
 
         Loop While i1 <= nEle1 Or i2 <= nEle2
@@ -843,8 +843,8 @@ Module DiscrSez
             ' is (Copriferro, Copriferro). A straight vertex has AngMezzo = 90° and moves by
             ' exactly Copriferro.
             Dist = Copriferro / Math.Sin(AngMezzo)
-            SezC.xP(i) = CSng(SezNC.xP(i) + Dist * Math.Cos(AngBis))
-            SezC.yP(i) = CSng(SezNC.yP(i) + Dist * Math.Sin(AngBis))
+            SezC.xP(i) = SezNC.xP(i) + Dist * Math.Cos(AngBis)
+            SezC.yP(i) = SezNC.yP(i) + Dist * Math.Sin(AngBis)
         Next
         SezioneConfinata = SezC
 
@@ -857,12 +857,12 @@ Module DiscrSez
         Dim i As Short
 
         ReDim Ele(Tria.nStrisce)
-        nEle = CShort(Tria.nStrisce)
+        nEle = Tria.nStrisce
         For i = 1 To nEle
-            Ele(i).xG = CSng(Tria.xG(i))
-            Ele(i).yG = CSng(Tria.yG(i))
-            Ele(i).A = CSng(Tria.A(i))
-            Ele(i).t = CSng(Tria.t(i))
+            Ele(i).xG = Tria.xG(i)
+            Ele(i).yG = Tria.yG(i)
+            Ele(i).A = Tria.A(i)
+            Ele(i).t = Tria.t(i)
         Next
 
     End Sub
@@ -1026,12 +1026,12 @@ Module DiscrSez
     Sub TrasformaCoordinate(ByVal Alfa As Single, ByVal x As Single, ByVal y As Single, ByRef x1 As Single, ByRef y1 As Single)
 
         Dim AlfaRad As Single, SinA As Single, CosA As Single
-        AlfaRad = CSng(Alfa * Math.PI / 180)
-        CosA = CSng(Math.Cos(AlfaRad))
+        AlfaRad = Alfa * Math.PI / 180
+        CosA = Math.Cos(AlfaRad)
         ' Math.Cos(π/2) yields a tiny nonzero number rather than 0; forcing it to 0 keeps a 90°
         ' rotation exact. Only 90° gets this treatment.
         If Utility.QuasiUguale(AlfaRad, Math.PI / 2) Then CosA = 0
-        SinA = CSng(Math.Sin(AlfaRad))
+        SinA = Math.Sin(AlfaRad)
         x1 = x * CosA + y * SinA
         y1 = y * CosA - x * SinA
 
