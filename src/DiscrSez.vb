@@ -163,7 +163,7 @@ Module DiscrSez
         '           A() = Area di ogni striscia
         '           t() = Altezza di ogni striscia
 
-        Dim x0 As Single, y0 As Single, x1 As Single, y1 As Single, x2 As Single, y2 As Single
+        Dim m0 As Single, n0 As Single, m1 As Single, n1 As Single, m2 As Single, n2 As Single
         Dim penU As Single, penU1 As Single, penL As Single, q As Single, q1 As Single, q2 As Single
         Dim Y0str As Single
         Dim Nstrisce As Integer, i As Short, i1 As Short, i2 As Short, j As Short
@@ -233,10 +233,10 @@ Module DiscrSez
             dyStr = Hstr / Triang.nStrisce
         End If
 
-        '   Rette dei tre lati: (x0,y0) lato i1-i2, (x1,y1) lato j-i2, (x2,y2) lato j-i1
-        RettaPer2punti(Triang.xP(i1), Triang.yP(i1), Triang.xP(i2), Triang.yP(i2), x0, y0)
-        RettaPer2punti(Triang.xP(j), Triang.yP(j), Triang.xP(i2), Triang.yP(i2), x1, y1)
-        RettaPer2punti(Triang.xP(j), Triang.yP(j), Triang.xP(i1), Triang.yP(i1), x2, y2)
+        '   Rette dei tre lati: (m0,n0) lato i1-i2, (m1,n1) lato j-i2, (m2,n2) lato j-i1
+        RettaPer2punti(Triang.xP(i1), Triang.yP(i1), Triang.xP(i2), Triang.yP(i2), m0, n0)
+        RettaPer2punti(Triang.xP(j), Triang.yP(j), Triang.xP(i2), Triang.yP(i2), m1, n1)
+        RettaPer2punti(Triang.xP(j), Triang.yP(j), Triang.xP(i1), Triang.yP(i1), m2, n2)
 
         '   Ascissa iniziale sul lato i1-i2 (vertice inferiore)
         q = Triang.xP(i2)
@@ -269,31 +269,31 @@ Module DiscrSez
                 Y0str = Hmax
             End If
             ' RettaPer2punti marks a vertical side with slope 1E+20 and gives its x as the
-            ' intercept, so a slope above 5E+19 means a constant x. Here x0/y0, x1/y1 and x2/y2
-            ' hold slope and intercept, not coordinates. penU and penU1 are the x on side i1-i2 at
+            ' intercept, so a slope above 5E+19 means a constant x. Here m0/n0, m1/n1 and m2/n2
+            ' hold slope and intercept. penU and penU1 are the x on side i1-i2 at
             ' the strip centroid and at the strip top.
-            If x0 > 5.0E+19 Then
-                penU = y0
+            If m0 > 5.0E+19 Then
+                penU = n0
             Else
-                penU = (Triang.yG(i) - y0) / x0
+                penU = (Triang.yG(i) - n0) / m0
             End If
-            If x0 > 5.0E+19 Then
-                penU1 = y0
+            If m0 > 5.0E+19 Then
+                penU1 = n0
             Else
-                penU1 = (Y0str - y0) / x0
+                penU1 = (Y0str - n0) / m0
             End If
             ' Above vertex j the other side is j-i1, and below it j-i2; penL is the x of that side
             ' at the strip centroid.
             If Triang.yG(i) > Triang.yP(j) Then
-                If x2 > 5.0E+19 Then
-                    penL = y2
+                If m2 > 5.0E+19 Then
+                    penL = n2
                 Else
-                    penL = (Triang.yG(i) - y2) / x2
+                    penL = (Triang.yG(i) - n2) / m2
                 End If
-            ElseIf x1 > 5.0E+19 Then
-                penL = y1
+            ElseIf m1 > 5.0E+19 Then
+                penL = n1
             Else
-                penL = (Triang.yG(i) - y1) / x1
+                penL = (Triang.yG(i) - n1) / m1
             End If
             ' q1 is the x of the other side at the strip top. On the last strip it is the apex, or
             ' vertex j when j is level with the top vertex.
@@ -304,15 +304,15 @@ Module DiscrSez
                     q1 = Triang.xP(j)
                 End If
             ElseIf Y0str > Triang.yP(j) Then
-                If x2 > 5.0E+19 Then
-                    q1 = y2
+                If m2 > 5.0E+19 Then
+                    q1 = n2
                 Else
-                    q1 = (Y0str - y2) / x2
+                    q1 = (Y0str - n2) / m2
                 End If
-            ElseIf x1 > 5.0E+19 Then
-                q1 = y1
+            ElseIf m1 > 5.0E+19 Then
+                q1 = n1
             Else
-                q1 = (Y0str - y1) / x1
+                q1 = (Y0str - n1) / m1
             End If
             Triang.xG(i) = (penU + penL) / 2
             ' Area = t * (bottom width + 2 * middle width + top width) / 4, with widths q2 - q,
