@@ -976,7 +976,7 @@ Module DiscrSez
         Ele.EpsMax = 0.0
         Ele.EpsMaxR = 0.0
         Ele.StatoC = 0
-        If ModTra = 0 Then     'Modello M/C
+        If ModTra = NoResTraz Then     'Modello M/C
             Ele.StatoT = 1
         Else
             Ele.StatoT = 0  'Modello standard
@@ -986,7 +986,7 @@ Module DiscrSez
         Ele.ResC = 1!
         Ele.RottoTs = 0!
         Ele.RottoTi = 0!
-        If ModTra = 0 Then
+        If ModTra = NoResTraz Then
             Ele.ResT = 0!
         Else
             Ele.ResT = 1.0!

@@ -266,18 +266,18 @@ Module SigmaEpsilon
 
         'Assegna i dati al tratto teso del calcestruzzo
         Select Case Cls.ModClsTra
-            Case 0
+            Case NoResTraz
                 Cls.Eps0tra = 0
                 Cls.EpsUtra = 0
-            Case 1
+            Case ResTrazLin
                 Cls.Eps0tra = Cls.fct / Cls.Ec0
                 Cls.EpsUtra = Cls.Eps0tra
-            Case 2
+            Case ResTrazNL
                 ' Doubling the strain makes the parabola in SigmaC_Monotona start with slope Ec0
                 ' and peak at fct.
                 Cls.Eps0tra = 2 * Cls.fct / Cls.Ec0
                 Cls.EpsUtra = Cls.Eps0tra
-            Case 3
+            Case ResTrazLinSoft
                 Cls.Eps0tra = Cls.fct / Cls.Ec0
                 ' A very large ultimate strain leaves the softening branch without a practical
                 ' cut-off.
@@ -422,13 +422,13 @@ Module SigmaEpsilon
 
             Rapp = Eps / Cls.Eps0tra
             Select Case Cls.ModClsTra
-                Case 0 'Non resistente a trazione
+                Case NoResTraz 'Non resistente a trazione
                     Sig = 0
-                Case 1 'Lineare
+                Case ResTrazLin 'Lineare
                     Sig = Rapp * Cls.fct
-                Case 2 'Lineare a tratti
+                Case ResTrazNL 'Lineare a tratti
                     Sig = Rapp * (2 - Rapp) * Cls.fct
-                Case 3 'Monotona a tratti
+                Case ResTrazLinSoft 'Monotona a tratti
                     If (Rapp <= 1) Then
                         Sig = Rapp * Cls.fct
                     Else
