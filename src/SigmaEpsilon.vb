@@ -119,7 +119,7 @@ Module SigmaEpsilon
         Modificato = False
 
         Select Case Cls.ModClsCom
-            Case 0 'KENT & PARK (1971)
+            Case Mander 'KENT & PARK (1971)
                 ' With AlfaOmega = 0 this gives fi = 1, reproducing unconfined concrete. Worked:
                 ' AlfaOmega = 0.1 gives fi ≈ 1.310 and an EpsC0 factor of 1 + 5·0.310 = 2.55.
                 fi = 2.254 * Math.Sqrt(1 + 3.97 * AlfaOmega) - AlfaOmega - 1.254
@@ -127,7 +127,7 @@ Module SigmaEpsilon
                 Cls.C.EpsC0 = Cls.NC.EpsC0 * (1 + 5 * (fi - 1))
                 Cls.C.EpsCU = Cls.NC.EpsCU + 1.4 * AlfaOmega / fi * epsSu
 
-            Case 1 'BRUSCHI & MONTI (1995)
+            Case KentPark 'BRUSCHI & MONTI (1995)
                 ' AlfaOmega 0.1 gives 10% more strength and strain at peak.
                 fi = 1 + AlfaOmega
                 Cls.C.fc = Cls.NC.fc * fi
@@ -140,7 +140,7 @@ Module SigmaEpsilon
                     Cls.C.Eps50h = 0.75 * Rho * Math.Sqrt(B / PassoStaffe)
                 End If
 
-            Case 2 'BRUSCHI & MONTI (1995) con fi
+            Case SarginTeo 'BRUSCHI & MONTI (1995) con fi
                 ' Holds fc times the factor, not its root; the square root is taken where it is
                 ' used.
                 Dim SQRTfco As Double = Cls.NC.fc * 145.0377439
@@ -164,7 +164,7 @@ Module SigmaEpsilon
                 Cls.C.fc = Cls.NC.fc * fi
                 Cls.C.EpsCU = Cls.NC.EpsCU + 0.1 * AlfaOmega
 
-            Case 3, 4, 5 'SAATCIOGLU & RAZVI' (1992)
+            Case Sargin, EC2, ParRet 'SAATCIOGLU & RAZVI' (1992)
                 ' Both branches give fi = 1.25 at AlfaOmega = 0.1, so the factor is continuous
                 ' across the switch.
                 If AlfaOmega <= 0.1 Then
@@ -188,7 +188,7 @@ Module SigmaEpsilon
         End If
 
         'Limitazione di EpsCU secondo J.Bisch: Concrete uniaxial model for time-dependent analysis of reinforced concrete cross-section under short-term loading, Department of civil engineering McGill university, Montreal, 1991
-        If Cls.ModClsCom = 2 Or Cls.ModClsCom = 3 Or Cls.ModClsCom = 4 Then
+        If Cls.ModClsCom = SarginTeo Or Cls.ModClsCom = Sargin Or Cls.ModClsCom = EC2 Then
             ' The cap A/(1−D)·EpsC0 uses the A and D just refreshed by DatiLegameRicavatiC, so it
             ' must stay after that call. Worked: A = 2, D = 0.5 gives a ceiling of 4·EpsC0; with D
             ' = 0 (model 4) the ceiling is A·EpsC0.
@@ -206,23 +206,23 @@ Module SigmaEpsilon
     ''' </summary>
     Public Sub DatiLegameRicavatiC(ByRef Cls As Calcestruzzo)
         Select Case Cls.ModClsCom
-            Case 0 'KENT & PARK (1971)
+            Case Mander 'KENT & PARK (1971)
                 Dim Rapp As Double
                 Rapp = Cls.C.fc / Cls.C.EpsC0
                 ' r uses the secant modulus fc/EpsC0 and needs Ec0 larger than it. Worked: Ec0 =
                 ' 31500, fc = 30, EpsC0 = 0.002 give secant 15000 and r = 31500/16500 ≈ 1.91.
                 Cls.C.r = Cls.Ec0 / (Cls.Ec0 - Rapp)
 
-            Case 1 'BRUSCHI & MONTI (1995)
+            Case KentPark 'BRUSCHI & MONTI (1995)
                 Cls.C.Eps50 = Cls.NC.Eps50 + Cls.C.Eps50h
                 Cls.C.Z = 0.5 / (Cls.C.Eps50 - Cls.C.EpsC0)
 
-            Case 2, 3 'SAATCIOGLU & RAZVI (1992), NLFiberSection3d
+            Case SarginTeo, Sargin 'SAATCIOGLU & RAZVI (1992), NLFiberSection3d
                 Cls.C.A = Cls.Ec0 * Cls.C.EpsC0 / Cls.C.fc
                 ' D depends on the unconfined fc even for the confined curve; fc = 30 gives D =
                 ' 0.5825.
                 Cls.C.D = 0.8 - 0.00725 * Cls.NC.fc
-            Case 4 'SAATCIOGLU & RAZVI (1992), ATENA 2D
+            Case EC2 'SAATCIOGLU & RAZVI (1992), ATENA 2D
                 Cls.C.A = Cls.Ec0 * Cls.C.EpsC0 / Cls.C.fc
                 Cls.C.D = 0
         End Select
@@ -231,22 +231,22 @@ Module SigmaEpsilon
         'Serve per calcolare le grandezze di NC, ancora non utilizzabili perchè manca ancora il confinato
 
         Select Case Cls.ModClsCom
-            Case 0 'KENT & PARK (1971)
+            Case Mander 'KENT & PARK (1971)
                 Dim Rapp As Double
                 Rapp = Cls.NC.fc / Cls.NC.EpsC0
                 Cls.NC.r = Cls.Ec0 / (Cls.Ec0 - Rapp)
 
-            Case 1 'BRUSCHI & MONTI (1995)
+            Case KentPark 'BRUSCHI & MONTI (1995)
                 ' The denominator vanishes at fc ≈ 6.9. Worked: fc = 30 gives 11.7/3350 ≈ 0.00349.
                 Cls.NC.Eps50 = (3 + 0.29 * Cls.NC.fc) / (145 * Cls.NC.fc - 1000)
                 ' Z is the softening slope that brings the stress down to half of fc at Eps50; it
                 ' is positive only when Eps50 > EpsC0.
                 Cls.NC.Z = 0.5 / (Cls.NC.Eps50 - Cls.NC.EpsC0)
 
-            Case 2, 3 'SAATCIOGLU & RAZVI (1992), NLFiberSection2d
+            Case SarginTeo, Sargin 'SAATCIOGLU & RAZVI (1992), NLFiberSection2d
                 Cls.NC.A = Cls.Ec0 * Cls.NC.EpsC0 / Cls.NC.fc
                 Cls.NC.D = 0.8 - 0.00725 * Cls.NC.fc
-            Case 4 'SAATCIOGLU & RAZVI (1992), ATENA 2D
+            Case EC2 'SAATCIOGLU & RAZVI (1992), ATENA 2D
                 Cls.NC.A = Cls.Ec0 * Cls.NC.EpsC0 / Cls.NC.fc
                 Cls.NC.D = 0
         End Select
@@ -384,24 +384,24 @@ Module SigmaEpsilon
             'Rapp e Sig sono positivi
             Rapp = -Eps / DatiLeg.EpsC0
             Select Case Cls.ModClsCom
-                Case 2, 3, 4 'SAATCIOGLU & RAZVI (1992)
+                Case SarginTeo, Sargin, EC2 'SAATCIOGLU & RAZVI (1992)
                     'Implementazione del Fortran, però Sig + che rappresenta -SigmaC
                     Sig = -DatiLeg.fc * (DatiLeg.A * Rapp + (DatiLeg.D - 1) * Rapp ^ 2) / (1 + (DatiLeg.A - 2) * Rapp + DatiLeg.D * Rapp ^ 2)
-                Case 5 'CEB-FIP 1990
+                Case ParRet 'CEB-FIP 1990
                     If Rapp <= 1 Then
                         ' Reaches −fc at Rapp = 1 and stays there beyond it.
                         Sig = -DatiLeg.fc * (1 - (1 - Rapp) ^ DatiLeg.ExpN)
                     Else
                         Sig = -DatiLeg.fc
                     End If
-                Case 0 'KENT & PARK (1971)
+                Case Mander 'KENT & PARK (1971)
                     Dim Rap As Single
                     Rap = DatiLeg.fc / DatiLeg.EpsC0
                     'Modificare ogni volta l'Ec0
                     DatiLeg.r = 1.05 * Cls.Ec / (1.05 * Cls.Ec - Rap)
                     ' At Rapp = 1 this gives exactly −fc for any r.
                     Sig = -DatiLeg.fc * Rapp * DatiLeg.r / (DatiLeg.r - 1 + (Rapp) ^ DatiLeg.r)
-                Case 1 'BRUSCHI & MONTI (1995)
+                Case KentPark 'BRUSCHI & MONTI (1995)
                     'Modificare ogni volta lo Z
                     DatiLeg.Z = 0.5 / (DatiLeg.Eps50 - DatiLeg.EpsC0)
                     If Rapp <= 1 Then
