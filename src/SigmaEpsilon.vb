@@ -488,20 +488,20 @@ Module SigmaEpsilon
         SigTemp = EleS.SigPrec + (Eps - EleS.EpsPrec) * Acc.Es
 
         'Verifica se si è in crisi da plasticizzazione eccessiva
-        If (Acc.ModAcc = 1 Or Acc.ModAcc = 2) And Math.Abs(Eps) > Acc.EpsSU Then
+        If (Acc.ModAcc = ElIncrud Or Acc.ModAcc = Priestley) And Math.Abs(Eps) > Acc.EpsSU Then
             SigTemp = 0
         Else
             Select Case Acc.ModAcc
-                Case 0
+                Case ElPlast
                     SigT = Acc.fy
                     SigC = -Acc.fy
-                Case 1
+                Case ElIncrud
                     ' The bounds translate with the hardening slope. Worked: fy 450, EpsY 0.00225,
                     ' Eincr 1000, Eps 0.01 give SigT 457.75.
                     SigT = Acc.fy + (Eps - Acc.EpsY) * Acc.Eincr
                     SigC = -Acc.fy + (Eps + Acc.EpsY) * Acc.Eincr
 
-                Case 2 '-- modello bilineare attenuato --
+                Case Priestley '-- modello bilineare attenuato --
                     ' Compression strains also fall here, keeping SigT at fy.
                     If Eps <= Acc.EpsH Then
                         'Entra nella fase plastica perfetta
@@ -540,7 +540,7 @@ Module SigmaEpsilon
 
         '-- modello perfettamente linearizzato --
         Select Case Acc.ModAcc
-            Case 0
+            Case ElPlast
                 If Math.Abs(Eps) <= Math.Abs(Acc.EpsY) Then
                     'Entra nel campo elastico lineare
                     SigmaS_Carico = Acc.Es * Eps
@@ -548,7 +548,7 @@ Module SigmaEpsilon
                     SigmaS_Carico = System.Math.Sign(Eps) * Acc.fy
                 End If
 
-            Case 1 '-- modello bilineare --
+            Case ElIncrud '-- modello bilineare --
                 If Math.Abs(Eps) <= Math.Abs(Acc.EpsY) Then
                     'Entra nel campo elastico lineare
                     SigmaS_Carico = Acc.Es * Eps
@@ -557,7 +557,7 @@ Module SigmaEpsilon
                     SigmaS_Carico = System.Math.Sign(Eps) * Acc.fy + (Eps - System.Math.Sign(Eps) * Acc.EpsY) * Acc.Eincr
                 End If
 
-            Case 2 '-- modello bilineare attenuato --
+            Case Priestley '-- modello bilineare attenuato --
                 If Math.Abs(Eps) <= Math.Abs(Acc.EpsY) Then
                     'Entra nel campo elastico lineare
                     SigmaS_Carico = Acc.Es * Eps
@@ -574,14 +574,14 @@ Module SigmaEpsilon
         SigmaS_Scarico = 0
 
         Select Case Acc.ModAcc
-            Case 0 '-- modello perfettamente lineare --
+            Case ElPlast '-- modello perfettamente lineare --
                 SigmaS_Scarico = EleS.SigPrec + Acc.Es * (EleS.EpsCorr - EleS.EpsPrec)
 
                 If Math.Abs(SigmaS_Scarico) > Math.Abs(Acc.fy) Then
                     SigmaS_Scarico = System.Math.Sign(SigmaS_Scarico) * Acc.fy
                 End If
 
-            Case 1 '-- modello bilineare --
+            Case ElIncrud '-- modello bilineare --
                 If Eps > 0 Then
                     ' The unloading line crosses zero stress at EpsMax − EpsY in tension and at
                     ' EpsMin + EpsY in compression.
@@ -594,7 +594,7 @@ Module SigmaEpsilon
                     SigmaS_Scarico = System.Math.Sign(SigmaS_Scarico) * (Acc.fy + (Math.Abs(Eps) - Acc.EpsY) * Acc.Eincr)
                 End If
 
-            Case 2
+            Case Priestley
                 Stop
         End Select
     End Function
