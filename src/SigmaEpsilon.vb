@@ -143,7 +143,7 @@ Module SigmaEpsilon
             Case SarginTeo 'BRUSCHI & MONTI (1995) con fi
                 ' Holds fc times the factor, not its root; the square root is taken where it is
                 ' used.
-                Dim SQRTfco As Double = Cls.NC.fc * 145.0377439
+                Dim fcoPsi As Double = Cls.NC.fc * 145.0377439
                 Dim cof As Single 'Distanza tra le armature longitudinali
                 Dim Alfa As Single
 
@@ -158,8 +158,8 @@ Module SigmaEpsilon
                     cof = 2 * B * H / (B ^ 2 + H ^ 2)
                 End If
 
-                fi = 1 + 0.0146 * (1 - 0.245 * Alfa) * cof * Rho * (fy * 145.0377439) / SQRTfco ^ 0.5
-                Cls.C.EpsC0 = Cls.NC.EpsC0 + 0.0374 * (1 - 0.734 * Alfa) * cof * Rho * fy * 0.1450377439 / SQRTfco ^ 0.5
+                fi = 1 + 0.0146 * (1 - 0.245 * Alfa) * cof * Rho * (fy * 145.0377439) / fcoPsi ^ 0.5
+                Cls.C.EpsC0 = Cls.NC.EpsC0 + 0.0374 * (1 - 0.734 * Alfa) * cof * Rho * fy * 0.1450377439 / fcoPsi ^ 0.5
 
                 Cls.C.fc = Cls.NC.fc * fi
                 Cls.C.EpsCU = Cls.NC.EpsCU + 0.1 * AlfaOmega
