@@ -30,8 +30,8 @@ Module GestioneAsta
         EleConcio(0).DCorr = 0
         'in ogni concio la parte corta ha la curvatura Chi, la parte restante la curvatura ChiCorr
         For i = 1 To nConci
-            LungoMolleConc = CSng(EleConcio(i).DL * EleConcio(i).Tratto)
-            CortoConc = CSng(EleConcio(i).DL - LungoMolleConc)
+            LungoMolleConc = EleConcio(i).DL * EleConcio(i).Tratto
+            CortoConc = EleConcio(i).DL - LungoMolleConc
             ' Each segment integrates curvature in two parts. The part nearer the joint,
             ' (1-Tratto)*DL, takes the section curvature Chi; the rest takes ChiCorr. Example:
             ' with LbEq=0 and Chi everywhere, D = Chi*L^2/2.
@@ -67,8 +67,8 @@ Module GestioneAsta
         ElseIf VEd <= V1 Then
             cotTeta = 1
         Else
-            cotTeta = CSng(VEd / V1)
-            cotTeta = CSng(Min(cotTeta, 2.5))
+            cotTeta = VEd / V1
+            cotTeta = Min(cotTeta, 2.5)
         End If
         DeltaZ = 0.5 * z * cotTeta
     End Sub
@@ -95,7 +95,7 @@ Module GestioneAsta
         '       EleConcio.CurvSez(....), .MomSez(....), le leggi per estrapolare Chi e M associati
         Dim AlfaC As Single, AsStaff As Single, cotTeta As Single
         ' Area per unit length of two stirrup legs. Example: fi 8 at s=100 gives 1.005 mm²/mm.
-        AsStaff = CSng(PI * Staffe.FiStaffe ^ 2 / 4 * 2 / Staffe.s)
+        AsStaff = PI * Staffe.FiStaffe ^ 2 / 4 * 2 / Staffe.s
         '   Calcola DeltaZ e, indirettamente, cotTeta
         CalcolaDeltaZ(V, AsStaff, Acc.fy, Asta.z, DeltaZ, cotTeta)
         Dim Lnecc As Double, i As Integer
@@ -108,7 +108,7 @@ Module GestioneAsta
         ElseIf SigcpRel > 0.25 And SigcpRel <= 0.5 Then
             AlfaC = 1.25
         ElseIf SigcpRel > 0.5 And SigcpRel <= 1 Then
-            AlfaC = CSng(2.5 * (1 - SigcpRel))
+            AlfaC = 2.5 * (1 - SigcpRel)
         Else
             AlfaC = 1
         End If
@@ -119,8 +119,8 @@ Module GestioneAsta
         Dim VRds As Double = AsStaff * Asta.z * Acc.fy * cotTeta / 1000 * 1.00001
         ' kd is capped at 2, which applies for d up to 200 mm. Example: d=400 gives 1.5.
         kd = Min(1 + 200 / Asta.d, 2.0F)
-        RhoL = CSng(Min(Asta.AsTesa / Asta.B / Asta.d, 0.02))
-        Sigcp = CSng(Min(-Asta.N * 1000 / Asta.Area, 0.2 * Cls.NC.fc))
+        RhoL = Min(Asta.AsTesa / Asta.B / Asta.d, 0.02)
+        Sigcp = Min(-Asta.N * 1000 / Asta.Area, 0.2 * Cls.NC.fc)
         VRdc = (Max(0.18 * kd * (100 * RhoL * Cls.NC.fc) ^ (1 / 3), 0.035 * (kd ^ 3 * Cls.NC.fc) ^ 0.5) + 0.15 * Sigcp) * Asta.B * Asta.d / 1000
         ' Shear fails when the strut capacity is exceeded, or when both the stirrup capacity and
         ' the capacity without shear reinforcement are exceeded.
@@ -131,7 +131,7 @@ Module GestioneAsta
             Else
                 ' Only states 0 to 9 are raised by 10, so states 10 and 12 are never raised twice.
                 If (StatoFin >= 0 And StatoFin < 10) Then
-                    StatoFin = CShort(StatoFin + 10)
+                    StatoFin = StatoFin + 10
                 End If
             End If
         End If
@@ -153,7 +153,7 @@ Module GestioneAsta
                     Exit Sub
                 End If
                 If SigmaS1 <= Asta.Lnodo Then
-                    LbEq = CSng(0.5 * SigmaS1)
+                    LbEq = 0.5 * SigmaS1
                 Else
                     ' Beyond the joint length the equivalent length grows more slowly. It meets
                     ' 0.5*SigmaS1 at SigmaS1 = Lnodo, so the two branches join. Example:
@@ -162,7 +162,7 @@ Module GestioneAsta
                 End If
             Case 2, 3
                 If SigmaS1 <= Asta.Lnodo Then
-                    LbEq = CSng(0.5 * SigmaS1)
+                    LbEq = 0.5 * SigmaS1
                 Else
                     LbEq = Asta.Lnodo * (1 - Asta.Lnodo / (2 * SigmaS1))
                 End If
@@ -170,9 +170,9 @@ Module GestioneAsta
                 ' With CompInNodo = 4 the equivalent length is capped at half the joint length.
                 ' Other values leave LbEq unchanged.
                 If SigmaS1 <= Asta.Lnodo Then
-                    LbEq = CSng(0.5 * SigmaS1)
+                    LbEq = 0.5 * SigmaS1
                 Else
-                    LbEq = CSng(0.5 * Asta.Lnodo)
+                    LbEq = 0.5 * Asta.Lnodo
                 End If
         End Select
         ' z is measured from the joint end, where the moment is largest. Tratto is the fraction of
@@ -190,7 +190,7 @@ Module GestioneAsta
                 'concio a cavallo della distanza di trascinamento
                 Lnecc = EleConcio(i).z + EleConcio(i).DL / 2 - DeltaZcorr
                 EleConcio(i).MCorr = V * (Asta.Lnetta - (EleConcio(i).z + EleConcio(i).DL / 2 - Lnecc / 2) + DeltaZ) / 1000
-                EleConcio(i).Tratto = CSng(Lnecc / EleConcio(i).DL)
+                EleConcio(i).Tratto = Lnecc / EleConcio(i).DL
             End If
             If (EleConcio(i).Tratto = 0) Then
                 'Chi incrementale
@@ -253,7 +253,7 @@ Module GestioneAsta
         ReDim DiagrSez.SigmaSmax(DiagrSez.nMC)
         DiagrSez.AssAlfa = True
         DiagrSez.Nass = SforzoNormale
-        MomentoCurvatura(PassoChi, 1, CSng(EleConcio.ChiMax), InterrompiPerc, PercRiduzMmax, SforzoNormale, AlfaGradi,
+        MomentoCurvatura(PassoChi, 1, EleConcio.ChiMax, InterrompiPerc, PercRiduzMmax, SforzoNormale, AlfaGradi,
                        Cls, Acc, SezNC, SezCR, nEleC, EleC, nEleS, EleS, nEleR, EleR, DiagrSez)
         nPunti = 0
         ReDim EleConcio.MomSez(nPunti)
@@ -399,9 +399,9 @@ Module GestioneAsta
         ReDim EleConcio(nConci)
         Call DividiInConci(Asta, nConci, EleConcio)
         DiagrFS.StatoFin = 0
-        Asta.B = CSng(SezNC.Prop.Larghezza)
-        Asta.H = CSng(SezNC.Prop.Altezza)
-        Asta.Area = CSng(SezNC.Prop.Area)
+        Asta.B = SezNC.Prop.Larghezza
+        Asta.H = SezNC.Prop.Altezza
+        Asta.Area = SezNC.Prop.Area
         Asta.N = SforzoNormale
         '   Valuta altezza utile asta e fi traz
         Dim iDisp As Integer, nAsTesa As Integer, DHerd As Single
@@ -421,16 +421,16 @@ Module GestioneAsta
         Next iDisp
         ' fi is the diameter of a bar with the mean tension-bar area. Example: 4 bars totalling
         ' 1256 mm² give 20 mm.
-        Asta.fi = CSng((4 * Asta.AsTesa / nAsTesa / PI) ^ 0.5)
+        Asta.fi = (4 * Asta.AsTesa / nAsTesa / PI) ^ 0.5
         Asta.d = DHerd / Asta.AsTesa - SezNC.yMin
-        Asta.z = CSng(0.9 * Asta.d)
+        Asta.z = 0.9 * Asta.d
         ForzaSpostamento(PassoChi, InterrompiPerc, PercRiduzMmax, StopPerCrV, DyMin, Esatta, TipoSez, SezClsR, SezClsG,
                          Copriferro, ArmaturaR, ArmaturaG, Staffe, Acc, Cls, SforzoNormale, AlfaGradi, nConci, Asta,
                          DiagrMC_car.nMC, DiagrMC_car.Curv, DiagrMC_car.Mom, DiagrMC_car.SigmaSmax, DiagrMC_car.SigmaS0, EleConcio, DiagrFS)
 
         '   Calcola rigidezze teoriche
-        DiagrFS.RigidTeoFS = CSng(3 * Cls.Ec * SezNC.Prop.InerzX / Asta.Lnetta ^ 3 / 1000)
-        DiagrFS.RigidTeoMR = CSng(3 * Cls.Ec * SezNC.Prop.InerzX / Asta.Lnetta / 1000 ^ 2)
+        DiagrFS.RigidTeoFS = 3 * Cls.Ec * SezNC.Prop.InerzX / Asta.Lnetta ^ 3 / 1000
+        DiagrFS.RigidTeoMR = 3 * Cls.Ec * SezNC.Prop.InerzX / Asta.Lnetta / 1000 ^ 2
         If SegnalaRott Then
             If DiagrFS.StatoFin = 1 Then
                 MsgBox("L'asta si è rotta a taglio")
