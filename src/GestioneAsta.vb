@@ -197,7 +197,7 @@ Module GestioneAsta
                 EleConcio(i).ChiCorr = ChiInc
             Else
                 'Chi ricavata dal diagramma momento-curvatura del concio
-                EleConcio(i).ChiCorr = CDbl(ValChi(EleConcio(i).MCorr, EleConcio(i).CurvSez, EleConcio(i).MomSez))
+                EleConcio(i).ChiCorr = ValChi(EleConcio(i).MCorr, EleConcio(i).CurvSez, EleConcio(i).MomSez)
                 ' Once a segment's curvature falls below its peak, its monotonic diagram is
                 ' swapped, once only, for an unloading diagram from ChiMax. The lookup is then
                 ' repeated on it.
@@ -205,7 +205,7 @@ Module GestioneAsta
                     CurvaScaricoConcio(PassoChi, InterrompiPerc, PercRiduzMmax, DyMin, Esatta, TipoSez, SezClsR, SezClsG, Copriferro,
                                        ArmaturaR, ArmaturaG, Acc, Cls, SforzoNormale, AlfaGradi, EleConcio(i))
                     'calcolo la legge MomChi(Chi), se già non lo avevo calcolato
-                    EleConcio(i).ChiCorr = CDbl(ValChi(EleConcio(i).MCorr, EleConcio(i).CurvSez, EleConcio(i).MomSez))
+                    EleConcio(i).ChiCorr = ValChi(EleConcio(i).MCorr, EleConcio(i).CurvSez, EleConcio(i).MomSez)
                 End If
             End If
             EleConcio(i).M(iCurv) = EleConcio(i).MCorr ' il momento corrente
