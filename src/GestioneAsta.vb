@@ -226,19 +226,19 @@ Module GestioneAsta
         'legge momento-curvatura di scarico per il concio
         If EleConcio.CalcolatoScarico Then Exit Sub
         Dim DiagrSez As DiagrammaSezione
-        Dim EleC() As Elemento, EleS() As Elemento, EleR() As Elemento
-        Dim nPunti As Integer, nEleC As Integer, nEleS As Integer, nEleR As Integer
-        Dim SezNC As SezioneGen, SezCR As SezioneGen
-        SezCR.xP = New Single(0) {}
-        SezCR.yP = New Single(0) {}
+        Dim EleC() As Elemento, EleNC() As Elemento, EleS() As Elemento
+        Dim nPunti As Integer, nEleC As Integer, nEleNC As Integer, nEleS As Integer
+        Dim SezC As SezioneGen, SezNC As SezioneGen
         SezNC.xP = New Single(0) {}
         SezNC.yP = New Single(0) {}
+        SezC.xP = New Single(0) {}
+        SezC.yP = New Single(0) {}
         EleC = New Elemento(0) {}
+        EleNC = New Elemento(0) {}
         EleS = New Elemento(0) {}
-        EleR = New Elemento(0) {}
         'preparazione della geometria
         PreparaGeometria(TipoSez, SezClsR, SezClsG, Copriferro, ArmaturaR, ArmaturaG,
-                         AlfaGradi, DyMin, Esatta, SezCR, SezNC, nEleS, EleS, nEleC, EleC, nEleR, EleR)
+                         AlfaGradi, DyMin, Esatta, SezNC, SezC, nEleNC, EleNC, nEleC, EleC, nEleS, EleS)
         DiagrSez.nMC = 0
         ReDim DiagrSez.Curv(DiagrSez.nMC)
         ReDim DiagrSez.EpsG(DiagrSez.nMC)
@@ -254,7 +254,7 @@ Module GestioneAsta
         DiagrSez.AssAlfa = True
         DiagrSez.Nass = SforzoNormale
         MomentoCurvatura(PassoChi, 1, EleConcio.ChiMax, InterrompiPerc, PercRiduzMmax, SforzoNormale, AlfaGradi,
-                       Cls, Acc, SezNC, SezCR, nEleC, EleC, nEleS, EleS, nEleR, EleR, DiagrSez)
+                       Cls, Acc, SezC, SezNC, nEleC, EleC, nEleNC, EleNC, nEleS, EleS, DiagrSez)
         nPunti = 0
         ReDim EleConcio.MomSez(nPunti)
         ReDim EleConcio.CurvSez(nPunti)
