@@ -99,7 +99,7 @@ Module GestioneAsta
         '   Calcola DeltaZ e, indirettamente, cotTeta
         CalcolaDeltaZ(V, AsStaff, Acc.fy, Asta.z, DeltaZ, cotTeta)
         Dim Lnecc As Double, i As Integer
-        Dim kd As Single, SigmaS1 As Single, LbTot As Single
+        Dim kd As Single, Lb As Single, LbTot As Single
         Dim DeltaZcorr As Double = DeltaZ
         '   coefficiente alfa_c in funzione della compressione media
         Dim SigcpRel As Single = -Asta.N / Asta.Area * 1000 / Cls.NC.fc
@@ -137,7 +137,7 @@ Module GestioneAsta
         End If
 
         '''Lunghezze di ancoraggio delle barre tese
-        SigmaS1 = Abs(SigmaS) * Asta.fi / (4 * Cls.fb)
+        Lb = Abs(SigmaS) * Asta.fi / (4 * Cls.fb)
         ' Only the joint case CompInNodo = 1 uses LbTot. It adds the initial stress SigmaS0 and
         ' treats a negative total as zero demand.
         LbTot = Max(SigmaS + SigmaS0, 0.0F) * Asta.fi / (4 * Cls.fb)
@@ -152,25 +152,25 @@ Module GestioneAsta
                     StatoFin = 12
                     Exit Sub
                 End If
-                If SigmaS1 <= Asta.Lnodo Then
-                    LbEq = 0.5 * SigmaS1
+                If Lb <= Asta.Lnodo Then
+                    LbEq = 0.5 * Lb
                 Else
                     ' Beyond the joint length the equivalent length grows more slowly. It meets
-                    ' 0.5*SigmaS1 at SigmaS1 = Lnodo, so the two branches join. Example:
-                    ' Lnodo=300, SigmaS1=600 gives 300*(1-0.25) = 225 mm.
-                    LbEq = Asta.Lnodo * (1 - Asta.Lnodo / (2 * SigmaS1))
+                    ' 0.5*Lb at Lb = Lnodo, so the two branches join. Example:
+                    ' Lnodo=300, Lb=600 gives 300*(1-0.25) = 225 mm.
+                    LbEq = Asta.Lnodo * (1 - Asta.Lnodo / (2 * Lb))
                 End If
             Case 2, 3
-                If SigmaS1 <= Asta.Lnodo Then
-                    LbEq = 0.5 * SigmaS1
+                If Lb <= Asta.Lnodo Then
+                    LbEq = 0.5 * Lb
                 Else
-                    LbEq = Asta.Lnodo * (1 - Asta.Lnodo / (2 * SigmaS1))
+                    LbEq = Asta.Lnodo * (1 - Asta.Lnodo / (2 * Lb))
                 End If
             Case 4
                 ' With CompInNodo = 4 the equivalent length is capped at half the joint length.
                 ' Other values leave LbEq unchanged.
-                If SigmaS1 <= Asta.Lnodo Then
-                    LbEq = 0.5 * SigmaS1
+                If Lb <= Asta.Lnodo Then
+                    LbEq = 0.5 * Lb
                 Else
                     LbEq = 0.5 * Asta.Lnodo
                 End If
