@@ -404,9 +404,9 @@ Module GestioneAsta
         Asta.Area = SezNC.Prop.Area
         Asta.N = SforzoNormale
         '   Valuta altezza utile asta e fi traz
-        Dim iDisp As Integer, nAsTesa As Integer, DHerd As Single
+        Dim iDisp As Integer, nAsTesa As Integer, SumAy As Single
         nAsTesa = 0
-        DHerd = 0
+        SumAy = 0
         Asta.AsTesa = 0
         For iDisp = 1 To nEleS
             ' Bars whose centroid lies in the top quarter of the height count as tension bars.
@@ -416,13 +416,13 @@ Module GestioneAsta
                 '   Barra tesa
                 nAsTesa = nAsTesa + 1
                 Asta.AsTesa = Asta.AsTesa + EleS(iDisp).A
-                DHerd = DHerd + EleS(iDisp).A * EleS(iDisp).yG
+                SumAy = SumAy + EleS(iDisp).A * EleS(iDisp).yG
             End If
         Next iDisp
         ' fi is the diameter of a bar with the mean tension-bar area. Example: 4 bars totalling
         ' 1256 mm² give 20 mm.
         Asta.fi = (4 * Asta.AsTesa / nAsTesa / PI) ^ 0.5
-        Asta.d = DHerd / Asta.AsTesa - SezNC.yMin
+        Asta.d = SumAy / Asta.AsTesa - SezNC.yMin
         Asta.z = 0.9 * Asta.d
         ForzaSpostamento(PassoChi, InterrompiPerc, PercRiduzMmax, StopPerCrV, DyMin, Esatta, TipoSez, SezClsR, SezClsG,
                          Copriferro, ArmaturaR, ArmaturaG, Staffe, Acc, Cls, SforzoNormale, AlfaGradi, nConci, Asta,
