@@ -119,7 +119,7 @@ Module Biassiale
                 nAlfa = nAlfa + 1
                 AlfaDeg_MCBeta(nAlfa) = i
                 ' Converts degrees to radians, for example 45 degrees to 0.785398.
-                AlfaRad_MCBeta(nAlfa) = i * 3.141592654 / 180
+                AlfaRad_MCBeta(nAlfa) = i * PI / 180
                 Call MomCurvBetaDaAlfa(MAXnIntAlfaBeta, DiagrMC, AlfaRad_MCBeta(nAlfa), DiagrMC_Beta)
                 ' ChiMax and AlfaChiMax are read straight away because the next call overwrites
                 ' DiagrMC_Beta.
