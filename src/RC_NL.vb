@@ -8,7 +8,7 @@ Public Class RC_NL
     Private Sub RC_NL_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         'ha scopo di preparare tutte le condizioni in partenza
 
-        Me.Text = "RC_NL - Comportamento non lineare di sezioni e aste, versione " & Mid("3.0.f", 1, Len("3.0.f") - 2)
+        Me.Text = "RC_NL - Comportamento non lineare di sezioni e aste, versione " & Mid(VersioneProgramma, 1, Len(VersioneProgramma) - 2)
 
         ' Defaults must be in place before AggiornaMenu, which reads ParImpo and Assegnato.
         ' AnnullaEsiste leaves every view and save item disabled.
@@ -913,7 +913,7 @@ Public Class RC_NL
         Dim Txt(18) As String
         NascondiImmagine()
         Txt(1) = "RC_NL (Reinforced Concrete Non Linear Analysis)"
-        Txt(2) = "versione 3.0.f del Aprile 2017"
+        Txt(2) = "versione " & VersioneProgramma & " del " & DataVersione
         Txt(3) = ""
         Txt(4) = "Il programma analizza il comportamento non lineare (legame momento curvatura e forza spostamento) di sezioni e aste in cemento armato"
         Txt(5) = ""
@@ -950,7 +950,7 @@ Public Class RC_NL
         NascondiImmagine()
 
         Txt(1) = "RC_NL (Reinforced Concrete Non Linear Analysis)"
-        Txt(2) = "versione 3.0.f del Aprile 2017"
+        Txt(2) = "versione " & VersioneProgramma & " del " & DataVersione
         Txt(3) = ""
         Txt(4) = "Le spiegazioni per l'uso del programma sono contenute nel file RC_NL-30a"
         Txt(5) = ""
@@ -972,7 +972,7 @@ Public Class RC_NL
         NascondiImmagine()
 
         Txt(1) = "RC_NL (Reinforced Concrete Non Linear Analysis)"
-        Txt(2) = "versione 3.0.f del Aprile 2017"
+        Txt(2) = "versione " & VersioneProgramma & " del " & DataVersione
         Txt(3) = ""
         Txt(4) = "Il programma può essere utilizzato liberamente per attività di ricerca, purché ne vengano citati gli autori."
         Txt(5) = ""
