@@ -98,7 +98,7 @@ Public Class RC_NL
                 ' file.
                 FileOut_MCurv = ""
                 FileOut_FSpo = ""
-                LeggiScriviDati(True)
+                LeggiScriviDati(Leggi)
                 AnnullaEsiste()
                 NascondiImmagine()
                 AggiornaMenu()
@@ -1833,12 +1833,12 @@ Public Class RC_NL
         AnnullaCls()
 
         ' AnnullaCls leaves the model selectors unchanged, so they are set here explicitly.
-        Cls.ModClsCom = 4
-        Cls.ModClsTra = 0
+        Cls.ModClsCom = EC2
+        Cls.ModClsTra = NoResTraz
 
         AnnullaAcc()
 
-        Acc.ModAcc = 0
+        Acc.ModAcc = ElPlast
 
         AnnullaSezRett()
         AnnullaArmatureRett()
