@@ -1429,74 +1429,74 @@ Public Class RC_NL
     End Sub
 
     ''' <summary>
-    ''' Builds an axis for the chart. ValMaxP receives the smallest value and ValMaxN the largest.
-    ''' The side above zero is built from ValMaxN, nMaxN and TicN, the side below zero from ValMaxP,
-    ''' nMaxP and TicP. ValMin is -nMaxP ticks and nMaxP is never negative, so the axis always
+    ''' Builds an axis for the chart. ValMaxN receives the smallest value and ValMaxP the largest.
+    ''' The side above zero is built from ValMaxP, nMaxP and TicP, the side below zero from ValMaxN,
+    ''' nMaxN and TicN. ValMin is -nMaxN ticks and nMaxN is never negative, so the axis always
     ''' contains zero.
     ''' </summary>
     Public Sub ValoriAsse_2(ByVal nPun As Integer, ByVal ValPun() As Double, ByVal Simm As Boolean, ByVal SoloPos As Boolean, ByRef ValMin As Single, ByRef ValMax As Single, _
     ByRef ValTic As Single, ByRef ValForm As String)
-        Dim nMaxP, nMaxN As Short
-        Dim FormP, FormN As String
-        Dim ValMaxP, ValMaxN As Single
-        Dim TicP, TicN As Single
+        Dim nMaxN, nMaxP As Short
+        Dim FormN, FormP As String
+        Dim ValMaxN, ValMaxP As Single
+        Dim TicN, TicP As Single
 
-        nMaxN = 0
         nMaxP = 0
-        TicP = 0
+        nMaxN = 0
         TicN = 0
-        FormP = ""
+        TicP = 0
         FormN = ""
+        FormP = ""
 
-        ValMaxP = Min1D(0, nPun, ValPun)
+        ValMaxN = Min1D(0, nPun, ValPun)
 
 
-        ValMaxN = Max1D(0, nPun, ValPun)
+        ValMaxP = Max1D(0, nPun, ValPun)
 
         If Simm Then
-            ValMaxN = Math.Max(ValMaxN, -ValMaxP)
-            ValMaxP = -ValMaxN
+            ValMaxP = Math.Max(ValMaxP, -ValMaxN)
+            ValMaxN = -ValMaxP
         Else
             If SoloPos Then
                 ' With SoloPos, a minimum whose size is at most 0.1% of the maximum is treated as
                 ' zero, so the axis starts at zero. Example: max 500 and min -0.3 give 0. A
                 ' positive minimum such as 50 is left as it is, but it still adds no ticks below
                 ' zero.
-                If Math.Abs(ValMaxP) <= 0.001 * ValMaxN Then ValMaxP = 0
+                If Math.Abs(ValMaxN) <= 0.001 * ValMaxP Then ValMaxN = 0
             End If
         End If
 
-        ' All-zero data would give no ticks at all. Setting both ends to 1 leaves ValMaxP
+        ' All-zero data would give no ticks at all. Setting both ends to 1 leaves ValMaxN
         ' positive, so the axis runs from 0 to 1 in 5 ticks of 0.2.
-        If ValMaxN = 0 And ValMaxP = 0 Then
-            ValMaxN = 1
+        If ValMaxP = 0 And ValMaxN = 0 Then
             ValMaxP = 1
+            ValMaxN = 1
         End If
 
-        If ValMaxN > 0 Then ValoriAsse_1(ValMaxN, nMaxN, TicN, FormN)
-        If ValMaxP < 0 Then ValoriAsse_1(-ValMaxP, nMaxP, TicP, FormP)
+        If ValMaxP > 0 Then ValoriAsse_1(ValMaxP, nMaxP, TicP, FormP)
+        If ValMaxN < 0 Then ValoriAsse_1(-ValMaxN, nMaxN, TicN, FormN)
 
         ' Both sides must share one tick size, so the larger tick wins. The other side's tick
         ' count is rescaled and rounded up, so its data stay inside the axis. Example: max 780
-        ' gives 4 ticks of 200, and min -140 gives 3 ticks of 50. nMaxP becomes RoundInt(3*50/200
+        ' gives 4 ticks of 200, and min -140 gives 3 ticks of 50. nMaxN becomes RoundInt(3*50/200
         ' = 0.75) = 1, so the axis runs from -200 to 800.
-        If TicP > TicN Then
-            ValTic = TicP
-            nMaxN = RoundInt(nMaxN * TicN / ValTic)
-            ValForm = FormP
-        ElseIf TicP = TicN Then
-            ValTic = TicN
-            ValForm = FormN
-        Else
+        If TicN > TicP Then
             ValTic = TicN
             nMaxP = RoundInt(nMaxP * TicP / ValTic)
             ValForm = FormN
+        ElseIf TicN = TicP Then
+            ValTic = TicP
+            ValForm = FormP
+        Else
+            ValTic = TicP
+            nMaxN = RoundInt(nMaxN * TicN / ValTic)
+            ValForm = FormP
         End If
 
-        ValMin = -nMaxP * ValTic
+        ValMin = -nMaxN * ValTic
         ' The extra thousandth of a tick puts the maximum just past the last tick, not exactly on
         ' it.
-        ValMax = (nMaxN + 0.001) * ValTic
+        ValMax = (nMaxP + 0.001) * ValTic
 
     End Sub
 
