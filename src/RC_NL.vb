@@ -416,12 +416,12 @@ Public Class RC_NL
 
     'inizio menu analisi
     Private Sub MnuEseguiMchi_Click(sender As System.Object, e As System.EventArgs) Handles MnuEseguiMchi.Click
-        Dim Qnod() As Elemento
-        Dim Iqnod() As Elemento
-        Dim Qtrav() As Elemento
-        Dim AssAlfa As Boolean
-        Dim nQnod, nIQnod, nQtrav As Integer
-        Dim SezG1, SezG0 As SezioneGen
+        Dim EleNC() As Elemento
+        Dim EleC() As Elemento
+        Dim EleS() As Elemento
+        Dim Errore As Boolean
+        Dim nEleNC, nEleC, nEleS As Integer
+        Dim SezNC, SezC As SezioneGen
 
         NascondiImmagine()
         ' The analysis runs on the UI thread. Update forces the label to paint before the form
@@ -431,22 +431,22 @@ Public Class RC_NL
         Me.Update()
 
         ' Every array gets one element, so none is Nothing when passed to PreparaGeometria.
-        ReDim SezG1.xP(0)
-        ReDim SezG1.yP(0)
-        ReDim SezG0.xP(0)
-        ReDim SezG0.yP(0)
-        ReDim Qnod(0)
-        ReDim Iqnod(0)
-        ReDim Qtrav(0)
+        ReDim SezNC.xP(0)
+        ReDim SezNC.yP(0)
+        ReDim SezC.xP(0)
+        ReDim SezC.yP(0)
+        ReDim EleNC(0)
+        ReDim EleC(0)
+        ReDim EleS(0)
 
         DiscrSez.PreparaGeometria(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, ArmaturaR, ArmaturaG, ParCalc.AlfaGradi, ParImpo.DyMin, ParImpo.Esatta, _
-        SezG1, SezG0, nQnod, Qnod, nIQnod, Iqnod, nQtrav, Qtrav)
+        SezNC, SezC, nEleNC, EleNC, nEleC, EleC, nEleS, EleS)
 
-        ' ControllaNEd sets AssAlfa. When True, the method leaves before DiagrSez is reset, so the
+        ' ControllaNEd sets Errore. When True, the method leaves before DiagrSez is reset, so the
         ' previous diagram and the Esiste flags stay as they were.
-        MomCurv.ControllaNEd(ParCalc.SforzoNormale, Cls, Acc, SezG1.Prop, nQnod, Qnod, nIQnod, Iqnod, nQtrav, Qtrav, AssAlfa)
+        MomCurv.ControllaNEd(ParCalc.SforzoNormale, Cls, Acc, SezNC.Prop, nEleNC, EleNC, nEleC, EleC, nEleS, EleS, Errore)
 
-        If AssAlfa Then
+        If Errore Then
             StoCalcLbl.Visible = False
             Exit Sub
         End If
@@ -469,7 +469,7 @@ Public Class RC_NL
         If ParCalc.OperaConAlfa Then
             DiagrSez.AssAlfa = True
             MomCurv.MomentoCurvatura(ParImpo.PassoChi, ParImpo.ModScarico, ParImpo.PassoCiclo, ParImpo.InterrompiPerc, ParImpo.PercRiduzMmax, _
-            ParCalc.SforzoNormale, ParCalc.AlfaGradi, Cls, Acc, SezG0, SezG1, nIQnod, Iqnod, nQnod, Qnod, nQtrav, Qtrav, DiagrSez)
+            ParCalc.SforzoNormale, ParCalc.AlfaGradi, Cls, Acc, SezC, SezNC, nEleC, EleC, nEleNC, EleNC, nEleS, EleS, DiagrSez)
             EsisteDiagrSezione = True
         Else
             DiagrSez.AssAlfa = False
@@ -489,31 +489,31 @@ Public Class RC_NL
     End Sub
     Private Sub MnuMchiNcresc_Click(sender As System.Object, e As System.EventArgs) Handles MnuMchiNcresc.Click
         Dim Diagr As DiagrammaSezione
-        Dim Qnod(), Iqnod(), Qtrav() As Elemento
-        Dim nIQnod, nQnod, pp, nQtrav As Integer
+        Dim EleNC(), EleC(), EleS() As Elemento
+        Dim nEleC, nEleNC, pp, nEleS As Integer
         Dim PuntiNi() As Double
         Dim N, NCorrente As Single
         Dim nPuntiNi As Integer
-        Dim SezG1, SezG0 As SezioneGen
+        Dim SezNC, SezC As SezioneGen
 
         NascondiImmagine()
 
-        ReDim SezG1.xP(0)
-        ReDim SezG1.yP(0)
-        ReDim SezG0.xP(0)
-        ReDim SezG0.yP(0)
-        ReDim Qnod(0)
-        ReDim Iqnod(0)
-        ReDim Qtrav(0)
+        ReDim SezNC.xP(0)
+        ReDim SezNC.yP(0)
+        ReDim SezC.xP(0)
+        ReDim SezC.yP(0)
+        ReDim EleNC(0)
+        ReDim EleC(0)
+        ReDim EleS(0)
         ReDim PuntiNi(0)
 
         DiscrSez.PreparaGeometria(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, ArmaturaR, ArmaturaG, ParCalc.AlfaGradi, ParImpo.DyMin, ParImpo.Esatta, _
-        SezG1, SezG0, nQnod, Qnod, nIQnod, Iqnod, nQtrav, Qtrav)
+        SezNC, SezC, nEleNC, EleNC, nEleC, EleC, nEleS, EleS)
 
         ' Axial force giving ni = 1. The minus sign makes it negative, like the compressive N the
         ' analysis receives. With area in mm² and fc in N/mm², the /1000 gives kN, the unit of the
         ' output headers. Example: 300 x 500 mm with fc 25 gives -3750 kN.
-        N = -SezG1.Prop.Area * Cls.NC.fc / 1000
+        N = -SezNC.Prop.Area * Cls.NC.fc / 1000
 
         'definisce i valori di ni
         DefinisciNi(nPuntiNi, PuntiNi)
@@ -544,7 +544,7 @@ Public Class RC_NL
             ' Example: ni 0.35 with N -3750 kN gives NCorrente -1312.5 kN.
             NCorrente = PuntiNi(pp) * N
 
-            MomCurv.MomCurvBilin(ParImpo, ParCalc.AlfaGradi, PuntiNi(pp), NCorrente, Cls, Acc, nQnod, Qnod, nIQnod, Iqnod, nQtrav, Qtrav, SezG0, SezG1, Diagr, BilMC_1(pp))
+            MomCurv.MomCurvBilin(ParImpo, ParCalc.AlfaGradi, PuntiNi(pp), NCorrente, Cls, Acc, nEleNC, EleNC, nEleC, EleC, nEleS, EleS, SezC, SezNC, Diagr, BilMC_1(pp))
 
             StoCalcLbl.Visible = False
 
@@ -556,31 +556,31 @@ Public Class RC_NL
     End Sub
     Private Sub MnuEseguiDominio_Click(sender As System.Object, e As System.EventArgs) Handles MnuEseguiDominio.Click
         Dim Diagr As DiagrammaSezione
-        Dim Qnod(), Iqnod(), Qtrav() As Elemento
-        Dim i, nIQnod, nQnod, pp, nQtrav As Integer
+        Dim EleNC(), EleC(), EleS() As Elemento
+        Dim i, nEleC, nEleNC, pp, nEleS As Integer
         Dim PuntiNi() As Double
         Dim alfa, N, NCorrente As Single
         Dim nPuntiNi As Integer
-        Dim SezG1, SezG0 As SezioneGen
+        Dim SezNC, SezC As SezioneGen
 
         NascondiImmagine()
 
-        ReDim SezG1.xP(0)
-        ReDim SezG1.yP(0)
-        ReDim SezG0.xP(0)
-        ReDim SezG0.yP(0)
-        ReDim Qnod(0)
-        ReDim Iqnod(0)
-        ReDim Qtrav(0)
+        ReDim SezNC.xP(0)
+        ReDim SezNC.yP(0)
+        ReDim SezC.xP(0)
+        ReDim SezC.yP(0)
+        ReDim EleNC(0)
+        ReDim EleC(0)
+        ReDim EleS(0)
         ReDim PuntiNi(0)
 
         ' This first geometry, built at AlfaGradi, serves only to get the area for N. The same N
         ' is then used for every angle below.
         DiscrSez.PreparaGeometria(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, ArmaturaR, ArmaturaG, ParCalc.AlfaGradi, ParImpo.DyMin, ParImpo.Esatta, _
-        SezG1, SezG0, nQnod, Qnod, nIQnod, Iqnod, nQtrav, Qtrav)
+        SezNC, SezC, nEleNC, EleNC, nEleC, EleC, nEleS, EleS)
 
         'calcola il rapporto N/Nc. In questa formula non include il coefficiente di sicurezza sul calcestruzzo
-        N = -SezG1.Prop.Area * Cls.NC.fc / 1000
+        N = -SezNC.Prop.Area * Cls.NC.fc / 1000
 
         'definisce i valori di ni
         DefinisciNi(nPuntiNi, PuntiNi)
@@ -610,7 +610,7 @@ Public Class RC_NL
             ' The geometry is rebuilt for each angle before the ni loop, so every ni at this angle
             ' uses the same discretisation.
             DiscrSez.PreparaGeometria(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, ArmaturaR, ArmaturaG, alfa, ParImpo.DyMin, ParImpo.Esatta, _
-            SezG1, SezG0, nQnod, Qnod, nIQnod, Iqnod, nQtrav, Qtrav)
+            SezNC, SezC, nEleNC, EleNC, nEleC, EleC, nEleS, EleS)
 
 
             For pp = 0 To nPuntiNi
@@ -623,7 +623,7 @@ Public Class RC_NL
 
                 ' Row i is the angle step and column pp the ni step. MnuVisDominio's combo index
                 ' selects the column. 19 x 15 = 285 analyses in all.
-                MomCurv.MomCurvBilin(ParImpo, alfa, PuntiNi(pp), NCorrente, Cls, Acc, nQnod, Qnod, nIQnod, Iqnod, nQtrav, Qtrav, SezG0, SezG1, Diagr, BilMC_2(i, pp))
+                MomCurv.MomCurvBilin(ParImpo, alfa, PuntiNi(pp), NCorrente, Cls, Acc, nEleNC, EleNC, nEleC, EleC, nEleS, EleS, SezC, SezNC, Diagr, BilMC_2(i, pp))
 
                 StoCalcLbl.Visible = False
 
@@ -638,30 +638,30 @@ Public Class RC_NL
     End Sub
 
     Private Sub MnuEseguiAsta_Click(sender As System.Object, e As System.EventArgs) Handles MnuEseguiAsta.Click
-        Dim Qnod(), Iqnod(), Qtrav() As Elemento
-        Dim AssAlfa As Boolean
-        Dim nQnod, nIQnod, nQtrav As Integer
-        Dim SezG1, SezG0 As SezioneGen
+        Dim EleNC(), EleC(), EleS() As Elemento
+        Dim Errore As Boolean
+        Dim nEleNC, nEleC, nEleS As Integer
+        Dim SezNC, SezC As SezioneGen
 
         NascondiImmagine()
         StoCalcLbl.Text = "Sto calcolando ..."
         StoCalcLbl.Visible = True
         Me.Update()
 
-        ReDim SezG1.xP(0)
-        ReDim SezG1.yP(0)
-        ReDim SezG0.xP(0)
-        ReDim SezG0.yP(0)
-        ReDim Qnod(0)
-        ReDim Iqnod(0)
-        ReDim Qtrav(0)
+        ReDim SezNC.xP(0)
+        ReDim SezNC.yP(0)
+        ReDim SezC.xP(0)
+        ReDim SezC.yP(0)
+        ReDim EleNC(0)
+        ReDim EleC(0)
+        ReDim EleS(0)
 
         DiscrSez.PreparaGeometria(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, ArmaturaR, ArmaturaG, ParCalc.AlfaGradi, ParImpo.DyMin, ParImpo.Esatta, _
-        SezG1, SezG0, nQnod, Qnod, nIQnod, Iqnod, nQtrav, Qtrav)
+        SezNC, SezC, nEleNC, EleNC, nEleC, EleC, nEleS, EleS)
 
-        MomCurv.ControllaNEd(ParCalc.SforzoNormale, Cls, Acc, SezG1.Prop, nQnod, Qnod, nIQnod, Iqnod, nQtrav, Qtrav, AssAlfa)
+        MomCurv.ControllaNEd(ParCalc.SforzoNormale, Cls, Acc, SezNC.Prop, nEleNC, EleNC, nEleC, EleC, nEleS, EleS, Errore)
 
-        If Not AssAlfa Then
+        If Not Errore Then
             Dim PassoChiAbs As Single
             ' Member analysis always steps curvature with a positive size, whatever sign PassoChi
             ' has.
@@ -703,13 +703,13 @@ Public Class RC_NL
             ReDim Diagr.SigmaSmax(Diagr.nMC)
 
             MomCurv.MomentoCurvatura(PassoChiAbs, ModScarico, ParImpo.PassoCiclo, ParImpo.InterrompiPerc, ParImpo.PercRiduzMmax, _
-                    ParCalc.SforzoNormale, alfa, Cls, Acc, SezG0, SezG1, nIQnod, Iqnod, nQnod, Qnod, nQtrav, Qtrav, Diagr)
+                    ParCalc.SforzoNormale, alfa, Cls, Acc, SezC, SezNC, nEleC, EleC, nEleNC, EleNC, nEleS, EleS, Diagr)
 
             ' EseguiAsta builds DiagrAsta from the section curve in Diagr. The force-displacement
             ' view and save read DiagrAsta.
             GestioneAsta.EseguiAsta(PassoChiAbs, ParImpo.InterrompiPerc, ParImpo.PercRiduzMmax, ParImpo.StopPerCrV, _
             ParImpo.SegnalaRott, ParImpo.DyMin, ParImpo.Esatta, ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, ArmaturaR, _
-            ArmaturaG, Staffe, Acc, Cls, SezG1, nQtrav, Qtrav, ParCalc.SforzoNormale, _
+            ArmaturaG, Staffe, Acc, Cls, SezNC, nEleS, EleS, ParCalc.SforzoNormale, _
             ParCalc.AlfaGradi, Diagr, ParImpo.nConci, Asta, DiagrAsta)
 
             EsisteDiagrAsta = True
@@ -720,25 +720,25 @@ Public Class RC_NL
     End Sub
 
     Private Sub MnuAstaNcresc_Click(sender As System.Object, e As System.EventArgs) Handles MnuAstaNcresc.Click
-        Dim Qnod(), Iqnod(), Qtrav() As Elemento
-        Dim nIQnod, nQnod, pp, nQtrav As Integer
+        Dim EleNC(), EleC(), EleS() As Elemento
+        Dim nEleC, nEleNC, pp, nEleS As Integer
         Dim PuntiNi() As Double
         Dim N, NCorrente As Single
         Dim nPuntiNi As Integer
-        Dim SezG1, SezG0 As SezioneGen
+        Dim SezNC, SezC As SezioneGen
         Dim Bil As Bilatera
         Dim DiagrA As DiagrammaAsta
         Dim Diagr As DiagrammaSezione
 
         NascondiImmagine()
 
-        ReDim SezG1.xP(0)
-        ReDim SezG1.yP(0)
-        ReDim SezG0.xP(0)
-        ReDim SezG0.yP(0)
-        ReDim Qnod(0)
-        ReDim Iqnod(0)
-        ReDim Qtrav(0)
+        ReDim SezNC.xP(0)
+        ReDim SezNC.yP(0)
+        ReDim SezC.xP(0)
+        ReDim SezC.yP(0)
+        ReDim EleNC(0)
+        ReDim EleC(0)
+        ReDim EleS(0)
         ReDim Bil.X1(0)
         ReDim Bil.Y1(0)
         ReDim Bil.X2(0)
@@ -747,9 +747,9 @@ Public Class RC_NL
         ReDim PuntiNi(0)
 
         DiscrSez.PreparaGeometria(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, ArmaturaR, ArmaturaG, ParCalc.AlfaGradi, ParImpo.DyMin, ParImpo.Esatta, _
-        SezG1, SezG0, nQnod, Qnod, nIQnod, Iqnod, nQtrav, Qtrav)
+        SezNC, SezC, nEleNC, EleNC, nEleC, EleC, nEleS, EleS)
 
-        N = -SezG1.Prop.Area * Cls.NC.fc / 1000
+        N = -SezNC.Prop.Area * Cls.NC.fc / 1000
 
         'definisce i valori di ni
         DefinisciNi(nPuntiNi, PuntiNi)
@@ -805,11 +805,11 @@ Public Class RC_NL
 
             ' Diagr is local, a work area that MomCurvBilin refills each pass, so DiagrSez and the
             ' section view are left untouched.
-            MomCurv.MomCurvBilin(ParImpo, ParCalc.AlfaGradi, PuntiNi(pp), NCorrente, Cls, Acc, nQnod, Qnod, nIQnod, Iqnod, nQtrav, Qtrav, SezG0, SezG1, Diagr, BilMC_1(pp))
+            MomCurv.MomCurvBilin(ParImpo, ParCalc.AlfaGradi, PuntiNi(pp), NCorrente, Cls, Acc, nEleNC, EleNC, nEleC, EleC, nEleS, EleS, SezC, SezNC, Diagr, BilMC_1(pp))
 
             GestioneAsta.EseguiAsta(PassoChiAbs, ParImpo.InterrompiPerc, ParImpo.PercRiduzMmax, ParImpo.StopPerCrV, _
                 ParImpo.SegnalaRott, ParImpo.DyMin, ParImpo.Esatta, ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, ArmaturaR, _
-                ArmaturaG, Staffe, Acc, Cls, SezG1, nQtrav, Qtrav, NCorrente, ParCalc.AlfaGradi, Diagr, ParImpo.nConci, Asta, DiagrA)
+                ArmaturaG, Staffe, Acc, Cls, SezNC, nEleS, EleS, NCorrente, ParCalc.AlfaGradi, Diagr, ParImpo.nConci, Asta, DiagrA)
 
             ' Fits the bilinear to this member's force-displacement curve. Only element nBil of
             ' the Bil arrays is kept, as the fit for this ni.
