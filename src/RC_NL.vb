@@ -1521,7 +1521,7 @@ Public Class RC_NL
 
     Private Sub PicGrafico_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles PicGrafico.Paint
         Dim PosAss As Point
-        Dim xG0, yG0, LMinX, LMaxx, LMinY, LMaxY As Double
+        Dim xG0, yG0, LMinX, LMaxX, LMinY, LMaxY As Double
         Dim MiaMatita As Pen
 
         'il controllo deve essere fatto anche qui perche', se si cambia dimensione della finestra, 
@@ -1531,14 +1531,14 @@ Public Class RC_NL
         PixW = PicGrafico.Width
         PixH = PicGrafico.Height
         LMinX = Min1D(1, nPun, xPun)
-        LMaxx = Max1D(1, nPun, xPun)
+        LMaxX = Max1D(1, nPun, xPun)
         LMinY = Min1D(1, nPun, yPun)
         LMaxY = Max1D(1, nPun, yPun)
         MiaMatita = Pens.Black
-        xG0 = (LMaxx + LMinX) / 2
+        xG0 = (LMaxX + LMinX) / 2
         yG0 = (LMaxY + LMinY) / 2
 
-        ScalaLx = AutoScaleL1(LMinX, LMaxx, PixW, ScalaPx)
+        ScalaLx = AutoScaleL1(LMinX, LMaxX, PixW, ScalaPx)
         ScalaLy = AutoScaleL1(LMinY, LMaxY, PixH, ScalaPy)
 
         PosAss.X = -xG0 / ScalaLx / ScalaPx + PixW / 2
