@@ -58,8 +58,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     Public Class DataPointCollection
         Inherits Collection(Of DataPoint)
 
-        Public Function AddXY(x As Double, y As Double) As Integer
-            Add(New DataPoint With {.X = x, .Y = y})
+        Public Function AddXY(xValue As Double, yValue As Double) As Integer
+            Add(New DataPoint With {.X = xValue, .Y = yValue})
             Return Count - 1
         End Function
     End Class
