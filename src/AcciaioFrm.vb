@@ -407,7 +407,7 @@ Public Class AcciaioFrm
 
         ' The confined concrete is updated only if it has been assigned, and only when fy changed,
         ' or when epsSU changed and Cls.ModClsCom is 0.
-        If (TmpfySpecif Or (Cls.ModClsCom = 0 And TmpepsSuSpecif)) And
+        If (TmpfySpecif Or (Cls.ModClsCom = Mander And TmpepsSuSpecif)) And
             Assegnato.ClsConf Then
             Call AggiornaClsConf("Acciaio", TmpepsSuSpecif)
         End If

@@ -221,12 +221,12 @@ Public Class CalcestruzzoConfFrm
             fcTxt.Enabled = True
             epsC0Txt.Enabled = True
             epsCuTxt.Enabled = True
-            If clsCompressoCmb.SelectedIndex = 1 Then
+            If clsCompressoCmb.SelectedIndex = KentPark Then
                 eps50hTxt.Enabled = True
             Else
                 eps50hTxt.Enabled = False
             End If
-            If clsCompressoCmb.SelectedIndex = 5 Then
+            If clsCompressoCmb.SelectedIndex = ParRet Then
                 expnTxt.Enabled = True
             Else
                 expnTxt.Enabled = False
@@ -269,7 +269,7 @@ Public Class CalcestruzzoConfFrm
         epsC0Txt.Text = Utility.Arrotonda(tmpCls.C.EpsC0, 6) * 1000
         epsCuTxt.Text = Utility.Arrotonda(tmpCls.C.EpsCU, 6) * 1000
 
-        If clsCompressoCmb.SelectedIndex = 1 Then
+        If clsCompressoCmb.SelectedIndex = KentPark Then
             eps50hTxt.Text = Utility.Arrotonda(tmpCls.C.Eps50h, 6) * 1000
             eps50hTxt.Enabled = Not AutoClsCkb.Checked
         Else
@@ -280,7 +280,7 @@ Public Class CalcestruzzoConfFrm
             eps50hTxt.Enabled = False
         End If
 
-        If clsCompressoCmb.SelectedIndex = 5 Then
+        If clsCompressoCmb.SelectedIndex = ParRet Then
             expnTxt.Text = Utility.Arrotonda(tmpCls.C.ExpN, 6)
             expnTxt.Enabled = Not AutoClsCkb.Checked
         Else

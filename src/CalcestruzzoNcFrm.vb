@@ -139,16 +139,16 @@ Public Class CalcestruzzoNcFrm
         End If
         ' "non utilizzato" reads as 0, so fct is required only when concrete in tension is not
         ' model 0.
-        If tmpModClsTra <> 0 And fct <= 0 Then
+        If tmpModClsTra <> NoResTraz And fct <= 0 Then
             MsgBox("Attenzione: indicare per fct un valore maggiore di 0")
             Exit Sub
         End If
         ' Ec is not required for Kent e Park (1) or Parabola-rettangolo (5).
-        If (tmpModClsCom <> 1 And tmpModClsCom <> 5) And Ec <= 0 Then
+        If (tmpModClsCom <> KentPark And tmpModClsCom <> ParRet) And Ec <= 0 Then
             MsgBox("Attenzione: indicare per Ec un valore maggiore di 0")
             Exit Sub
         End If
-        If tmpModClsCom = 5 And ExpN <= 0 Then
+        If tmpModClsCom = ParRet And ExpN <= 0 Then
             MsgBox("Attenzione: indicare per n un valore maggiore di 0")
             Exit Sub
         End If
@@ -214,11 +214,11 @@ Public Class CalcestruzzoNcFrm
             expnTxt.Enabled = True
         End If
         ' The exponent n is used only by Parabola-rettangolo.
-        If clsCompressoCmb.SelectedIndex <> 5 Then
+        If clsCompressoCmb.SelectedIndex <> ParRet Then
             expnTxt.Enabled = False
             expnTxt.Text = "non utilizzato"
         End If
-        If clsTesoCmb.SelectedIndex = 0 Then
+        If clsTesoCmb.SelectedIndex = NoResTraz Then
             fctTxt.Enabled = False
             fctTxt.Text = "non utilizzato"
         End If
@@ -277,27 +277,27 @@ Public Class CalcestruzzoNcFrm
         ' The cases follow the order of the clsCompressoCmb items. ExpN is set only for case 5, so
         ' for other models it keeps the caller's value.
         Select Case ModCom
-            Case 0
+            Case Mander
                 Ec = 5000 * fc ^ (1 / 2) 'Modulo elastico secante al 40%fc,max
                 epsC0 = 0.002 'Deformazione di picco a compressione
                 epsCu = 0.004 'Deformazione ultima
-            Case 1 '(Kent e Park)
+            Case KentPark '(Kent e Park)
                 ' For example, fc 33 gives 22000 * 3.3^0.3 ≈ 31480 MPa.
                 Ec = 22000 * (fc / 10) ^ 0.3 'in MPa
                 epsC0 = 0.002
                 epsCu = 0.0035 'per 20MPa<=fc<=150MPa
-            Case 2 '(Sargin teorico)
+            Case SarginTeo '(Sargin teorico)
                 Ec = 22000 * (fc / 10) ^ 0.3 'in MPa
                 epsC0 = 0.0024 'per 20MPa<=fc<=150MPa
                 epsCu = 0.0035 'per 20MPa<=fc<=150MPa
-            Case 3, 4 '(Sargin e EC2)
+            Case Sargin, EC2 '(Sargin e EC2)
                 Ec = 22000 * (fc / 10) ^ 0.3 'in MPa
                 ' Capped at 2.8‰, e.g. fc 25 gives 0.7 * 25^0.31 ≈ 1.90‰.
                 epsC0 = Math.Min(2.8, 0.7 * fc ^ 0.31) / 1000
                 ' Above 50 MPa this joins the 3.5‰ branch: at fc 50, 27.34375 * 0.4^4 = 0.7, so
                 ' 2.8 + 0.7 = 3.5‰. It falls to 2.8‰ at fc 90.
                 If fc <= 50 Then epsCu = 0.0035 Else epsCu = (2.8 + 27.34375 * ((90 - fc) / 100) ^ 4) / 1000
-            Case 5  '(Parabola-rettangolo)
+            Case ParRet  '(Parabola-rettangolo)
                 Ec = 22000 * (fc / 10) ^ 0.3 'in MPa
                 If fc <= 50 Then
                     epsC0 = 0.002
