@@ -116,7 +116,7 @@ Public Class CalcestruzzoNcFrm
         Dim FattConf As Single
         ' This starts False and is passed to every Assegna. The save flag and the confined update
         ' below depend on it.
-        Dim tmpClsConf As Boolean = False
+        Dim tmpDatiModif As Boolean = False
         fcm = Val(VirgPunt(fcmTxt.Text))
         FattConf = Val(VirgPunt(fattConfTxt.Text))
         fc = Val(VirgPunt(fcTxt.Text))
@@ -153,27 +153,27 @@ Public Class CalcestruzzoNcFrm
             Exit Sub
         End If
         'assegnazione delle variabili
-        Assegna(GestCls.ClsDaValSper, fcmOpb.Checked, tmpClsConf)
-        Assegna(GestCls.ClasseClsIndex, classeClsCmb.SelectedIndex, tmpClsConf)
-        Assegna(GestCls.fcmSper, fcm, tmpClsConf)
-        Assegna(GestCls.FattConfCls, FattConf, tmpClsConf)
-        Assegna(GestCls.AutoClsNC, AutoClsCkb.Checked, tmpClsConf)
-        Assegna(Cls.ModClsCom, tmpModClsCom, tmpClsConf)
-        Assegna(Cls.ModClsTra, tmpModClsTra, tmpClsConf)
-        Assegna(Cls.NC.fc, fc, tmpClsConf)
-        Assegna(Cls.fct, fct, tmpClsConf)
-        Assegna(Cls.Ec, Ec, tmpClsConf)
-        Assegna(Cls.NC.EpsC0, EpsC0, tmpClsConf)
-        Assegna(Cls.NC.EpsCU, EpsCU, tmpClsConf)
-        Assegna(Cls.NC.ExpN, ExpN, tmpClsConf)
+        Assegna(GestCls.ClsDaValSper, fcmOpb.Checked, tmpDatiModif)
+        Assegna(GestCls.ClasseClsIndex, classeClsCmb.SelectedIndex, tmpDatiModif)
+        Assegna(GestCls.fcmSper, fcm, tmpDatiModif)
+        Assegna(GestCls.FattConfCls, FattConf, tmpDatiModif)
+        Assegna(GestCls.AutoClsNC, AutoClsCkb.Checked, tmpDatiModif)
+        Assegna(Cls.ModClsCom, tmpModClsCom, tmpDatiModif)
+        Assegna(Cls.ModClsTra, tmpModClsTra, tmpDatiModif)
+        Assegna(Cls.NC.fc, fc, tmpDatiModif)
+        Assegna(Cls.fct, fct, tmpDatiModif)
+        Assegna(Cls.Ec, Ec, tmpDatiModif)
+        Assegna(Cls.NC.EpsC0, EpsC0, tmpDatiModif)
+        Assegna(Cls.NC.EpsCU, EpsCU, tmpDatiModif)
+        Assegna(Cls.NC.ExpN, ExpN, tmpDatiModif)
         ' The confined exponent always mirrors the unconfined one.
         Cls.C.ExpN = Cls.NC.ExpN
-        If tmpClsConf Then DatiDaSalvare = True
+        If tmpDatiModif Then DatiDaSalvare = True
         DatiRicavatiCls(Cls) 'ricavo i parametri secondari per la caretterizzazione meccanicadel calcestruzzo (non confinato e confinato
         DatiLegameRicavatiNC(Cls) 'ricavo le spezzate lineari interpolanti la curva ideale non confinata
         ' This runs after the derived data above are recomputed.
-        If tmpClsConf And Assegnato.ClsConf Then AggiornaClsConf("Calcestruzzo", False)
-        DatiModificati = tmpClsConf
+        If tmpDatiModif And Assegnato.ClsConf Then AggiornaClsConf("Calcestruzzo", False)
+        DatiModificati = tmpDatiModif
         Me.Close()
     End Sub
     Private Sub EscBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EscBtn.Click
