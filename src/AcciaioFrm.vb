@@ -183,7 +183,7 @@ Public Class AcciaioFrm
     End Sub
     Private Sub fyTxt_Leave(ByVal sender As Object, _
                    ByVal e As System.EventArgs) Handles fyTxt.Leave
-        If tmp_ModAcc <> 1 Then
+        If tmp_ModAcc <> ElIncrud Then
             Exit Sub
         End If
 
@@ -200,7 +200,7 @@ Public Class AcciaioFrm
     End Sub
     Private Sub fuTxt_Leave(ByVal sender As Object, _
                                    ByVal e As System.EventArgs) Handles fuTxt.Leave
-        If tmp_ModAcc <> 1 Then
+        If tmp_ModAcc <> ElIncrud Then
             Exit Sub
         End If
 
@@ -214,7 +214,7 @@ Public Class AcciaioFrm
     End Sub
     Private Sub EsmTxt_Leave(ByVal sender As Object, _
                    ByVal e As System.EventArgs) Handles EsmTxt.Leave
-        If tmp_ModAcc <> 1 Then
+        If tmp_ModAcc <> ElIncrud Then
             Exit Sub
         End If
 
@@ -228,7 +228,7 @@ Public Class AcciaioFrm
     End Sub
     Private Sub epsSuTxt_Leave(ByVal sender As Object, _
                    ByVal e As System.EventArgs) Handles epsSuTxt.Leave
-        If tmp_ModAcc <> 1 Then
+        If tmp_ModAcc <> ElIncrud Then
             Exit Sub
         End If
 
@@ -296,15 +296,15 @@ Public Class AcciaioFrm
         ' as 0, so fu (model 0) and epsSH (models 0 and 1) are replaced here before they are
         ' stored.
         Select Case tmp_ModAcc
-            Case 0 : val_fu = val_fy : val_Eincr = 0 : val_epsSH = 15 * val_epsY
-            Case 1 : val_epsSH = 15 * val_epsY
+            Case ElPlast : val_fu = val_fy : val_Eincr = 0 : val_epsSH = 15 * val_epsY
+            Case ElIncrud : val_epsSH = 15 * val_epsY
                 ' The strains are in thousandths, hence the factor 1000. Example: fu = 540, fy =
                 ' 450, epsSU = 75, epsY = 2.25 gives 90 / 72.75 · 1000 ≈ 1237.11 MPa.
                 val_Eincr = Arrotonda((val_fu - val_fy) / (val_epsSU - val_epsY) * 1000, 2)
                 If val_Eincr < 0 Then
                     val_Eincr = 0
                 End If
-            Case 2 : val_Eincr = 0
+            Case Priestley : val_Eincr = 0
         End Select
 
         If val_fy <= 0 Then
@@ -331,21 +331,21 @@ Public Class AcciaioFrm
             End If
         End If
 
-        If tmp_ModAcc <> 0 And val_fu < val_fy Then
+        If tmp_ModAcc <> ElPlast And val_fu < val_fy Then
             MsgBox("Attenzione: indicare per fu un valore non minore di fy")
             Exit Sub
         End If
 
-        If tmp_ModAcc = 1 And val_Eincr < 0 Then
+        If tmp_ModAcc = ElIncrud And val_Eincr < 0 Then
             MsgBox("Attenzione: indicare per Eincr un valore maggiore o uguale a 0")
             Exit Sub
         End If
 
-        If tmp_ModAcc = 2 And val_epsSH < val_epsY Then
+        If tmp_ModAcc = Priestley And val_epsSH < val_epsY Then
             MsgBox("Attenzione: indicare per epsSH un valore non minore di epsY")
             Exit Sub
         End If
-        If tmp_ModAcc = 2 And val_epsSU < val_epsSH Then
+        If tmp_ModAcc = Priestley And val_epsSU < val_epsSH Then
             ris = MsgBox("Attenzione: epsSU è minore di epsSH. E' effettivamente quello che vuoi assegnare?", vbYesNo)
             If ris = vbNo Then
                 Exit Sub
@@ -474,14 +474,14 @@ Public Class AcciaioFrm
         End If
         ' Index 0 is elastico-perfettamente plastico, 1 is elastico-incrudente and 2 is the
         ' Priestley model.
-        If acciaioCmb.SelectedIndex = 0 Then
+        If acciaioCmb.SelectedIndex = ElPlast Then
             fuTxt.Enabled = False
             fuTxt.Text = "non utilizzato"
             EincrTxt.Enabled = False
             EincrTxt.Text = "non utilizzato"
             epsShTxt.Enabled = False
             epsShTxt.Text = "non utilizzato"
-        ElseIf acciaioCmb.SelectedIndex = 1 Then
+        ElseIf acciaioCmb.SelectedIndex = ElIncrud Then
             fuTxt.Text = Val_Null(fuTxt.Text)
             EincrTxt.Text = Val_Null(EincrTxt.Text)
             epsShTxt.Enabled = False
@@ -547,7 +547,7 @@ Public Class AcciaioFrm
         End If
         ' Example: fy = 400 gives epsY = 0.002 and epsSh = 0.03.
         epsSh = 15 * epsY
-        If ModAcc = 0 Then
+        If ModAcc = ElPlast Then
             fu = fy
         End If
         ' Eincr is computed from the unrounded values, before the rounding below. With ModAcc = 0,
