@@ -106,7 +106,7 @@ Public Class ImmaginiFrm
 
         ' Margin unit mh is 10% of the larger span; e.g. a 300 by 500 extent gives mh = 50, and
         ' 62.5 is added on every side.
-        mh = CSng(Max(DX - Xmarg, DY - Ymarg) * 0.1)
+        mh = Max(DX - Xmarg, DY - Ymarg) * 0.1
 
         Xmarg = (Min(-xM, -xMA) - (1.25 * mh)) ' fattore di margine
         DX = (Max(-xMin, -xMinA) + (1.25 * mh))
@@ -115,11 +115,11 @@ Public Class ImmaginiFrm
 
         ' Garantisce sempre uno spazio attorno 
         If DX - Xmarg > (DY - Ymarg) * PixW / PixH Then
-            mv = CSng(((DX - Xmarg) * PixH) / PixW - (DY - Ymarg))
+            mv = ((DX - Xmarg) * PixH) / PixW - (DY - Ymarg)
             DY = DY + (mv / 2)
             Ymarg = Ymarg - (mv / 2)
         Else
-            mv = CSng(((DY - Ymarg) * PixW) / PixH - (DX - Xmarg))
+            mv = ((DY - Ymarg) * PixW) / PixH - (DX - Xmarg)
             DX = DX + (mv / 2)
             Xmarg = Xmarg - (mv / 2)
         End If
@@ -134,8 +134,8 @@ Public Class ImmaginiFrm
 
         ' Places the box centre (X0, Y0) at the picture centre; Punto then maps it to (PixW/2,
         ' PixH/2).
-        OP.X = CInt(-X0 / ScalaLx / ScalaPx + PixW / 2)
-        OP.Y = CInt(+Y0 / ScalaLy / ScalaPy + PixH / 2)
+        OP.X = -X0 / ScalaLx / ScalaPx + PixW / 2
+        OP.Y = +Y0 / ScalaLy / ScalaPy + PixH / 2
         'disegno gli assi
 
         '-----------------
