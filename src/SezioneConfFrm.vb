@@ -30,7 +30,7 @@ Public Class SezioneConfFrm
             If Assegnato.ClsConf Then
                 Dim ClsModif As Boolean = False
                 ' Any cover change counts for ModClsCom 1 or 2.
-                If Cls.ModClsCom = 1 Or Cls.ModClsCom = 2 Then ClsModif = True
+                If Cls.ModClsCom = KentPark Or Cls.ModClsCom = SarginTeo Then ClsModif = True
                 AggiornaClsConf("Sezione confinata", ClsModif)
             End If
 

@@ -100,8 +100,8 @@ Public Class SezioneGenFrm
             Mod_SezCls = False
             ' And binds tighter than Or, so mode 1 or 2 reacts to a width change, and only mode 2
             ' to a height change.
-            If VariazL And (Cls.ModClsCom = 1 Or Cls.ModClsCom = 2) Or _
-               VariazH And Cls.ModClsCom = 2 Then Mod_SezCls = True
+            If VariazL And (Cls.ModClsCom = KentPark Or Cls.ModClsCom = SarginTeo) Or _
+               VariazH And Cls.ModClsCom = SarginTeo Then Mod_SezCls = True
             Call AggiornaClsConf("Sezione", Mod_SezCls)
         End If
         'Delle variazioni di Cls terrà conto la routine chiamante

@@ -40,7 +40,7 @@ Public Class SezioneRettFrm
                 Dim ClsModif As Boolean = False
                 ' And binds tighter than Or, so a width change counts for ModClsCom 1 or 2 and a
                 ' height change only for 2.
-                If ModB And (Cls.ModClsCom = 1 Or Cls.ModClsCom = 2) Or ModH And Cls.ModClsCom = 2 Then ClsModif = True
+                If ModB And (Cls.ModClsCom = KentPark Or Cls.ModClsCom = SarginTeo) Or ModH And Cls.ModClsCom = SarginTeo Then ClsModif = True
                 AggiornaClsConf("Sezione", ClsModif)
             End If
 

@@ -109,7 +109,7 @@ Public Class StaffeFrm
 
         If DaAggiornare And Assegnato.ClsConf Then
             ModClsCom = False
-            If AggiornataLuce And (Cls.ModClsCom = 1 Or Cls.ModClsCom = 2) Then ModClsCom = True
+            If AggiornataLuce And (Cls.ModClsCom = KentPark Or Cls.ModClsCom = SarginTeo) Then ModClsCom = True
             AggiornaClsConf("Staffe", ModClsCom)
         End If
 
