@@ -80,8 +80,6 @@ Public Class ImmaginiFrm
         PixW = PicImmagine.Width
         PixH = PicImmagine.Height
 
-        Dim nBarre As Integer
-
         ' sezione cls
         If SezDaDisNC.nP > 2 Then
             xMin = Min1(1, SezDaDisNC.nP, SezDaDisNC.xP)
@@ -178,9 +176,8 @@ Public Class ImmaginiFrm
         ' disdgna armature-
         ' ----------------------
         If ArmDaDis.nBarre > 0 Then
-            nBarre = ArmDaDis.nBarre
             Dim j As Short
-            For j = 1 To nBarre
+            For j = 1 To ArmDaDis.nBarre
                 If ArmDaDis.fi(j) > 0 Then
                     ' Bar centres are negated like the outline vertices.
                     DisegnaBarra(-ArmDaDis.xB(j), -ArmDaDis.yB(j), ArmDaDis.fi(j), OP, e, Pen)
