@@ -64,7 +64,7 @@ Public Class SezioneGenFrm
     Private Sub OkBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkBtn.Click
 
         Dim j As Short
-        Dim Mod_SezCls, Mod_Cls, Variaz, VariazL, VariazH As Boolean
+        Dim Mod_SezCls, Variaz, VariazL, VariazH As Boolean
         Dim L, H As Double
 
         Variaz = False
