@@ -15,7 +15,7 @@ Public Class ArmatureRettFrm
         End If
     End Sub
     Private Sub OkBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkBtn.Click
-        Dim Ok As Boolean = False
+        Dim CambioDati As Boolean = False
         Dim DbSpiSup As Single = Val(VirgPunt(DbSpiSupTxt.Text))
         Dim NbSup As Single = Int(Val(VirgPunt(NbSupTxt.Text)))
         Dim DbSup As Single = Val(VirgPunt(DbSupTxt.Text))
@@ -32,21 +32,21 @@ Public Class ArmatureRettFrm
             Exit Sub
         End If
 
-        Assegna(ArmaturaR.DbSpiSup, DbSpiSup, Ok)
-        Assegna(ArmaturaR.NbSup, NbSup, Ok)
-        Assegna(ArmaturaR.DbSup, DbSup, Ok)
-        Assegna(ArmaturaR.NbPar, NbPar, Ok)
-        Assegna(ArmaturaR.DbPar, DbPar, Ok)
-        Assegna(ArmaturaR.DbSpiInf, DbSpiInf, Ok)
-        Assegna(ArmaturaR.NbInf, NbInf, Ok)
-        Assegna(ArmaturaR.DbInf, DbInf, Ok)
+        Assegna(ArmaturaR.DbSpiSup, DbSpiSup, CambioDati)
+        Assegna(ArmaturaR.NbSup, NbSup, CambioDati)
+        Assegna(ArmaturaR.DbSup, DbSup, CambioDati)
+        Assegna(ArmaturaR.NbPar, NbPar, CambioDati)
+        Assegna(ArmaturaR.DbPar, DbPar, CambioDati)
+        Assegna(ArmaturaR.DbSpiInf, DbSpiInf, CambioDati)
+        Assegna(ArmaturaR.NbInf, NbInf, CambioDati)
+        Assegna(ArmaturaR.DbInf, DbInf, CambioDati)
         ' Runs after all assignments so ArmAss is rebuilt from the updated ArmaturaR, even when
         ' nothing changed.
         ArmRettToGen(ArmaturaR, SezClsR, Copriferro, ArmAss)
         ' Only raises DatiDaSalvare, so a save already pending survives an OK with no changes;
         ' DatiModificati is overwritten either way.
-        If Ok Then DatiDaSalvare = Ok
-        DatiModificati = Ok
+        If CambioDati Then DatiDaSalvare = CambioDati
+        DatiModificati = CambioDati
         Me.Close()
     End Sub
     Private Sub EscBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EscBtn.Click

@@ -7,7 +7,7 @@ Public Class SezioneConfFrm
 
     Private Sub OkBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkBtn.Click
 
-        Dim Fine As Boolean = False
+        Dim CambioDati As Boolean = False
 
         Dim c As Single
         ' Centimetres to millimetres: 4 becomes 40. Zero or unparseable text is rejected below.
@@ -17,10 +17,10 @@ Public Class SezioneConfFrm
             Return
         End If
 
-        Assegna(Copriferro, c, Fine)
+        Assegna(Copriferro, c, CambioDati)
 
-        If Fine Then
-            DatiDaSalvare = Fine
+        If CambioDati Then
+            DatiDaSalvare = CambioDati
             PreparaSezAss(ParImpo.TipoSez, SezClsR, SezClsG, Copriferro, SezAssNC, SezAssC)
             ' Only rectangular reinforcement is rebuilt from the cover here.
             If ParImpo.TipoSez = "R" Then
@@ -36,7 +36,7 @@ Public Class SezioneConfFrm
 
         End If
 
-        DatiModificati = Fine
+        DatiModificati = CambioDati
 
         Me.Close()
     End Sub

@@ -7,7 +7,7 @@ Public Class SezioneRettFrm
 
     Private Sub OkBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkBtn.Click
 
-        Dim Fine As Boolean = False
+        Dim CambioDati As Boolean = False
         Dim ModB, ModH As Boolean
         ModB = False
         ModH = False
@@ -28,10 +28,10 @@ Public Class SezioneRettFrm
         Assegna(SezClsR.B, b, ModB)
         Assegna(SezClsR.H, h, ModH)
 
-        If ModB Or ModH Then Fine = True
+        If ModB Or ModH Then CambioDati = True
 
-        If Fine Then
-            DatiDaSalvare = Fine
+        If CambioDati Then
+            DatiDaSalvare = CambioDati
 
             PreparaSezAss("R", SezClsR, SezClsG, Copriferro, SezAssNC, SezAssC)
             ArmRettToGen(ArmaturaR, SezClsR, Copriferro, ArmAss)
@@ -47,7 +47,7 @@ Public Class SezioneRettFrm
         End If
 
         ' Cancel and an unchanged OK both leave this False.
-        DatiModificati = Fine
+        DatiModificati = CambioDati
         Me.Close()
     End Sub
 

@@ -74,7 +74,7 @@ Public Class StaffeFrm
     Private Sub OkBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkBtn.Click
         Dim DaAggiornare As Boolean = False
         Dim AggiornataLuce As Boolean = False
-        Dim ModClsCom As Boolean
+        Dim ClsModif As Boolean
 
         ' All boxes are read again here because pressing Enter fires the accept button without a
         ' Leave on the box that has focus.
@@ -95,7 +95,7 @@ Public Class StaffeFrm
         'aggiornamento della lunghezza delle staffe
         Assegna(Staffe.LungStaffe, tmpLungStaffe, DaAggiornare)
 
-        ' Spacing has its own flag because only a spacing change sends ModClsCom to
+        ' Spacing has its own flag because only a spacing change sends ClsModif to
         ' AggiornaClsConf, and only when Cls.ModClsCom is 1 or 2.
         Assegna(Staffe.s, tmpPassoStaffe, AggiornataLuce)
         If AggiornataLuce Then DaAggiornare = True
@@ -108,9 +108,9 @@ Public Class StaffeFrm
         If DaAggiornare Then DatiDaSalvare = DaAggiornare
 
         If DaAggiornare And Assegnato.ClsConf Then
-            ModClsCom = False
-            If AggiornataLuce And (Cls.ModClsCom = KentPark Or Cls.ModClsCom = SarginTeo) Then ModClsCom = True
-            AggiornaClsConf("Staffe", ModClsCom)
+            ClsModif = False
+            If AggiornataLuce And (Cls.ModClsCom = KentPark Or Cls.ModClsCom = SarginTeo) Then ClsModif = True
+            AggiornaClsConf("Staffe", ClsModif)
         End If
 
         DatiModificati = DaAggiornare
