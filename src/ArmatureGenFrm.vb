@@ -161,7 +161,7 @@ Public Class ArmatureGenFrm
     End Sub
 
     Private Sub VisualizzaXY()
-        Dim nPassi As Int16, j As Int16
+        Dim AltezzaDgv As Int16, j As Int16
         Dim VertScrollBarWidth As Int16, SpostaMargineDx As Int16
         Dim AltezzaFormMax As Int16
 
@@ -173,11 +173,11 @@ Public Class ArmatureGenFrm
         AltezzaFormMax = 435
         ' Each row takes 22 px plus 38 for the header, capped at 435, e.g. 3 bars give 104 - 13 =
         ' 91; from 19 bars up the cap applies and the grid scrolls.
-        nPassi = Math.Min(22 * TmpArm.nBarre + 38, AltezzaFormMax) - 13
+        AltezzaDgv = Math.Min(22 * TmpArm.nBarre + 38, AltezzaFormMax) - 13
 
         With CoordinateDgv
 
-            If nPassi = AltezzaFormMax - 13 Then
+            If AltezzaDgv = AltezzaFormMax - 13 Then
                 VertScrollBarWidth = SystemInformation.VerticalScrollBarWidth
             Else
                 VertScrollBarWidth = 0
@@ -191,7 +191,7 @@ Public Class ArmatureGenFrm
             .Columns(1).Width = 82 - SpostaMargineDx
             .Columns(2).Width = 82 - SpostaMargineDx
             .Columns(3).Width = 100 - (VertScrollBarWidth - 2 * SpostaMargineDx)
-            .Height = nPassi
+            .Height = AltezzaDgv
             For j = 1 To TmpArm.nBarre
                 .Rows.Insert(j - 1, Str(j), "", "")
             Next j
@@ -201,14 +201,14 @@ Public Class ArmatureGenFrm
         End With
 
         PuntoDestra.X = 15
-        PuntoDestra.Y = nPassi + 140
+        PuntoDestra.Y = AltezzaDgv + 140
         OkBtn.Location = PuntoDestra
         PuntoDestra.X = 131
         ViewBtn.Location = PuntoDestra
         PuntoDestra.X = 280
         EscBtn.Location = PuntoDestra
 
-        Me.Height = nPassi + 210
+        Me.Height = AltezzaDgv + 210
 
         For i = 1 To TmpArm.nBarre
             If TmpArm.xB(i) = 0 Then
