@@ -64,8 +64,8 @@ Public Class ImmaginiFrm
         Dim mh As Single
         Dim mv As Single
 
-        Dim Xmarg, Ymarg As Double
-        Dim DX, DY As Double
+        Dim Xinf, Yinf As Double
+        Dim Xsup, Ysup As Double
         Dim OP As Point
         Dim A1, A2 As Point
         Dim Pen As Pen
@@ -97,37 +97,37 @@ Public Class ImmaginiFrm
         End If
 
         ' Drawing negates all coordinates, so the drawn minimum is the negated data maximum.
-        Xmarg = Min(-xM, -xMA)
-        DX = Max(-xMin, -xMinA)
-        Ymarg = Min(-yM, -yMA)
-        DY = Max(-yMin, -yMinA)
+        Xinf = Min(-xM, -xMA)
+        Xsup = Max(-xMin, -xMinA)
+        Yinf = Min(-yM, -yMA)
+        Ysup = Max(-yMin, -yMinA)
 
         ' Margin unit mh is 10% of the larger span; e.g. a 300 by 500 extent gives mh = 50, and
         ' 62.5 is added on every side.
-        mh = Max(DX - Xmarg, DY - Ymarg) * 0.1
+        mh = Max(Xsup - Xinf, Ysup - Yinf) * 0.1
 
-        Xmarg = (Min(-xM, -xMA) - (1.25 * mh)) ' fattore di margine
-        DX = (Max(-xMin, -xMinA) + (1.25 * mh))
-        Ymarg = (Min(-yM, -yMA) - (1.25 * mh))
-        DY = (Max(-yMin, -yMinA) + (1.25 * mh))
+        Xinf = (Min(-xM, -xMA) - (1.25 * mh)) ' fattore di margine
+        Xsup = (Max(-xMin, -xMinA) + (1.25 * mh))
+        Yinf = (Min(-yM, -yMA) - (1.25 * mh))
+        Ysup = (Max(-yMin, -yMinA) + (1.25 * mh))
 
         ' Garantisce sempre uno spazio attorno 
-        If DX - Xmarg > (DY - Ymarg) * PixW / PixH Then
-            mv = ((DX - Xmarg) * PixH) / PixW - (DY - Ymarg)
-            DY = DY + (mv / 2)
-            Ymarg = Ymarg - (mv / 2)
+        If Xsup - Xinf > (Ysup - Yinf) * PixW / PixH Then
+            mv = ((Xsup - Xinf) * PixH) / PixW - (Ysup - Yinf)
+            Ysup = Ysup + (mv / 2)
+            Yinf = Yinf - (mv / 2)
         Else
-            mv = ((DY - Ymarg) * PixW) / PixH - (DX - Xmarg)
-            DX = DX + (mv / 2)
-            Xmarg = Xmarg - (mv / 2)
+            mv = ((Ysup - Yinf) * PixW) / PixH - (Xsup - Xinf)
+            Xsup = Xsup + (mv / 2)
+            Xinf = Xinf - (mv / 2)
         End If
         ' calcolo il punto origine in modo che il disegno sia centrato
         ' nell'immagine presente
-        Dim X0 As Double = (DX + Xmarg) / 2
-        Dim Y0 As Double = (DY + Ymarg) / 2
+        Dim X0 As Double = (Xsup + Xinf) / 2
+        Dim Y0 As Double = (Ysup + Yinf) / 2
 
-        ScalaLx = AutoScaleL1(Xmarg, DX, PixW, ScalaPx)
-        ScalaLy = AutoScaleL1(Ymarg, DY, PixH, ScalaPy)
+        ScalaLx = AutoScaleL1(Xinf, Xsup, PixW, ScalaPx)
+        ScalaLy = AutoScaleL1(Yinf, Ysup, PixH, ScalaPy)
 
 
         ' Places the box centre (X0, Y0) at the picture centre; Punto then maps it to (PixW/2,
@@ -141,24 +141,24 @@ Public Class ImmaginiFrm
         '--------------------
         ' disegna assi
         '--------------------
-        A1 = Punto(OP, DX, 0)
-        ' The arrowhead sits at the Xmarg end, with barbs mh back along the axis and mh/3 to
+        A1 = Punto(OP, Xsup, 0)
+        ' The arrowhead sits at the Xinf end, with barbs mh back along the axis and mh/3 to
         ' either side.
-        A2 = Punto(OP, Xmarg, 0)
+        A2 = Punto(OP, Xinf, 0)
         e.Graphics.DrawLine(Pen, A1, A2)
-        A1 = Punto(OP, Xmarg + mh, mh / 3)
+        A1 = Punto(OP, Xinf + mh, mh / 3)
         e.Graphics.DrawLine(Pen, A1, A2)
-        A1 = Punto(OP, Xmarg + mh, -mh / 3)
+        A1 = Punto(OP, Xinf + mh, -mh / 3)
         e.Graphics.DrawLine(Pen, A1, A2)
 
 
-        ' The Y arrowhead is at Ymarg, which Punto puts at the bottom of the picture.
-        A1 = Punto(OP, 0, DY)
-        A2 = Punto(OP, 0, Ymarg)
+        ' The Y arrowhead is at Yinf, which Punto puts at the bottom of the picture.
+        A1 = Punto(OP, 0, Ysup)
+        A2 = Punto(OP, 0, Yinf)
         e.Graphics.DrawLine(Pen, A1, A2)
-        A1 = Punto(OP, mh / 3, Ymarg + mh)
+        A1 = Punto(OP, mh / 3, Yinf + mh)
         e.Graphics.DrawLine(Pen, A1, A2)
-        A1 = Punto(OP, -mh / 3, Ymarg + mh)
+        A1 = Punto(OP, -mh / 3, Yinf + mh)
         e.Graphics.DrawLine(Pen, A1, A2)
         e.Graphics.DrawLine(Pen, A1, A2)
 
