@@ -1952,7 +1952,7 @@ Module MomCurv
 
         Dim j As Integer, Riga As Integer
 
-        Call AggiungiRiga(TxtOut, "' Programma: RC_NL 3.0.f")
+        Call AggiungiRiga(TxtOut, "' Programma: RC_NL " & VersioneProgramma)
         Call AggiungiRiga(TxtOut, "' Dati di input")
 
         Call AggiungiRiga(TxtOut, "' Tipo sezione")

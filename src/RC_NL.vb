@@ -15,13 +15,13 @@ Public Class RC_NL
         AssegnaValoriDefault()
         DatiDaSalvare = False
         AnnullaEsiste()
-        MnuDatiAsta.Visible = True
-        SepDatiAsta.Visible = True
-        MnuEseguiAsta.Visible = True
-        MnuAstaNcresc.Visible = True
-        SepEseguiAsta.Visible = True
-        MnuSalvaRisultForzaSpo.Visible = True
-        MnuEseguiDominio.Visible = True
+        MnuDatiAsta.Visible = AttivaAsta
+        SepDatiAsta.Visible = AttivaAsta
+        MnuEseguiAsta.Visible = AttivaAsta
+        MnuAstaNcresc.Visible = AttivaAsta
+        SepEseguiAsta.Visible = AttivaAsta
+        MnuSalvaRisultForzaSpo.Visible = AttivaAsta
+        MnuEseguiDominio.Visible = AttivaDominio
         NascondiImmagine()
         AggiornaMenu()
         ' Also runs AggiornaImmagine, which hides the chart because no result exists yet.
@@ -250,7 +250,7 @@ Public Class RC_NL
         If EffettuaChiusura(True) Then End
     End Sub
 
-    Private Sub RC_NL_Close(sender As System.Object, e As System.EventArgs) Handles Me.FormClosing
+    Private Sub RC_NL_FormClosing(sender As System.Object, e As System.EventArgs) Handles Me.FormClosing
         NascondiImmagine()
         ' With Yes/No only, EffettuaChiusura always returns True here, so closing from the window
         ' always ends the process.
