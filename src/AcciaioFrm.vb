@@ -129,7 +129,7 @@ Public Class AcciaioFrm
         End If
         AttivaParametri()
     End Sub
-    Private Sub fymTxt_Leave(ByVal sender As Object, _
+    Private Sub fymSperTxt_Leave(ByVal sender As Object, _
                              ByVal e As System.EventArgs) Handles fymSperTxt.Leave
         tmp_fymSper = Val(VirgPunt(fymSperTxt.Text))
 

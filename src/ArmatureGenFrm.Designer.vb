@@ -32,7 +32,7 @@ Partial Class ArmatureGenFrm
         Me.Label1 = New System.Windows.Forms.Label()
         Me.EscBtn = New System.Windows.Forms.Button()
         Me.OkBtn = New System.Windows.Forms.Button()
-        Me.nNodiTxt = New System.Windows.Forms.TextBox()
+        Me.nBarreTxt = New System.Windows.Forms.TextBox()
         Me.ViewBtn = New System.Windows.Forms.Button()
         Me.nBarra = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.CoordX = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -96,12 +96,12 @@ Partial Class ArmatureGenFrm
         Me.OkBtn.Text = "Ok"
         Me.OkBtn.UseVisualStyleBackColor = True
         '
-        'nNodiTxt
+        'nBarreTxt
         '
-        Me.nNodiTxt.Location = New System.Drawing.Point(159, 12)
-        Me.nNodiTxt.Name = "nNodiTxt"
-        Me.nNodiTxt.Size = New System.Drawing.Size(45, 20)
-        Me.nNodiTxt.TabIndex = 0
+        Me.nBarreTxt.Location = New System.Drawing.Point(159, 12)
+        Me.nBarreTxt.Name = "nBarreTxt"
+        Me.nBarreTxt.Size = New System.Drawing.Size(45, 20)
+        Me.nBarreTxt.TabIndex = 0
         '
         'ViewBtn
         '
@@ -160,7 +160,7 @@ Partial Class ArmatureGenFrm
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.EscBtn)
         Me.Controls.Add(Me.OkBtn)
-        Me.Controls.Add(Me.nNodiTxt)
+        Me.Controls.Add(Me.nBarreTxt)
         Me.Name = "ArmatureGenFrm"
         Me.Text = "Armature per sezione generica"
         CType(Me.CoordinateDgv, System.ComponentModel.ISupportInitialize).EndInit()
@@ -173,7 +173,7 @@ Partial Class ArmatureGenFrm
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents EscBtn As System.Windows.Forms.Button
     Friend WithEvents OkBtn As System.Windows.Forms.Button
-    Friend WithEvents nNodiTxt As System.Windows.Forms.TextBox
+    Friend WithEvents nBarreTxt As System.Windows.Forms.TextBox
     Friend WithEvents ViewBtn As System.Windows.Forms.Button
     Friend WithEvents nBarra As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents CoordX As System.Windows.Forms.DataGridViewTextBoxColumn

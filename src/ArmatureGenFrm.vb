@@ -6,7 +6,7 @@ Public Class ArmatureGenFrm
         Dim i As Int16
 
         TmpArm.nBarre = ArmaturaG.nBarre
-        nNodiTxt.Text = InpOut.Val_Null(TmpArm.nBarre)
+        nBarreTxt.Text = InpOut.Val_Null(TmpArm.nBarre)
 
         ' Arrays run from 1 to nBarre; index 0 is not used.
         ReDim TmpArm.xB(TmpArm.nBarre)
@@ -42,10 +42,10 @@ Public Class ArmatureGenFrm
 
     End Sub
 
-    Private Sub nNodiTxt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nNodiTxt.TextChanged
+    Private Sub nBarreTxt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nBarreTxt.TextChanged
         Dim i As Int16, nNew As Int16
 
-        nNew = Val(nNodiTxt.Text)
+        nNew = Val(nBarreTxt.Text)
         ' Zero, or text that Val cannot read as a number, gives nNew = 0 and leaves the grid as it
         ' is.
         If nNew <> TmpArm.nBarre And nNew > 0 Then
@@ -154,7 +154,7 @@ Public Class ArmatureGenFrm
 
     End Sub
 
-    Private Sub Carichi_FormClosing(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosing
+    Private Sub ArmatureGenFrm_FormClosing(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosing
         ' RigheDaEliminare stops the rows from being removed twice after Ok or Annulla.
         If RigheDaEliminare Then EliminaRighe(CoordinateDgv, TmpArm.nBarre)
         RigheDaEliminare = False

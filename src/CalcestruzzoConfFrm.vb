@@ -8,7 +8,7 @@ Public Class CalcestruzzoConfFrm
     '-----------------------------------------------------------------------------------------------------------------------
     'azioni sul FORM
     '-----------------------------------------------------------------------------------------------------------------------
-    Private Sub ConfinamentoFrm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub CalcestruzzoConfFrm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         'Calcola e Visualizza il rapporto volumetrico e il rapporto volumetrico meccanico
         Dim AlfaOmega, rho As Single

@@ -47,7 +47,7 @@ Public Class ParametriAnalisiFrm
         ' Called explicitly because the handlers fire only when a value actually changes, e.g.
         ' PercRidChk is already checked by default.
         MostraNascondiPasso()
-        MostraNasondiPercRid()
+        MostraNascondiPercRid()
     End Sub
     'Nasconde il passo se monotono, lo mostra se con scarico e ne cambia il testo secondo la modalità
     Private Sub MostraNascondiPasso()
@@ -80,7 +80,7 @@ Public Class ParametriAnalisiFrm
             PassoTxt.Visible = True
         End If
     End Sub
-    Private Sub MostraNasondiPercRid()
+    Private Sub MostraNascondiPercRid()
         If PercRidChk.Checked Then
             PercRidLbl1.Visible = True
             PercRidLbl2.Visible = True
@@ -98,7 +98,7 @@ Public Class ParametriAnalisiFrm
     End Sub
 
     Private Sub PercRidChk_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles PercRidChk.CheckedChanged
-        MostraNasondiPercRid()
+        MostraNascondiPercRid()
     End Sub
 
     Private Sub OkBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkBtn.Click

@@ -134,7 +134,7 @@ Public Class SezioneGenFrm
         ImmaginiFrm.ShowDialog()
 
     End Sub
-    Private Sub Carichi_FormClosing(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosing
+    Private Sub SezioneGenFrm_FormClosing(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosing
 
         ' Ok and Annulla have already deleted the rows, and the flag keeps Close from deleting
         ' them twice.
