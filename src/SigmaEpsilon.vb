@@ -119,7 +119,7 @@ Module SigmaEpsilon
         Modificato = False
 
         Select Case Cls.ModClsCom
-            Case Mander 'KENT & PARK (1971)
+            Case Mander
                 ' With AlfaOmega = 0 this gives fi = 1, reproducing unconfined concrete. Worked:
                 ' AlfaOmega = 0.1 gives fi ≈ 1.310 and an EpsC0 factor of 1 + 5·0.310 = 2.55.
                 fi = 2.254 * Math.Sqrt(1 + 3.97 * AlfaOmega) - AlfaOmega - 1.254
@@ -127,7 +127,7 @@ Module SigmaEpsilon
                 Cls.C.EpsC0 = Cls.NC.EpsC0 * (1 + 5 * (fi - 1))
                 Cls.C.EpsCU = Cls.NC.EpsCU + 1.4 * AlfaOmega / fi * epsSu
 
-            Case KentPark 'BRUSCHI & MONTI (1995)
+            Case KentPark
                 ' AlfaOmega 0.1 gives 10% more strength and strain at peak.
                 fi = 1 + AlfaOmega
                 Cls.C.fc = Cls.NC.fc * fi
@@ -206,14 +206,14 @@ Module SigmaEpsilon
     ''' </summary>
     Public Sub DatiLegameRicavatiC(ByRef Cls As Calcestruzzo)
         Select Case Cls.ModClsCom
-            Case Mander 'KENT & PARK (1971)
+            Case Mander
                 Dim Rapp As Double
                 Rapp = Cls.C.fc / Cls.C.EpsC0
                 ' r uses the secant modulus fc/EpsC0 and needs Ec0 larger than it. Worked: Ec0 =
                 ' 31500, fc = 30, EpsC0 = 0.002 give secant 15000 and r = 31500/16500 ≈ 1.91.
                 Cls.C.r = Cls.Ec0 / (Cls.Ec0 - Rapp)
 
-            Case KentPark 'BRUSCHI & MONTI (1995)
+            Case KentPark
                 Cls.C.Eps50 = Cls.NC.Eps50 + Cls.C.Eps50h
                 Cls.C.Z = 0.5 / (Cls.C.Eps50 - Cls.C.EpsC0)
 
@@ -231,12 +231,12 @@ Module SigmaEpsilon
         'Serve per calcolare le grandezze di NC, ancora non utilizzabili perchè manca ancora il confinato
 
         Select Case Cls.ModClsCom
-            Case Mander 'KENT & PARK (1971)
+            Case Mander
                 Dim Rapp As Double
                 Rapp = Cls.NC.fc / Cls.NC.EpsC0
                 Cls.NC.r = Cls.Ec0 / (Cls.Ec0 - Rapp)
 
-            Case KentPark 'BRUSCHI & MONTI (1995)
+            Case KentPark
                 ' The denominator vanishes at fc ≈ 6.9. Worked: fc = 30 gives 11.7/3350 ≈ 0.00349.
                 Cls.NC.Eps50 = (3 + 0.29 * Cls.NC.fc) / (145 * Cls.NC.fc - 1000)
                 ' Z is the softening slope that brings the stress down to half of fc at Eps50; it
@@ -394,14 +394,14 @@ Module SigmaEpsilon
                     Else
                         Sig = -DatiLeg.fc
                     End If
-                Case Mander 'KENT & PARK (1971)
+                Case Mander
                     Dim Rap As Single
                     Rap = DatiLeg.fc / DatiLeg.EpsC0
                     'Modificare ogni volta l'Ec0
                     DatiLeg.r = 1.05 * Cls.Ec / (1.05 * Cls.Ec - Rap)
                     ' At Rapp = 1 this gives exactly −fc for any r.
                     Sig = -DatiLeg.fc * Rapp * DatiLeg.r / (DatiLeg.r - 1 + (Rapp) ^ DatiLeg.r)
-                Case KentPark 'BRUSCHI & MONTI (1995)
+                Case KentPark
                     'Modificare ogni volta lo Z
                     DatiLeg.Z = 0.5 / (DatiLeg.Eps50 - DatiLeg.EpsC0)
                     If Rapp <= 1 Then
