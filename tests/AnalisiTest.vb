@@ -78,7 +78,7 @@ Public Class AnalisiTest
         Frm.MnuVisDominio.PerformClick()
         Frm.SelezioneCmb.SelectedIndex = 3
         Frm.DiagrammaChr.Refresh()
-        Assert.Equal(BilMC_2(18, 3).X2 * 1000000 * Math.Sin(Math.PI / 2), Frm.DiagrammaChr.Series("ValU").Points(18).Y, 3)
+        Assert.Equal(BilMC_2(18, 3).X2 * 1000000 * Math.Sin(Math.PI / 2), Frm.DiagrammaChr.Series("ValU").Points(18).YValues(0), 3)
         Dim Righe = FileScritto(Frm.MnuSalvaDominio, "_dominio.out")
         Assert.Equal(19 * (3 + 15 + 1), Righe.Length)
         Assert.Equal("alfa =  90.00°", Righe(18 * 19))

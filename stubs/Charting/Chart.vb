@@ -117,11 +117,11 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Using pen As New Pen(Palette(i Mod Palette.Length), 1.5F)
                     Dim line As New List(Of PointF)
                     For Each p As DataPoint In Series(i).Points
-                        If Double.IsNaN(p.X) OrElse Double.IsInfinity(p.X) OrElse Double.IsNaN(p.Y) OrElse Double.IsInfinity(p.Y) Then
+                        If Double.IsNaN(p.XValue) OrElse Double.IsInfinity(p.XValue) OrElse Double.IsNaN(p.YValues(0)) OrElse Double.IsInfinity(p.YValues(0)) Then
                             DrawLine(g, pen, line)
                             line.Clear()
                         Else
-                            line.Add(New PointF(MapX(p.X, xMin, xMax, plot), MapY(p.Y, yMin, yMax, plot)))
+                            line.Add(New PointF(MapX(p.XValue, xMin, xMax, plot), MapY(p.YValues(0), yMin, yMax, plot)))
                         End If
                     Next
                     DrawLine(g, pen, line)
@@ -145,7 +145,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             hi = Double.NegativeInfinity
             For Each s As Series In Series
                 For Each p As DataPoint In s.Points
-                    Dim v As Double = If(isX, p.X, p.Y)
+                    Dim v As Double = If(isX, p.XValue, p.YValues(0))
                     If Not (Double.IsNaN(v) OrElse Double.IsInfinity(v)) Then
                         lo = Math.Min(lo, v)
                         hi = Math.Max(hi, v)

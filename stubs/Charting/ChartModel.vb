@@ -51,15 +51,15 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     End Class
 
     Public Class DataPoint
-        Public Property X As Double
-        Public Property Y As Double
+        Public Property XValue As Double
+        Public Property YValues As Double()
     End Class
 
     Public Class DataPointCollection
         Inherits Collection(Of DataPoint)
 
         Public Function AddXY(xValue As Double, yValue As Double) As Integer
-            Add(New DataPoint With {.X = xValue, .Y = yValue})
+            Add(New DataPoint With {.XValue = xValue, .YValues = {yValue}})
             Return Count - 1
         End Function
     End Class
