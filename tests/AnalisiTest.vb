@@ -29,7 +29,7 @@ Public Class AnalisiTest
 
         'Acciaio incrudente: la tensione supera fy, lo snervamento e' registrato lo stesso
         ParCalc.SforzoNormale = 0
-        Acc.ModAcc = 1
+        Acc.ModAcc = ElIncrud
         Acc.fu = 540
         Acc.Eincr = 1000
         Frm.MnuEseguiMchi.PerformClick()

@@ -25,7 +25,7 @@ Module Comune
         FileDati = PercorsoDati(NomeFile)
         FileOut_MCurv = ""
         FileOut_FSpo = ""
-        LeggiScriviDati(True)
+        LeggiScriviDati(Leggi)
         Frm.AnnullaEsiste()
         Frm.AggiornaMenu()
         Return Frm

@@ -43,7 +43,7 @@ Public Class DialoghiTest
         FinestraConDati("Sezione30x50.txt")
         Dim Frm = Global.RC_NL.My.MyProject.Forms.AcciaioFrm
         Frm.Show()
-        Frm.acciaioCmb.SelectedIndex = 1
+        Frm.acciaioCmb.SelectedIndex = ElIncrud
         Frm.AutoAccCkb.Checked = False
         Dim Scrivi = Sub(Casella As TextBox, Testo As String)
                          Frm.ActiveControl = Casella
@@ -68,11 +68,11 @@ Public Class DialoghiTest
         Dim Frm = FinestraConDati("Sezione30x50.txt")
         Dim Forms = Global.RC_NL.My.MyProject.Forms
         Forms.CalcestruzzoNcFrm.Show()
-        Forms.CalcestruzzoNcFrm.clsTesoCmb.SelectedIndex = 3
+        Forms.CalcestruzzoNcFrm.clsTesoCmb.SelectedIndex = ResTrazLinSoft
         ChiudendoDialoghi(Sub() Forms.CalcestruzzoNcFrm.OkBtn.PerformClick())
-        Assert.Equal(3, Cls.ModClsTra)
+        Assert.Equal(ResTrazLinSoft, Cls.ModClsTra)
         Assert.Equal({"Calcestruzzo confinato"}, ChiudendoDialoghi(Sub() Frm.MnuCalcestruzzoConf.PerformClick()))
-        Assert.Equal(3, Forms.CalcestruzzoConfFrm.clsTesoCmb.SelectedIndex)
+        Assert.Equal(ResTrazLinSoft, Forms.CalcestruzzoConfFrm.clsTesoCmb.SelectedIndex)
     End Sub
 
     <Fact>
@@ -89,7 +89,7 @@ Public Class DialoghiTest
     <Fact>
     Public Sub KentEParkConfinatoChiedeEps50h()
         FinestraConDati("Sezione30x50.txt")
-        Cls.ModClsCom = 1
+        Cls.ModClsCom = KentPark
         GestClsConf.AutoClsC = False
         Dim Frm = Global.RC_NL.My.MyProject.Forms.CalcestruzzoConfFrm
         Frm.Show()

@@ -2,7 +2,7 @@ Public Class InpOutTest
 
     Private Function Salva(NomeFile As String) As String
         FileDati = IO.Path.Combine(IO.Path.GetTempPath(), NomeFile)
-        LeggiScriviDati(False)
+        LeggiScriviDati(Scrivi)
         Return IO.File.ReadAllText(FileDati)
     End Function
 
@@ -13,7 +13,7 @@ Public Class InpOutTest
         Assert.Equal(IO.File.ReadAllText(PercorsoDati("Sezione30x50.txt")), Testo)
         Frm.AssegnaValoriDefault()
         Asta.Lnetta = 0
-        LeggiScriviDati(True)
+        LeggiScriviDati(Leggi)
         Assert.Equal(500.0F, SezClsR.H)
         Assert.Equal(16, ArmaturaR.DbSpiInf)
         Assert.Equal(0.002069F, Cls.NC.EpsC0)
@@ -37,7 +37,7 @@ Public Class InpOutTest
         Dim Testo = Salva("rcnl_gen.txt")
         SezClsG.nP = 0
         ArmaturaG.nBarre = 0
-        LeggiScriviDati(True)
+        LeggiScriviDati(Leggi)
         Assert.Equal("G", ParImpo.TipoSez)
         Assert.Equal({0, 0, 300, 300, 0}, SezClsG.xP)
         Assert.Equal({0, 0, 0, 500.5F, 500.5F}, SezClsG.yP)
@@ -73,7 +73,7 @@ Public Class InpOutTest
 
         Righe(i) = "10 False 30 1E-07 0 True 0.8"
         IO.File.WriteAllLines(IO.Path.Combine(IO.Path.GetTempPath(), "rcnl_flag.txt"), Righe)
-        LeggiScriviDati(True)
+        LeggiScriviDati(Leggi)
         Assert.True(ParImpo.StopPerCrV)
         Assert.True(ParImpo.SegnalaRott)
         Assert.Equal(0.6F, ParImpo.ParYint)
